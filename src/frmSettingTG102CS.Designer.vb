@@ -1,0 +1,807 @@
+<Global.Microsoft.VisualBasic.CompilerServices.DesignerGenerated()> _
+Partial Class frmSettingTG102CS
+    Inherits System.Windows.Forms.Form
+
+    'Form はコンポーネント一覧をクリーンアップするために dispose をオーバーライドします。
+    <System.Diagnostics.DebuggerNonUserCode()> _
+    Protected Overrides Sub Dispose(ByVal disposing As Boolean)
+        Try
+            If disposing AndAlso components IsNot Nothing Then
+                components.Dispose()
+            End If
+        Finally
+            MyBase.Dispose(disposing)
+        End Try
+    End Sub
+
+    'Windows フォーム デザイナで必要です。
+    Private components As System.ComponentModel.IContainer
+
+    '注意: 以下のプロシージャは Windows フォーム デザイナで必要です。
+    'Windows フォーム デザイナを使用して変更できます。  
+    'コード エディタを使って変更しないでください。
+    <System.Diagnostics.DebuggerStepThrough()> _
+    Private Sub InitializeComponent()
+        Me.cmdOK = New System.Windows.Forms.Button()
+        Me.cmdCancel = New System.Windows.Forms.Button()
+        Me.lblUnitLabel = New System.Windows.Forms.Label()
+        Me.cboUnit = New System.Windows.Forms.ComboBox()
+        Me.lblToughModeTempLabel = New System.Windows.Forms.Label()
+        Me.cboToughModeTemp = New System.Windows.Forms.ComboBox()
+        Me.lblNameLabel = New System.Windows.Forms.Label()
+        Me.txtName = New System.Windows.Forms.TextBox()
+        Me.lblOutputLabel = New System.Windows.Forms.Label()
+        Me.cboAnalog = New System.Windows.Forms.ComboBox()
+        Me.lblSP1RLabel = New System.Windows.Forms.Label()
+        Me.nudSP1RM = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP1RUnitLabel = New System.Windows.Forms.Label()
+        Me.nudSP1RE = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP1ALabel = New System.Windows.Forms.Label()
+        Me.nudSP1AM = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP1AUnitLabel = New System.Windows.Forms.Label()
+        Me.nudSP1AE = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP2RLabel = New System.Windows.Forms.Label()
+        Me.nudSP2RM = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP2RUnitLabel = New System.Windows.Forms.Label()
+        Me.nudSP2RE = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP2ALabel = New System.Windows.Forms.Label()
+        Me.nudSP2AM = New System.Windows.Forms.NumericUpDown()
+        Me.lblSP2AUnitLabel = New System.Windows.Forms.Label()
+        Me.nudSP2AE = New System.Windows.Forms.NumericUpDown()
+        Me.lblSensorlabel = New System.Windows.Forms.Label()
+        Me.cboSensor = New System.Windows.Forms.ComboBox()
+        Me.lblGASLabel = New System.Windows.Forms.Label()
+        Me.cboGAS = New System.Windows.Forms.ComboBox()
+        Me.lblPiraniLabel = New System.Windows.Forms.Label()
+        Me.nudPirani = New System.Windows.Forms.NumericUpDown()
+        Me.lblIonLabel = New System.Windows.Forms.Label()
+        Me.nudIon = New System.Windows.Forms.NumericUpDown()
+        Me.lblEmissionLabel = New System.Windows.Forms.Label()
+        Me.cboEmission = New System.Windows.Forms.ComboBox()
+        Me.lblAverageNumber = New System.Windows.Forms.Label()
+        Me.cboAverageNumber = New System.Windows.Forms.ComboBox()
+        Me.nudAverageNumber = New System.Windows.Forms.NumericUpDown()
+        Me.lblMeasureControl = New System.Windows.Forms.Label()
+        Me.cboMeasureControl = New System.Windows.Forms.ComboBox()
+        Me.lblBaudRateLabel = New System.Windows.Forms.Label()
+        Me.cboBaudRate = New System.Windows.Forms.ComboBox()
+        Me.lblMeasONLabel = New System.Windows.Forms.Label()
+        Me.cboMeasON = New System.Windows.Forms.ComboBox()
+        Me.lblUserSensitivityLabel = New System.Windows.Forms.Label()
+        Me.lblUserSensitivityValue = New System.Windows.Forms.Label()
+        Me.tbUserSensitivity = New System.Windows.Forms.TrackBar()
+        Me.lblHLine6 = New System.Windows.Forms.Label()
+        Me.lblVLine1 = New System.Windows.Forms.Label()
+        Me.lblHLine1 = New System.Windows.Forms.Label()
+        Me.lblHLine2 = New System.Windows.Forms.Label()
+        Me.lblHLine3 = New System.Windows.Forms.Label()
+        Me.lblHLine4 = New System.Windows.Forms.Label()
+        Me.lblHLine5 = New System.Windows.Forms.Label()
+        Me.lblTitleLabel = New System.Windows.Forms.Label()
+        Me.lblTitle = New System.Windows.Forms.Label()
+        CType(Me.nudSP1RM, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP1RE, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP1AM, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP1AE, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP2RM, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP2RE, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP2AM, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudSP2AE, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudPirani, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudIon, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.nudAverageNumber, System.ComponentModel.ISupportInitialize).BeginInit()
+        CType(Me.tbUserSensitivity, System.ComponentModel.ISupportInitialize).BeginInit()
+        Me.SuspendLayout()
+        '
+        'cmdOK
+        '
+        Me.cmdOK.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdOK.Location = New System.Drawing.Point(369, 270)
+        Me.cmdOK.Name = "cmdOK"
+        Me.cmdOK.Size = New System.Drawing.Size(72, 24)
+        Me.cmdOK.TabIndex = 100
+        Me.cmdOK.Text = "適用"
+        Me.cmdOK.UseVisualStyleBackColor = True
+        '
+        'cmdCancel
+        '
+        Me.cmdCancel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
+        Me.cmdCancel.Location = New System.Drawing.Point(449, 270)
+        Me.cmdCancel.Name = "cmdCancel"
+        Me.cmdCancel.Size = New System.Drawing.Size(72, 24)
+        Me.cmdCancel.TabIndex = 101
+        Me.cmdCancel.Text = "キャンセル"
+        Me.cmdCancel.UseVisualStyleBackColor = True
+        '
+        'lblUnitLabel
+        '
+        Me.lblUnitLabel.AutoSize = True
+        Me.lblUnitLabel.Location = New System.Drawing.Point(8, 12)
+        Me.lblUnitLabel.Name = "lblUnitLabel"
+        Me.lblUnitLabel.Size = New System.Drawing.Size(59, 12)
+        Me.lblUnitLabel.TabIndex = 1
+        Me.lblUnitLabel.Text = "圧力単位："
+        '
+        'cboUnit
+        '
+        Me.cboUnit.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboUnit.FormattingEnabled = True
+        Me.cboUnit.Items.AddRange(New Object() {"Pa", "Torr", "mbar"})
+        Me.cboUnit.Location = New System.Drawing.Point(120, 8)
+        Me.cboUnit.Name = "cboUnit"
+        Me.cboUnit.Size = New System.Drawing.Size(72, 20)
+        Me.cboUnit.TabIndex = 2
+        '
+        'lblToughModeTempLabel
+        '
+        Me.lblToughModeTempLabel.AutoSize = True
+        Me.lblToughModeTempLabel.Location = New System.Drawing.Point(264, 12)
+        Me.lblToughModeTempLabel.Name = "lblToughModeTempLabel"
+        Me.lblToughModeTempLabel.Size = New System.Drawing.Size(79, 12)
+        Me.lblToughModeTempLabel.TabIndex = 3
+        Me.lblToughModeTempLabel.Text = "タフモード温度："
+        '
+        'cboToughModeTemp
+        '
+        Me.cboToughModeTemp.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboToughModeTemp.FormattingEnabled = True
+        Me.cboToughModeTemp.Items.AddRange(New Object() {"DISABLE", "300", "500", "700", "900"})
+        Me.cboToughModeTemp.Location = New System.Drawing.Point(376, 8)
+        Me.cboToughModeTemp.Name = "cboToughModeTemp"
+        Me.cboToughModeTemp.Size = New System.Drawing.Size(80, 20)
+        Me.cboToughModeTemp.TabIndex = 4
+        '
+        'lblNameLabel
+        '
+        Me.lblNameLabel.AutoSize = True
+        Me.lblNameLabel.Location = New System.Drawing.Point(8, 60)
+        Me.lblNameLabel.Name = "lblNameLabel"
+        Me.lblNameLabel.Size = New System.Drawing.Size(35, 12)
+        Me.lblNameLabel.TabIndex = 5
+        Me.lblNameLabel.Text = "名前："
+        '
+        'txtName
+        '
+        Me.txtName.Location = New System.Drawing.Point(88, 57)
+        Me.txtName.MaxLength = 20
+        Me.txtName.Name = "txtName"
+        Me.txtName.Size = New System.Drawing.Size(152, 19)
+        Me.txtName.TabIndex = 6
+        '
+        'lblOutputLabel
+        '
+        Me.lblOutputLabel.AutoSize = True
+        Me.lblOutputLabel.Location = New System.Drawing.Point(264, 60)
+        Me.lblOutputLabel.Name = "lblOutputLabel"
+        Me.lblOutputLabel.Size = New System.Drawing.Size(100, 12)
+        Me.lblOutputLabel.TabIndex = 7
+        Me.lblOutputLabel.Text = "アナログ出力モード："
+        '
+        'cboAnalog
+        '
+        Me.cboAnalog.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAnalog.FormattingEnabled = True
+        Me.cboAnalog.Items.AddRange(New Object() {"リニア", "対数"})
+        Me.cboAnalog.Location = New System.Drawing.Point(376, 56)
+        Me.cboAnalog.Name = "cboAnalog"
+        Me.cboAnalog.Size = New System.Drawing.Size(64, 20)
+        Me.cboAnalog.TabIndex = 8
+        '
+        'lblSP1RLabel
+        '
+        Me.lblSP1RLabel.AutoSize = True
+        Me.lblSP1RLabel.Location = New System.Drawing.Point(8, 107)
+        Me.lblSP1RLabel.Name = "lblSP1RLabel"
+        Me.lblSP1RLabel.Size = New System.Drawing.Size(100, 12)
+        Me.lblSP1RLabel.TabIndex = 10
+        Me.lblSP1RLabel.Text = "SP1リリースポイント："
+        '
+        'nudSP1RM
+        '
+        Me.nudSP1RM.DecimalPlaces = 2
+        Me.nudSP1RM.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudSP1RM.Location = New System.Drawing.Point(120, 104)
+        Me.nudSP1RM.Maximum = New Decimal(New Integer() {999, 0, 0, 131072})
+        Me.nudSP1RM.Minimum = New Decimal(New Integer() {100, 0, 0, 131072})
+        Me.nudSP1RM.Name = "nudSP1RM"
+        Me.nudSP1RM.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP1RM.TabIndex = 11
+        Me.nudSP1RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
+        '
+        'lblSP1RUnitLabel
+        '
+        Me.lblSP1RUnitLabel.AutoSize = True
+        Me.lblSP1RUnitLabel.Location = New System.Drawing.Point(168, 107)
+        Me.lblSP1RUnitLabel.Name = "lblSP1RUnitLabel"
+        Me.lblSP1RUnitLabel.Size = New System.Drawing.Size(24, 12)
+        Me.lblSP1RUnitLabel.TabIndex = 12
+        Me.lblSP1RUnitLabel.Text = "×E"
+        '
+        'nudSP1RE
+        '
+        Me.nudSP1RE.Location = New System.Drawing.Point(192, 104)
+        Me.nudSP1RE.Maximum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudSP1RE.Minimum = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        Me.nudSP1RE.Name = "nudSP1RE"
+        Me.nudSP1RE.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP1RE.TabIndex = 13
+        Me.nudSP1RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        '
+        'lblSP1ALabel
+        '
+        Me.lblSP1ALabel.AutoSize = True
+        Me.lblSP1ALabel.Location = New System.Drawing.Point(8, 131)
+        Me.lblSP1ALabel.Name = "lblSP1ALabel"
+        Me.lblSP1ALabel.Size = New System.Drawing.Size(99, 12)
+        Me.lblSP1ALabel.TabIndex = 14
+        Me.lblSP1ALabel.Text = "SP1アタックポイント："
+        '
+        'nudSP1AM
+        '
+        Me.nudSP1AM.DecimalPlaces = 2
+        Me.nudSP1AM.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudSP1AM.Location = New System.Drawing.Point(120, 128)
+        Me.nudSP1AM.Maximum = New Decimal(New Integer() {999, 0, 0, 131072})
+        Me.nudSP1AM.Minimum = New Decimal(New Integer() {100, 0, 0, 131072})
+        Me.nudSP1AM.Name = "nudSP1AM"
+        Me.nudSP1AM.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP1AM.TabIndex = 15
+        Me.nudSP1AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
+        '
+        'lblSP1AUnitLabel
+        '
+        Me.lblSP1AUnitLabel.AutoSize = True
+        Me.lblSP1AUnitLabel.Location = New System.Drawing.Point(168, 131)
+        Me.lblSP1AUnitLabel.Name = "lblSP1AUnitLabel"
+        Me.lblSP1AUnitLabel.Size = New System.Drawing.Size(24, 12)
+        Me.lblSP1AUnitLabel.TabIndex = 16
+        Me.lblSP1AUnitLabel.Text = "×E"
+        '
+        'nudSP1AE
+        '
+        Me.nudSP1AE.Location = New System.Drawing.Point(192, 128)
+        Me.nudSP1AE.Maximum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudSP1AE.Minimum = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        Me.nudSP1AE.Name = "nudSP1AE"
+        Me.nudSP1AE.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP1AE.TabIndex = 17
+        Me.nudSP1AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        '
+        'lblSP2RLabel
+        '
+        Me.lblSP2RLabel.AutoSize = True
+        Me.lblSP2RLabel.Location = New System.Drawing.Point(264, 107)
+        Me.lblSP2RLabel.Name = "lblSP2RLabel"
+        Me.lblSP2RLabel.Size = New System.Drawing.Size(100, 12)
+        Me.lblSP2RLabel.TabIndex = 18
+        Me.lblSP2RLabel.Text = "SP2リリースポイント："
+        '
+        'nudSP2RM
+        '
+        Me.nudSP2RM.DecimalPlaces = 2
+        Me.nudSP2RM.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudSP2RM.Location = New System.Drawing.Point(376, 104)
+        Me.nudSP2RM.Maximum = New Decimal(New Integer() {999, 0, 0, 131072})
+        Me.nudSP2RM.Minimum = New Decimal(New Integer() {100, 0, 0, 131072})
+        Me.nudSP2RM.Name = "nudSP2RM"
+        Me.nudSP2RM.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP2RM.TabIndex = 19
+        Me.nudSP2RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
+        '
+        'lblSP2RUnitLabel
+        '
+        Me.lblSP2RUnitLabel.AutoSize = True
+        Me.lblSP2RUnitLabel.Location = New System.Drawing.Point(424, 107)
+        Me.lblSP2RUnitLabel.Name = "lblSP2RUnitLabel"
+        Me.lblSP2RUnitLabel.Size = New System.Drawing.Size(24, 12)
+        Me.lblSP2RUnitLabel.TabIndex = 20
+        Me.lblSP2RUnitLabel.Text = "×E"
+        '
+        'nudSP2RE
+        '
+        Me.nudSP2RE.Location = New System.Drawing.Point(448, 104)
+        Me.nudSP2RE.Maximum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudSP2RE.Minimum = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        Me.nudSP2RE.Name = "nudSP2RE"
+        Me.nudSP2RE.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP2RE.TabIndex = 21
+        Me.nudSP2RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        '
+        'lblSP2ALabel
+        '
+        Me.lblSP2ALabel.AutoSize = True
+        Me.lblSP2ALabel.Location = New System.Drawing.Point(264, 131)
+        Me.lblSP2ALabel.Name = "lblSP2ALabel"
+        Me.lblSP2ALabel.Size = New System.Drawing.Size(99, 12)
+        Me.lblSP2ALabel.TabIndex = 22
+        Me.lblSP2ALabel.Text = "SP2アタックポイント："
+        '
+        'nudSP2AM
+        '
+        Me.nudSP2AM.DecimalPlaces = 2
+        Me.nudSP2AM.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudSP2AM.Location = New System.Drawing.Point(376, 128)
+        Me.nudSP2AM.Maximum = New Decimal(New Integer() {999, 0, 0, 131072})
+        Me.nudSP2AM.Minimum = New Decimal(New Integer() {100, 0, 0, 131072})
+        Me.nudSP2AM.Name = "nudSP2AM"
+        Me.nudSP2AM.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP2AM.TabIndex = 23
+        Me.nudSP2AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
+        '
+        'lblSP2AUnitLabel
+        '
+        Me.lblSP2AUnitLabel.AutoSize = True
+        Me.lblSP2AUnitLabel.Location = New System.Drawing.Point(424, 131)
+        Me.lblSP2AUnitLabel.Name = "lblSP2AUnitLabel"
+        Me.lblSP2AUnitLabel.Size = New System.Drawing.Size(24, 12)
+        Me.lblSP2AUnitLabel.TabIndex = 24
+        Me.lblSP2AUnitLabel.Text = "×E"
+        '
+        'nudSP2AE
+        '
+        Me.nudSP2AE.Location = New System.Drawing.Point(448, 128)
+        Me.nudSP2AE.Maximum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudSP2AE.Minimum = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        Me.nudSP2AE.Name = "nudSP2AE"
+        Me.nudSP2AE.Size = New System.Drawing.Size(48, 19)
+        Me.nudSP2AE.TabIndex = 25
+        Me.nudSP2AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
+        '
+        'lblSensorlabel
+        '
+        Me.lblSensorlabel.AutoSize = True
+        Me.lblSensorlabel.Location = New System.Drawing.Point(8, 192)
+        Me.lblSensorlabel.Name = "lblSensorlabel"
+        Me.lblSensorlabel.Size = New System.Drawing.Size(74, 12)
+        Me.lblSensorlabel.TabIndex = 26
+        Me.lblSensorlabel.Text = "センサー種類："
+        '
+        'cboSensor
+        '
+        Me.cboSensor.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboSensor.FormattingEnabled = True
+        Me.cboSensor.Items.AddRange(New Object() {"COMBI", "SINGLE"})
+        Me.cboSensor.Location = New System.Drawing.Point(120, 188)
+        Me.cboSensor.Name = "cboSensor"
+        Me.cboSensor.Size = New System.Drawing.Size(80, 20)
+        Me.cboSensor.TabIndex = 27
+        '
+        'lblGASLabel
+        '
+        Me.lblGASLabel.AutoSize = True
+        Me.lblGASLabel.Location = New System.Drawing.Point(264, 192)
+        Me.lblGASLabel.Name = "lblGASLabel"
+        Me.lblGASLabel.Size = New System.Drawing.Size(42, 12)
+        Me.lblGASLabel.TabIndex = 28
+        Me.lblGASLabel.Text = "ガス種："
+        '
+        'cboGAS
+        '
+        Me.cboGAS.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboGAS.FormattingEnabled = True
+        Me.cboGAS.Items.AddRange(New Object() {"N2", "Ar", "H2", "USER"})
+        Me.cboGAS.Location = New System.Drawing.Point(312, 188)
+        Me.cboGAS.Name = "cboGAS"
+        Me.cboGAS.Size = New System.Drawing.Size(56, 20)
+        Me.cboGAS.TabIndex = 29
+        '
+        'lblPiraniLabel
+        '
+        Me.lblPiraniLabel.AutoSize = True
+        Me.lblPiraniLabel.Location = New System.Drawing.Point(376, 168)
+        Me.lblPiraniLabel.Name = "lblPiraniLabel"
+        Me.lblPiraniLabel.Size = New System.Drawing.Size(31, 12)
+        Me.lblPiraniLabel.TabIndex = 30
+        Me.lblPiraniLabel.Text = "ピラニ"
+        '
+        'nudPirani
+        '
+        Me.nudPirani.DecimalPlaces = 2
+        Me.nudPirani.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudPirani.Location = New System.Drawing.Point(376, 188)
+        Me.nudPirani.Maximum = New Decimal(New Integer() {9999, 0, 0, 131072})
+        Me.nudPirani.Minimum = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudPirani.Name = "nudPirani"
+        Me.nudPirani.Size = New System.Drawing.Size(56, 19)
+        Me.nudPirani.TabIndex = 31
+        Me.nudPirani.Value = New Decimal(New Integer() {1, 0, 0, 131072})
+        '
+        'lblIonLabel
+        '
+        Me.lblIonLabel.AutoSize = True
+        Me.lblIonLabel.Location = New System.Drawing.Point(440, 168)
+        Me.lblIonLabel.Name = "lblIonLabel"
+        Me.lblIonLabel.Size = New System.Drawing.Size(32, 12)
+        Me.lblIonLabel.TabIndex = 32
+        Me.lblIonLabel.Text = "イオン"
+        '
+        'nudIon
+        '
+        Me.nudIon.DecimalPlaces = 2
+        Me.nudIon.Increment = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudIon.Location = New System.Drawing.Point(440, 188)
+        Me.nudIon.Maximum = New Decimal(New Integer() {9999, 0, 0, 131072})
+        Me.nudIon.Minimum = New Decimal(New Integer() {1, 0, 0, 131072})
+        Me.nudIon.Name = "nudIon"
+        Me.nudIon.Size = New System.Drawing.Size(56, 19)
+        Me.nudIon.TabIndex = 33
+        Me.nudIon.Value = New Decimal(New Integer() {1, 0, 0, 131072})
+        '
+        'lblEmissionLabel
+        '
+        Me.lblEmissionLabel.AutoSize = True
+        Me.lblEmissionLabel.Location = New System.Drawing.Point(8, 232)
+        Me.lblEmissionLabel.Name = "lblEmissionLabel"
+        Me.lblEmissionLabel.Size = New System.Drawing.Size(107, 12)
+        Me.lblEmissionLabel.TabIndex = 34
+        Me.lblEmissionLabel.Text = "オートエミッション："
+        '
+        'cboEmission
+        '
+        Me.cboEmission.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboEmission.FormattingEnabled = True
+        Me.cboEmission.Items.AddRange(New Object() {"OFF", "ON"})
+        Me.cboEmission.Location = New System.Drawing.Point(120, 228)
+        Me.cboEmission.Name = "cboEmission"
+        Me.cboEmission.Size = New System.Drawing.Size(56, 20)
+        Me.cboEmission.TabIndex = 35
+        '
+        'lblAverageNumber
+        '
+        Me.lblAverageNumber.AutoSize = True
+        Me.lblAverageNumber.Location = New System.Drawing.Point(264, 232)
+        Me.lblAverageNumber.Name = "lblAverageNumber"
+        Me.lblAverageNumber.Size = New System.Drawing.Size(71, 12)
+        Me.lblAverageNumber.TabIndex = 36
+        Me.lblAverageNumber.Text = "平均化個数："
+        '
+        'cboAverageNumber
+        '
+        Me.cboAverageNumber.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboAverageNumber.FormattingEnabled = True
+        Me.cboAverageNumber.Items.AddRange(New Object() {"1(最速)", "10(高速)", "50(通常)", "200(低速)"})
+        Me.cboAverageNumber.Location = New System.Drawing.Point(376, 228)
+        Me.cboAverageNumber.Name = "cboAverageNumber"
+        Me.cboAverageNumber.Size = New System.Drawing.Size(72, 20)
+        Me.cboAverageNumber.TabIndex = 37
+        '
+        'nudAverageNumber
+        '
+        Me.nudAverageNumber.Location = New System.Drawing.Point(456, 229)
+        Me.nudAverageNumber.Maximum = New Decimal(New Integer() {500, 0, 0, 0})
+        Me.nudAverageNumber.Minimum = New Decimal(New Integer() {1, 0, 0, 0})
+        Me.nudAverageNumber.Name = "nudAverageNumber"
+        Me.nudAverageNumber.Size = New System.Drawing.Size(48, 19)
+        Me.nudAverageNumber.TabIndex = 38
+        Me.nudAverageNumber.Value = New Decimal(New Integer() {50, 0, 0, 0})
+        Me.nudAverageNumber.Visible = False
+        '
+        'lblMeasureControl
+        '
+        Me.lblMeasureControl.AutoSize = True
+        Me.lblMeasureControl.Location = New System.Drawing.Point(8, 282)
+        Me.lblMeasureControl.Name = "lblMeasureControl"
+        Me.lblMeasureControl.Size = New System.Drawing.Size(113, 12)
+        Me.lblMeasureControl.TabIndex = 40
+        Me.lblMeasureControl.Text = "測定開始/停止制御："
+        Me.lblMeasureControl.Visible = False
+        '
+        'cboMeasureControl
+        '
+        Me.cboMeasureControl.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboMeasureControl.FormattingEnabled = True
+        Me.cboMeasureControl.Items.AddRange(New Object() {"ノーマル", "電気信号"})
+        Me.cboMeasureControl.Location = New System.Drawing.Point(128, 278)
+        Me.cboMeasureControl.Name = "cboMeasureControl"
+        Me.cboMeasureControl.Size = New System.Drawing.Size(112, 20)
+        Me.cboMeasureControl.TabIndex = 41
+        Me.cboMeasureControl.Visible = False
+        '
+        'lblBaudRateLabel
+        '
+        Me.lblBaudRateLabel.AutoSize = True
+        Me.lblBaudRateLabel.Location = New System.Drawing.Point(8, 282)
+        Me.lblBaudRateLabel.Name = "lblBaudRateLabel"
+        Me.lblBaudRateLabel.Size = New System.Drawing.Size(89, 12)
+        Me.lblBaudRateLabel.TabIndex = 42
+        Me.lblBaudRateLabel.Text = "通信速度(bps)："
+        Me.lblBaudRateLabel.Visible = False
+        '
+        'cboBaudRate
+        '
+        Me.cboBaudRate.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboBaudRate.FormattingEnabled = True
+        Me.cboBaudRate.Items.AddRange(New Object() {"9600", "19200", "38400"})
+        Me.cboBaudRate.Location = New System.Drawing.Point(120, 278)
+        Me.cboBaudRate.Name = "cboBaudRate"
+        Me.cboBaudRate.Size = New System.Drawing.Size(72, 20)
+        Me.cboBaudRate.TabIndex = 43
+        Me.cboBaudRate.Visible = False
+        '
+        'lblMeasONLabel
+        '
+        Me.lblMeasONLabel.AutoSize = True
+        Me.lblMeasONLabel.Location = New System.Drawing.Point(8, 282)
+        Me.lblMeasONLabel.Name = "lblMeasONLabel"
+        Me.lblMeasONLabel.Size = New System.Drawing.Size(71, 12)
+        Me.lblMeasONLabel.TabIndex = 44
+        Me.lblMeasONLabel.Text = "計測モード："
+        Me.lblMeasONLabel.Visible = False
+        '
+        'cboMeasON
+        '
+        Me.cboMeasON.DropDownStyle = System.Windows.Forms.ComboBoxStyle.DropDownList
+        Me.cboMeasON.FormattingEnabled = True
+        Me.cboMeasON.Items.AddRange(New Object() {"MEAS", "VENT"})
+        Me.cboMeasON.Location = New System.Drawing.Point(120, 278)
+        Me.cboMeasON.Name = "cboMeasON"
+        Me.cboMeasON.Size = New System.Drawing.Size(72, 20)
+        Me.cboMeasON.TabIndex = 45
+        Me.cboMeasON.Visible = False
+        '
+        'lblUserSensitivityLabel
+        '
+        Me.lblUserSensitivityLabel.AutoSize = True
+        Me.lblUserSensitivityLabel.Location = New System.Drawing.Point(264, 268)
+        Me.lblUserSensitivityLabel.Name = "lblUserSensitivityLabel"
+        Me.lblUserSensitivityLabel.Size = New System.Drawing.Size(89, 12)
+        Me.lblUserSensitivityLabel.TabIndex = 46
+        Me.lblUserSensitivityLabel.Text = "ユーザ感度設定："
+        Me.lblUserSensitivityLabel.Visible = False
+        '
+        'lblUserSensitivityValue
+        '
+        Me.lblUserSensitivityValue.AutoSize = True
+        Me.lblUserSensitivityValue.Location = New System.Drawing.Point(376, 268)
+        Me.lblUserSensitivityValue.Name = "lblUserSensitivityValue"
+        Me.lblUserSensitivityValue.Size = New System.Drawing.Size(25, 12)
+        Me.lblUserSensitivityValue.TabIndex = 47
+        Me.lblUserSensitivityValue.Text = "1.00"
+        Me.lblUserSensitivityValue.Visible = False
+        '
+        'tbUserSensitivity
+        '
+        Me.tbUserSensitivity.AutoSize = False
+        Me.tbUserSensitivity.Location = New System.Drawing.Point(264, 286)
+        Me.tbUserSensitivity.Maximum = 1000
+        Me.tbUserSensitivity.Minimum = 1
+        Me.tbUserSensitivity.Name = "tbUserSensitivity"
+        Me.tbUserSensitivity.Size = New System.Drawing.Size(256, 26)
+        Me.tbUserSensitivity.TabIndex = 48
+        Me.tbUserSensitivity.TickFrequency = 0
+        Me.tbUserSensitivity.TickStyle = System.Windows.Forms.TickStyle.None
+        Me.tbUserSensitivity.Value = 100
+        Me.tbUserSensitivity.Visible = False
+        '
+        'lblVLine1
+        '
+        Me.lblVLine1.Anchor = CType(((System.Windows.Forms.AnchorStyles.Top Or System.Windows.Forms.AnchorStyles.Bottom) _
+            Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.lblVLine1.BackColor = System.Drawing.Color.Black
+        Me.lblVLine1.Location = New System.Drawing.Point(256, 0)
+        Me.lblVLine1.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblVLine1.Name = "lblVLine1"
+        Me.lblVLine1.Size = New System.Drawing.Size(1, 256)
+        Me.lblVLine1.TabIndex = 90
+        '
+        'lblHLine1
+        '
+        Me.lblHLine1.BackColor = System.Drawing.Color.Black
+        Me.lblHLine1.Location = New System.Drawing.Point(0, 40)
+        Me.lblHLine1.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine1.Name = "lblHLine1"
+        Me.lblHLine1.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine1.TabIndex = 91
+        '
+        'lblHLine2
+        '
+        Me.lblHLine2.BackColor = System.Drawing.Color.Black
+        Me.lblHLine2.Location = New System.Drawing.Point(0, 88)
+        Me.lblHLine2.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine2.Name = "lblHLine2"
+        Me.lblHLine2.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine2.TabIndex = 92
+        '
+        'lblHLine3
+        '
+        Me.lblHLine3.BackColor = System.Drawing.Color.Black
+        Me.lblHLine3.Location = New System.Drawing.Point(0, 156)
+        Me.lblHLine3.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine3.Name = "lblHLine3"
+        Me.lblHLine3.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine3.TabIndex = 93
+        '
+        'lblHLine4
+        '
+        Me.lblHLine4.BackColor = System.Drawing.Color.Black
+        Me.lblHLine4.Location = New System.Drawing.Point(0, 216)
+        Me.lblHLine4.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine4.Name = "lblHLine4"
+        Me.lblHLine4.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine4.TabIndex = 94
+        '
+        'lblHLine5
+        '
+        Me.lblHLine5.BackColor = System.Drawing.Color.Black
+        Me.lblHLine5.Location = New System.Drawing.Point(0, 256)
+        Me.lblHLine5.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine5.Name = "lblHLine5"
+        Me.lblHLine5.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine5.TabIndex = 95
+        '
+        'lblHLine6
+        '
+        Me.lblHLine6.BackColor = System.Drawing.Color.Black
+        Me.lblHLine6.Location = New System.Drawing.Point(0, 320)
+        Me.lblHLine6.Margin = New System.Windows.Forms.Padding(0)
+        Me.lblHLine6.Name = "lblHLine6"
+        Me.lblHLine6.Size = New System.Drawing.Size(530, 1)
+        Me.lblHLine6.TabIndex = 96
+        Me.lblHLine6.Visible = False
+        '
+        'lblTitleLabel
+        '
+        Me.lblTitleLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.lblTitleLabel.AutoSize = True
+        Me.lblTitleLabel.Font = New System.Drawing.Font("MS UI Gothic", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblTitleLabel.Location = New System.Drawing.Point(8, 268)
+        Me.lblTitleLabel.Name = "lblTitleLabel"
+        Me.lblTitleLabel.Size = New System.Drawing.Size(318, 21)
+        Me.lblTitleLabel.TabIndex = 98
+        Me.lblTitleLabel.Text = "タフゲージ102CS セッティング 機器No."
+        '
+        'lblTitle
+        '
+        Me.lblTitle.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
+        Me.lblTitle.AutoSize = True
+        Me.lblTitle.Font = New System.Drawing.Font("MS UI Gothic", 15.75!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
+        Me.lblTitle.Location = New System.Drawing.Point(344, 268)
+        Me.lblTitle.Name = "lblTitle"
+        Me.lblTitle.Size = New System.Drawing.Size(21, 21)
+        Me.lblTitle.TabIndex = 99
+        Me.lblTitle.Text = "0"
+        '
+        'frmSettingTG102CS
+        '
+        Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
+        Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
+        Me.ClientSize = New System.Drawing.Size(530, 320)
+        Me.ControlBox = False
+        Me.Controls.Add(Me.lblTitle)
+        Me.Controls.Add(Me.lblHLine6)
+        Me.Controls.Add(Me.tbUserSensitivity)
+        Me.Controls.Add(Me.lblUserSensitivityValue)
+        Me.Controls.Add(Me.lblUserSensitivityLabel)
+        Me.Controls.Add(Me.cboMeasON)
+        Me.Controls.Add(Me.lblMeasONLabel)
+        Me.Controls.Add(Me.cboBaudRate)
+        Me.Controls.Add(Me.lblBaudRateLabel)
+        Me.Controls.Add(Me.cboMeasureControl)
+        Me.Controls.Add(Me.lblMeasureControl)
+        Me.Controls.Add(Me.lblTitleLabel)
+        Me.Controls.Add(Me.lblHLine5)
+        Me.Controls.Add(Me.lblHLine4)
+        Me.Controls.Add(Me.lblHLine3)
+        Me.Controls.Add(Me.lblHLine2)
+        Me.Controls.Add(Me.lblHLine1)
+        Me.Controls.Add(Me.lblVLine1)
+        Me.Controls.Add(Me.nudAverageNumber)
+        Me.Controls.Add(Me.cboAverageNumber)
+        Me.Controls.Add(Me.lblAverageNumber)
+        Me.Controls.Add(Me.cboEmission)
+        Me.Controls.Add(Me.lblEmissionLabel)
+        Me.Controls.Add(Me.nudIon)
+        Me.Controls.Add(Me.lblIonLabel)
+        Me.Controls.Add(Me.nudPirani)
+        Me.Controls.Add(Me.lblPiraniLabel)
+        Me.Controls.Add(Me.cboGAS)
+        Me.Controls.Add(Me.lblGASLabel)
+        Me.Controls.Add(Me.cboSensor)
+        Me.Controls.Add(Me.lblSensorlabel)
+        Me.Controls.Add(Me.nudSP2AE)
+        Me.Controls.Add(Me.lblSP2AUnitLabel)
+        Me.Controls.Add(Me.nudSP2AM)
+        Me.Controls.Add(Me.lblSP2ALabel)
+        Me.Controls.Add(Me.nudSP2RE)
+        Me.Controls.Add(Me.lblSP2RUnitLabel)
+        Me.Controls.Add(Me.nudSP2RM)
+        Me.Controls.Add(Me.lblSP2RLabel)
+        Me.Controls.Add(Me.nudSP1AE)
+        Me.Controls.Add(Me.lblSP1AUnitLabel)
+        Me.Controls.Add(Me.nudSP1AM)
+        Me.Controls.Add(Me.lblSP1ALabel)
+        Me.Controls.Add(Me.nudSP1RE)
+        Me.Controls.Add(Me.lblSP1RUnitLabel)
+        Me.Controls.Add(Me.nudSP1RM)
+        Me.Controls.Add(Me.lblSP1RLabel)
+        Me.Controls.Add(Me.cboAnalog)
+        Me.Controls.Add(Me.lblOutputLabel)
+        Me.Controls.Add(Me.txtName)
+        Me.Controls.Add(Me.lblNameLabel)
+        Me.Controls.Add(Me.cboToughModeTemp)
+        Me.Controls.Add(Me.lblToughModeTempLabel)
+        Me.Controls.Add(Me.cboUnit)
+        Me.Controls.Add(Me.lblUnitLabel)
+        Me.Controls.Add(Me.cmdCancel)
+        Me.Controls.Add(Me.cmdOK)
+        Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedDialog
+        Me.MaximizeBox = False
+        Me.MinimizeBox = False
+        Me.Name = "frmSettingTG102CS"
+        Me.ShowIcon = False
+        Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterParent
+        Me.Text = "ToughGauge Setting"
+        CType(Me.nudSP1RM, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP1RE, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP1AM, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP1AE, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP2RM, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP2RE, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP2AM, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudSP2AE, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudPirani, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudIon, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.nudAverageNumber, System.ComponentModel.ISupportInitialize).EndInit()
+        CType(Me.tbUserSensitivity, System.ComponentModel.ISupportInitialize).EndInit()
+        Me.ResumeLayout(False)
+        Me.PerformLayout()
+
+    End Sub
+    Public WithEvents cmdOK As System.Windows.Forms.Button
+    Public WithEvents cmdCancel As System.Windows.Forms.Button
+    Public WithEvents lblUnitLabel As System.Windows.Forms.Label
+    Public WithEvents cboUnit As System.Windows.Forms.ComboBox
+    Public WithEvents lblToughModeTempLabel As System.Windows.Forms.Label
+    Public WithEvents cboToughModeTemp As System.Windows.Forms.ComboBox
+    Public WithEvents lblNameLabel As System.Windows.Forms.Label
+    Public WithEvents txtName As System.Windows.Forms.TextBox
+    Public WithEvents lblOutputLabel As System.Windows.Forms.Label
+    Public WithEvents cboAnalog As System.Windows.Forms.ComboBox
+    Public WithEvents lblSP1RLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP1RM As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP1RUnitLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP1RE As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP1ALabel As System.Windows.Forms.Label
+    Public WithEvents nudSP1AM As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP1AUnitLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP1AE As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP2RLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP2RM As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP2RUnitLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP2RE As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP2ALabel As System.Windows.Forms.Label
+    Public WithEvents nudSP2AM As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSP2AUnitLabel As System.Windows.Forms.Label
+    Public WithEvents nudSP2AE As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblSensorlabel As System.Windows.Forms.Label
+    Public WithEvents cboSensor As System.Windows.Forms.ComboBox
+    Public WithEvents lblGASLabel As System.Windows.Forms.Label
+    Public WithEvents cboGAS As System.Windows.Forms.ComboBox
+    Public WithEvents lblPiraniLabel As System.Windows.Forms.Label
+    Public WithEvents nudPirani As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblIonLabel As System.Windows.Forms.Label
+    Public WithEvents nudIon As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblEmissionLabel As System.Windows.Forms.Label
+    Public WithEvents cboEmission As System.Windows.Forms.ComboBox
+    Public WithEvents lblAverageNumber As System.Windows.Forms.Label
+    Public WithEvents cboAverageNumber As System.Windows.Forms.ComboBox
+    Public WithEvents nudAverageNumber As System.Windows.Forms.NumericUpDown
+    Public WithEvents lblVLine1 As System.Windows.Forms.Label
+    Public WithEvents lblHLine1 As System.Windows.Forms.Label
+    Public WithEvents lblHLine2 As System.Windows.Forms.Label
+    Public WithEvents lblHLine3 As System.Windows.Forms.Label
+    Public WithEvents lblHLine4 As System.Windows.Forms.Label
+    Public WithEvents lblHLine5 As System.Windows.Forms.Label
+    Public WithEvents lblMeasureControl As System.Windows.Forms.Label
+    Public WithEvents cboMeasureControl As System.Windows.Forms.ComboBox
+    Public WithEvents lblBaudRateLabel As System.Windows.Forms.Label
+    Public WithEvents cboBaudRate As System.Windows.Forms.ComboBox
+    Public WithEvents lblMeasONLabel As System.Windows.Forms.Label
+    Public WithEvents cboMeasON As System.Windows.Forms.ComboBox
+    Public WithEvents lblUserSensitivityLabel As System.Windows.Forms.Label
+    Public WithEvents lblUserSensitivityValue As System.Windows.Forms.Label
+    Friend WithEvents tbUserSensitivity As System.Windows.Forms.TrackBar
+    Public WithEvents lblHLine6 As System.Windows.Forms.Label
+    Public WithEvents lblTitleLabel As System.Windows.Forms.Label
+    Public WithEvents lblTitle As System.Windows.Forms.Label
+End Class
