@@ -128,7 +128,6 @@ Partial Class frmAdjustTG102CS
         Me.nudTempSensor.Name = "nudTempSensor"
         Me.nudTempSensor.Size = New System.Drawing.Size(56, 19)
         Me.nudTempSensor.TabIndex = 0
-        Me.nudTempSensor.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         '
         'fraFullScale
         '
@@ -196,7 +195,6 @@ Partial Class frmAdjustTG102CS
         Me.nudFullScale.Name = "nudFullScale"
         Me.nudFullScale.Size = New System.Drawing.Size(64, 19)
         Me.nudFullScale.TabIndex = 2
-        Me.nudFullScale.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudFullScale.Value = New Decimal(New Integer() {7, 0, 0, 65536})
         '
         'fraZeroOffset
@@ -309,7 +307,6 @@ Partial Class frmAdjustTG102CS
         Me.nudZeroOffsetE.Name = "nudZeroOffsetE"
         Me.nudZeroOffsetE.Size = New System.Drawing.Size(40, 19)
         Me.nudZeroOffsetE.TabIndex = 4
-        Me.nudZeroOffsetE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudZeroOffsetE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         '
         'nudZeroOffsetA
@@ -322,7 +319,6 @@ Partial Class frmAdjustTG102CS
         Me.nudZeroOffsetA.Name = "nudZeroOffsetA"
         Me.nudZeroOffsetA.Size = New System.Drawing.Size(56, 19)
         Me.nudZeroOffsetA.TabIndex = 2
-        Me.nudZeroOffsetA.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudZeroOffsetA.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'cmdClose

@@ -161,7 +161,6 @@ Partial Class frmCommPort
         Me.nudTimer.Name = "nudTimer"
         Me.nudTimer.Size = New System.Drawing.Size(56, 19)
         Me.nudTimer.TabIndex = 10
-        Me.nudTimer.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudTimer.Value = New Decimal(New Integer() {1, 0, 0, 0})
         '
         'frmCommPort

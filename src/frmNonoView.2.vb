@@ -418,18 +418,15 @@ Partial Public Class frmNonoView
         For intCount = 0 To 3
             mamscPort(intCount) = New SerialPort
             mamscPort(intCount).BaudRate = 38400
-            mamscPort(intCount).DiscardNull = False
             mamscPort(intCount).DtrEnable = False
             mamscPort(intCount).Handshake = Handshake.None
             ' ReadLine and WriteLine use a carriage return as the line terminator.
             mamscPort(intCount).NewLine = vbCr
             mamscPort(intCount).Parity = Parity.None
-            mamscPort(intCount).ParityReplace = 63
             mamscPort(intCount).PortName = gastrCommPort(intCount)
             mamscPort(intCount).ReadBufferSize = 1024
             ' This is only the starting value; SetReceiveTimeouts replaces it for enabled gauges.
             mamscPort(intCount).ReadTimeout = cIntReadTimeout
-            mamscPort(intCount).ReceivedBytesThreshold = 1
             mamscPort(intCount).RtsEnable = False
             mamscPort(intCount).StopBits = StopBits.One
             mamscPort(intCount).WriteBufferSize = 1024

@@ -435,7 +435,6 @@ Partial Class frmNonoView
         '
         'ttpGraphData
         '
-        Me.ttpGraphData.AutoPopDelay = 0
         Me.ttpGraphData.InitialDelay = 500
         Me.ttpGraphData.ReshowDelay = 100
         '

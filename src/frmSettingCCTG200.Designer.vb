@@ -145,7 +145,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP1AM.Name = "nudSP1AM"
         Me.nudSP1AM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1AM.TabIndex = 10
-        Me.nudSP1AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP1RM
@@ -158,7 +157,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP1RM.Name = "nudSP1RM"
         Me.nudSP1RM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1RM.TabIndex = 6
-        Me.nudSP1RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP2RM
@@ -171,7 +169,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP2RM.Name = "nudSP2RM"
         Me.nudSP2RM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2RM.TabIndex = 14
-        Me.nudSP2RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP2AM
@@ -184,7 +181,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP2AM.Name = "nudSP2AM"
         Me.nudSP2AM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2AM.TabIndex = 18
-        Me.nudSP2AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'lblSP1ALabel
@@ -267,7 +263,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP1AE.Name = "nudSP1AE"
         Me.nudSP1AE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1AE.TabIndex = 12
-        Me.nudSP1AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1AE.Value = New Decimal(New Integer() {8, 0, 0, -2147483648})
         '
         'nudSP1RE
@@ -278,7 +273,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP1RE.Name = "nudSP1RE"
         Me.nudSP1RE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1RE.TabIndex = 8
-        Me.nudSP1RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1RE.Value = New Decimal(New Integer() {8, 0, 0, -2147483648})
         '
         'nudSP2AE
@@ -289,7 +283,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP2AE.Name = "nudSP2AE"
         Me.nudSP2AE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2AE.TabIndex = 20
-        Me.nudSP2AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2AE.Value = New Decimal(New Integer() {8, 0, 0, -2147483648})
         '
         'nudSP2RE
@@ -300,7 +293,6 @@ Partial Class frmSettingCCTG200
         Me.nudSP2RE.Name = "nudSP2RE"
         Me.nudSP2RE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2RE.TabIndex = 16
-        Me.nudSP2RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2RE.Value = New Decimal(New Integer() {8, 0, 0, -2147483648})
         '
         'cboToughModeTemp
@@ -526,7 +518,6 @@ Partial Class frmSettingCCTG200
         Me.nudCombiLinFullscale.Name = "nudCombiLinFullscale"
         Me.nudCombiLinFullscale.Size = New System.Drawing.Size(63, 19)
         Me.nudCombiLinFullscale.TabIndex = 31
-        Me.nudCombiLinFullscale.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudCombiLinFullscale.Value = New Decimal(New Integer() {100, 0, 0, 65536})
         '
         'nudCombiLogParameter
@@ -539,7 +530,6 @@ Partial Class frmSettingCCTG200
         Me.nudCombiLogParameter.Name = "nudCombiLogParameter"
         Me.nudCombiLogParameter.Size = New System.Drawing.Size(63, 19)
         Me.nudCombiLogParameter.TabIndex = 37
-        Me.nudCombiLogParameter.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudCombiLogParameter.Value = New Decimal(New Integer() {3572, 0, 0, 196608})
         '
         'nudCombiLogMultiplier
@@ -553,7 +543,6 @@ Partial Class frmSettingCCTG200
         Me.nudCombiLogMultiplier.Name = "nudCombiLogMultiplier"
         Me.nudCombiLogMultiplier.Size = New System.Drawing.Size(63, 19)
         Me.nudCombiLogMultiplier.TabIndex = 35
-        Me.nudCombiLogMultiplier.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudCombiLogMultiplier.Value = New Decimal(New Integer() {778, 0, 0, 196608})
         '
         'lblLinearformula

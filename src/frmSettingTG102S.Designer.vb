@@ -157,7 +157,6 @@ Partial Class frmSettingTG102S
     Me.nudSP1AM.Name = "nudSP1AM"
     Me.nudSP1AM.Size = New System.Drawing.Size(48, 19)
     Me.nudSP1AM.TabIndex = 15
-    Me.nudSP1AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP1AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
     '
     'nudSP1RM
@@ -170,7 +169,6 @@ Partial Class frmSettingTG102S
     Me.nudSP1RM.Name = "nudSP1RM"
     Me.nudSP1RM.Size = New System.Drawing.Size(48, 19)
     Me.nudSP1RM.TabIndex = 11
-    Me.nudSP1RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP1RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
     '
     'nudSP2RM
@@ -183,7 +181,6 @@ Partial Class frmSettingTG102S
     Me.nudSP2RM.Name = "nudSP2RM"
     Me.nudSP2RM.Size = New System.Drawing.Size(48, 19)
     Me.nudSP2RM.TabIndex = 19
-    Me.nudSP2RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP2RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
     '
     'nudSP2AM
@@ -196,7 +193,6 @@ Partial Class frmSettingTG102S
     Me.nudSP2AM.Name = "nudSP2AM"
     Me.nudSP2AM.Size = New System.Drawing.Size(48, 19)
     Me.nudSP2AM.TabIndex = 23
-    Me.nudSP2AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP2AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
     '
     'lblSP1ALabel
@@ -279,7 +275,6 @@ Partial Class frmSettingTG102S
     Me.nudSP1AE.Name = "nudSP1AE"
     Me.nudSP1AE.Size = New System.Drawing.Size(48, 19)
     Me.nudSP1AE.TabIndex = 17
-    Me.nudSP1AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP1AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
     '
     'nudSP1RE
@@ -290,7 +285,6 @@ Partial Class frmSettingTG102S
     Me.nudSP1RE.Name = "nudSP1RE"
     Me.nudSP1RE.Size = New System.Drawing.Size(48, 19)
     Me.nudSP1RE.TabIndex = 13
-    Me.nudSP1RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP1RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
     '
     'nudSP2AE
@@ -301,7 +295,6 @@ Partial Class frmSettingTG102S
     Me.nudSP2AE.Name = "nudSP2AE"
     Me.nudSP2AE.Size = New System.Drawing.Size(48, 19)
     Me.nudSP2AE.TabIndex = 25
-    Me.nudSP2AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP2AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
     '
     'nudSP2RE
@@ -312,7 +305,6 @@ Partial Class frmSettingTG102S
     Me.nudSP2RE.Name = "nudSP2RE"
     Me.nudSP2RE.Size = New System.Drawing.Size(48, 19)
     Me.nudSP2RE.TabIndex = 21
-    Me.nudSP2RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudSP2RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
     '
     'cboToughModeTemp
@@ -387,7 +379,6 @@ Partial Class frmSettingTG102S
     Me.nudLog.Name = "nudLog"
     Me.nudLog.Size = New System.Drawing.Size(56, 19)
     Me.nudLog.TabIndex = 8
-    Me.nudLog.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudLog.Visible = False
     '
     'lblVLine1
@@ -542,7 +533,6 @@ Partial Class frmSettingTG102S
     Me.nudIon.Name = "nudIon"
     Me.nudIon.Size = New System.Drawing.Size(56, 19)
     Me.nudIon.TabIndex = 37
-    Me.nudIon.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudIon.Value = New Decimal(New Integer() {1, 0, 0, 131072})
     '
     'nudPirani
@@ -555,7 +545,6 @@ Partial Class frmSettingTG102S
     Me.nudPirani.Name = "nudPirani"
     Me.nudPirani.Size = New System.Drawing.Size(56, 19)
     Me.nudPirani.TabIndex = 39
-    Me.nudPirani.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
     Me.nudPirani.Value = New Decimal(New Integer() {1, 0, 0, 131072})
     Me.nudPirani.Visible = False
     '

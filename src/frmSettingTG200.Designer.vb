@@ -193,7 +193,6 @@ Partial Class frmSettingTG200
         Me.nudSP1AM.Name = "nudSP1AM"
         Me.nudSP1AM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1AM.TabIndex = 15
-        Me.nudSP1AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP1RM
@@ -206,7 +205,6 @@ Partial Class frmSettingTG200
         Me.nudSP1RM.Name = "nudSP1RM"
         Me.nudSP1RM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1RM.TabIndex = 11
-        Me.nudSP1RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP2RM
@@ -219,7 +217,6 @@ Partial Class frmSettingTG200
         Me.nudSP2RM.Name = "nudSP2RM"
         Me.nudSP2RM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2RM.TabIndex = 19
-        Me.nudSP2RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'nudSP2AM
@@ -232,7 +229,6 @@ Partial Class frmSettingTG200
         Me.nudSP2AM.Name = "nudSP2AM"
         Me.nudSP2AM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2AM.TabIndex = 23
-        Me.nudSP2AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         '
         'lblSP1ALabel
@@ -315,7 +311,6 @@ Partial Class frmSettingTG200
         Me.nudSP1AE.Name = "nudSP1AE"
         Me.nudSP1AE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1AE.TabIndex = 17
-        Me.nudSP1AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         '
         'nudSP1RE
@@ -326,7 +321,6 @@ Partial Class frmSettingTG200
         Me.nudSP1RE.Name = "nudSP1RE"
         Me.nudSP1RE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP1RE.TabIndex = 13
-        Me.nudSP1RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP1RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         '
         'nudSP2AE
@@ -337,7 +331,6 @@ Partial Class frmSettingTG200
         Me.nudSP2AE.Name = "nudSP2AE"
         Me.nudSP2AE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2AE.TabIndex = 25
-        Me.nudSP2AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         '
         'nudSP2RE
@@ -348,7 +341,6 @@ Partial Class frmSettingTG200
         Me.nudSP2RE.Name = "nudSP2RE"
         Me.nudSP2RE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP2RE.TabIndex = 21
-        Me.nudSP2RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP2RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         '
         'cboToughModeTemp
@@ -423,7 +415,6 @@ Partial Class frmSettingTG200
         Me.nudLog.Name = "nudLog"
         Me.nudLog.Size = New System.Drawing.Size(56, 19)
         Me.nudLog.TabIndex = 8
-        Me.nudLog.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudLog.Visible = False
         '
         'lblVLine1
@@ -548,7 +539,6 @@ Partial Class frmSettingTG200
         Me.nudSP3RE.Name = "nudSP3RE"
         Me.nudSP3RE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP3RE.TabIndex = 29
-        Me.nudSP3RE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP3RE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         Me.nudSP3RE.Visible = False
         '
@@ -560,7 +550,6 @@ Partial Class frmSettingTG200
         Me.nudSP3AE.Name = "nudSP3AE"
         Me.nudSP3AE.Size = New System.Drawing.Size(48, 19)
         Me.nudSP3AE.TabIndex = 33
-        Me.nudSP3AE.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP3AE.Value = New Decimal(New Integer() {7, 0, 0, -2147483648})
         Me.nudSP3AE.Visible = False
         '
@@ -614,7 +603,6 @@ Partial Class frmSettingTG200
         Me.nudSP3RM.Name = "nudSP3RM"
         Me.nudSP3RM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP3RM.TabIndex = 27
-        Me.nudSP3RM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP3RM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         Me.nudSP3RM.Visible = False
         '
@@ -628,7 +616,6 @@ Partial Class frmSettingTG200
         Me.nudSP3AM.Name = "nudSP3AM"
         Me.nudSP3AM.Size = New System.Drawing.Size(48, 19)
         Me.nudSP3AM.TabIndex = 31
-        Me.nudSP3AM.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudSP3AM.Value = New Decimal(New Integer() {100, 0, 0, 131072})
         Me.nudSP3AM.Visible = False
         '
@@ -661,7 +648,6 @@ Partial Class frmSettingTG200
         Me.nudIon.Name = "nudIon"
         Me.nudIon.Size = New System.Drawing.Size(56, 19)
         Me.nudIon.TabIndex = 37
-        Me.nudIon.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudIon.Value = New Decimal(New Integer() {1, 0, 0, 131072})
         '
         'nudPirani
@@ -674,7 +660,6 @@ Partial Class frmSettingTG200
         Me.nudPirani.Name = "nudPirani"
         Me.nudPirani.Size = New System.Drawing.Size(56, 19)
         Me.nudPirani.TabIndex = 39
-        Me.nudPirani.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudPirani.Value = New Decimal(New Integer() {1, 0, 0, 131072})
         Me.nudPirani.Visible = False
         '
@@ -775,7 +760,6 @@ Partial Class frmSettingTG200
         Me.nudAverageNumber.Name = "nudAverageNumber"
         Me.nudAverageNumber.Size = New System.Drawing.Size(48, 19)
         Me.nudAverageNumber.TabIndex = 64
-        Me.nudAverageNumber.TextAlign = System.Windows.Forms.HorizontalAlignment.Right
         Me.nudAverageNumber.Value = New Decimal(New Integer() {50, 0, 0, 0})
         '
         'lblUSersensitivityFilTitle

@@ -33,6 +33,38 @@ Module modPublic
 
     Public Const GAS_USER_SETTING_INDEX As Integer = 3
 
+    ''' <summary>圧力単位 (bytUnit)</summary>
+    Public Enum ePressureUnit As Byte
+        Pa = 0
+        Torr = 1
+        mbar = 2
+    End Enum
+
+    ''' <summary>測定制御 (bytMeasureControl: ECT NOR / EXT)</summary>
+    Public Enum eMeasureControl As Byte
+        Normal = 0
+        Electric = 1
+    End Enum
+
+    ''' <summary>放電トリガ (bytDischargeTrigger: DCT OFF / HV)</summary>
+    Public Enum eDischargeTrigger As Byte
+        OFF = 0
+        HV = 1
+    End Enum
+
+    ''' <summary>アナログ出力 (bytAnalog: OUT LOG / LIN)</summary>
+    Public Enum eAnalogOutputMode As Byte
+        Log = 2
+        Linear = 3
+    End Enum
+
+    ''' <summary>平均回数 (bytAverageNumberIndex)</summary>
+    Public Enum eAverageNumber As Byte
+        Number1 = 1
+        Number25 = 2
+        Number100 = 3
+    End Enum
+
     Public gaintGraphEnabled(cintMaxGraphNo - 1) As Integer
     Public gaudtSetting(cintMaxGraphNo - 1) As Settings
     Public gastrCommPort(cintMaxGraphNo - 1) As String
@@ -1239,7 +1271,7 @@ SaveLogFileError:
             End If
         Next
 
-        Application.Run(New frmNonoView)
+        Application.Run(frmNonoView)
 
     End Sub
 
