@@ -23,27 +23,46 @@ Public Module UI
     End Function
 
     ''' <summary>
-    ''' Answers each modal dialog or message box that opens while the job runs, in order: each
-    ''' answer gets the dialog (a message box's text is in its Text of controls) and closes it.
-    ''' Returns the list of texts seen.
+    ''' Runs a job and answers each modal dialog or message box it opens, in order (a dialog past the
+    ''' answers given is closed). Returns what each showed: caption, message box text, controls' texts.
     ''' </summary>
-    Public Function Answer(ParamArray aAnswers() As Action(Of Form)) As List(Of String)
+    Public Function Answering(ByVal job As Action, ParamArray aAnswers() As Action(Of Form)) As List(Of String)
         Dim lstSeen As New List(Of String)
-        Dim intNext As Integer = 0
-        Dim tmr As New Timer With {.Interval = 150}
+        Dim lstBusy As New List(Of Form)
+        Dim tmr As New Timer With {.Interval = 20}
         AddHandler tmr.Tick,
             Sub()
-                For Each frm As Form In Application.OpenForms.Cast(Of Form).ToArray()
-                    If frm.Modal AndAlso frm.Visible AndAlso frm.Tag IsNot "answered" Then
-                        frm.Tag = "answered"
-                        lstSeen.Add(frm.Text & "|" & String.Join("|", AllText(frm)))
-                        If intNext < aAnswers.Length Then aAnswers(intNext)(frm) Else frm.Close()
-                        intNext += 1
-                        Exit For
-                    End If
-                Next
+                Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not lstBusy.Contains(f))
+                If frm Is Nothing Then Return
+                lstBusy.Add(frm)
+                ' A dialog shown again (the default instances) is answered again.
+                Dim onHide As EventHandler = Nothing
+                onHide = Sub()
+                             If frm.Visible Then Return
+                             RemoveHandler frm.VisibleChanged, onHide
+                             lstBusy.Remove(frm)
+                         End Sub
+                AddHandler frm.VisibleChanged, onHide
+                ' Mono's message box draws its text itself; it is kept in msgbox_text.
+                Dim fi As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                lstSeen.Add(frm.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(frm)) & "|") & String.Join("|", AllText(frm)))
+                Dim answer As Action(Of Form) = If(lstSeen.Count <= aAnswers.Length, aAnswers(lstSeen.Count - 1), Sub(f) f.Close())
+                ' An answer that throws is recorded and its dialog closed, so the test sees it.
+                frm.BeginInvoke(Sub()
+                                    Try
+                                        answer(frm)
+                                    Catch ex As Exception
+                                        lstSeen.Add("exception|" & ex.ToString())
+                                        frm.Close()
+                                    End Try
+                                End Sub)
             End Sub
         tmr.Start()
+        Try
+            job()
+        Finally
+            tmr.Dispose()
+        End Try
         Return lstSeen
     End Function
 
