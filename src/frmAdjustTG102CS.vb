@@ -565,7 +565,9 @@ Public Class frmAdjustTG102CS
             Label1.Visible = True
             cboUnit.Visible = True
             optZeroOffsetManual.Text = "手動(圧力指定)"
-            fraZeroOffset.Size = New Size(534, 159)
+            ' Scaled as the form is scaled to its font (7/6 under Mono): unscaled, the frame grows too
+            ' little and leaves the zero-offset button under lblZeroOffsetValue.
+            fraZeroOffset.Size = New Size(CInt(534 * CurrentAutoScaleDimensions.Width / 6), CInt(159 * CurrentAutoScaleDimensions.Height / 12))
             lblTempSensorLabel.Text = "温度調整を行う場合は下記手順で行ってください。" & vbCrLf & "　１．大気圧で測定を開始する" & vbCrLf & "　２．大気圧で３０分以上放置する" & vbCrLf & "　３．現在のゲージ温度（または室温）を設定する"
         Else
             If gaudtSetting(_intNo).intTGVer = &H1030100 Then

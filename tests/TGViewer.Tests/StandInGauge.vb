@@ -1,0 +1,187 @@
+' The gauge tests' stand-in: starts stubs/GaugeStub on pseudo-terminals linked under /dev (the
+' tests run as root), and sets up the program's main window on those ports as Main and Viewer設定
+' leave it.
+Friend NotInheritable Class StandInGauge
+    Implements IDisposable
+
+    Private ReadOnly mProcess As Process
+
+    ''' <summary>Starts one stub process; each spec is LINK=MODEL[:unit][:MEAS|:STANDBY].</summary>
+    Public Sub New(ParamArray astrSpecs() As String)
+        Dim strExe As String = Path.Combine(RepoRoot(), "stubs", "GaugeStub", "bin", "GaugeStub.exe")
+        Dim psi As New ProcessStartInfo("mono", """" & strExe & """ " & String.Join(" ", astrSpecs)) With {
+            .UseShellExecute = False, .RedirectStandardOutput = True, .RedirectStandardError = True}
+        mProcess = Process.Start(psi)
+        For Each strSpec As String In astrSpecs
+            Dim tskLine As Threading.Tasks.Task(Of String) = mProcess.StandardOutput.ReadLineAsync()
+            If Not tskLine.Wait(30000) OrElse tskLine.Result Is Nothing OrElse Not tskLine.Result.StartsWith("ready ") Then
+                Dispose()
+                Throw New InvalidOperationException("stand-in not ready: " & mProcess.StandardError.ReadToEnd())
+            End If
+        Next
+    End Sub
+
+    ''' <summary>Stops the stub with SIGTERM (so it removes its links) and waits for it.</summary>
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If mProcess.HasExited Then Return
+        Process.Start("kill", "-TERM " & mProcess.Id).WaitForExit()
+        If Not mProcess.WaitForExit(10000) Then mProcess.Kill()
+        mProcess.WaitForExit()
+    End Sub
+
+    Private Shared Function RepoRoot() As String
+        Dim strDir As String = AppDomain.CurrentDomain.BaseDirectory
+        Do Until Directory.Exists(Path.Combine(strDir, "stubs", "GaugeStub"))
+            strDir = Path.GetDirectoryName(strDir.TrimEnd(Path.DirectorySeparatorChar))
+        Loop
+        Return strDir
+    End Function
+
+    ''' <summary>
+    ''' A fresh main window (the default instance, which the adjust dialog talks through) with
+    ''' gauges No.1.. on these ports, set as Main and the port dialog set them, shown, and the
+    ''' given gauges (0-based) alone selected in the list box.
+    ''' </summary>
+    Public Shared Function MainWindow(ByVal aintSelected() As Integer, ParamArray astrPorts() As String) As frmNonoView
+        TGViewer.My.MyProject.Forms.frmNonoView = Nothing
+        LoadMySettings()
+        For i As Integer = 0 To 3
+            gastrCommPort(i) = If(i < astrPorts.Length, astrPorts(i), "(NO USE)")
+            gaintGraphEnabled(i) = If(i < astrPorts.Length, -1, 0)
+            gaudtSetting(i) = New Settings
+        Next
+        Dim frm As frmNonoView = TGViewer.My.MyProject.Forms.frmNonoView
+        frm.Show()
+        For i As Integer = 0 To astrPorts.Length - 1
+            frm.ChangeCommPort(i, astrPorts(i))
+        Next
+        frm.ChangeTimerInterval(300)
+        ' The window starts with the enabled gauges selected; the test picks its own.
+        For i As Integer = 0 To 3
+            frm.lstDataNo.SetSelected(i, aintSelected.Contains(i))
+        Next
+        Pump(200)
+        Return frm
+    End Function
+
+    ''' <summary>Stops polling if a test left it running, then closes the main window.</summary>
+    Public Shared Sub CloseMainWindow()
+        Dim frm As frmNonoView = TGViewer.My.MyProject.Forms.frmNonoView
+        If CType(Field(frm, "mtmrTimer"), Timers.Timer).Enabled Then
+            For i As Integer = 0 To 3
+                frm.lstDataNo.SetSelected(i, True)
+            Next
+            Click(frm, "cmdStopGraph_Click")
+        End If
+        TGViewer.My.MyProject.Forms.frmNonoView = Nothing
+    End Sub
+
+    ''' <summary>Lets the message loop run until the condition holds (fails after the timeout).</summary>
+    Public Shared Sub PumpUntil(ByVal fnCondition As Func(Of Boolean), ByVal strWhat As String, Optional ByVal intTimeoutMs As Integer = 20000)
+        Dim sw As Stopwatch = Stopwatch.StartNew()
+        Do Until fnCondition()
+            If sw.ElapsedMilliseconds > intTimeoutMs Then Assert.Fail("timed out waiting for " & strWhat)
+            Pump(50)
+        Loop
+    End Sub
+
+    ''' <summary>
+    ''' Runs a job and answers the modal dialogs it opens in order (later ones are closed); returns
+    ''' each dialog's title and text, and any exception an answer threw (Mono's message box keeps its text in msgbox_text). The timer
+    ''' stops with the job. A dialog is tagged while it is answered, as UI.Answer tags it, so that a
+    ''' timer UI.Answer left running does not take it; the tag is taken off when it closes, so a
+    ''' default-instance dialog can be answered again later.
+    ''' </summary>
+    Public Shared Function Answering(ByVal job As Action, ParamArray aAnswers() As Action(Of Form)) As List(Of String)
+        Dim lstSeen As New List(Of String)
+        Dim lstBusy As New List(Of Form)
+        Dim tmr As New Timer With {.Interval = 20}
+        AddHandler tmr.Tick,
+            Sub()
+                Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not lstBusy.Contains(f))
+                If frm Is Nothing Then Return
+                lstBusy.Add(frm)
+                Dim objTag As Object = frm.Tag
+                frm.Tag = "answered"
+                Dim onHide As EventHandler = Nothing
+                onHide = Sub()
+                             If frm.Visible Then Return
+                             RemoveHandler frm.VisibleChanged, onHide
+                             frm.Tag = objTag
+                             lstBusy.Remove(frm)
+                         End Sub
+                AddHandler frm.VisibleChanged, onHide
+                Dim fi As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
+                lstSeen.Add(frm.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(frm)) & "|") & String.Join("|", AllText(frm)))
+                Dim answer As Action(Of Form) = If(lstSeen.Count <= aAnswers.Length, aAnswers(lstSeen.Count - 1), Sub(f) f.Close())
+                ' An answer that throws is recorded and its dialog closed, so the test sees it.
+                frm.BeginInvoke(Sub()
+                                    Try
+                                        answer(frm)
+                                    Catch ex As Exception
+                                        lstSeen.Add("exception|" & ex.ToString())
+                                        frm.Close()
+                                    End Try
+                                End Sub)
+            End Sub
+        tmr.Start()
+        Try
+            job()
+        Finally
+            tmr.Dispose()
+        End Try
+        Return lstSeen
+    End Function
+
+    ''' <summary>A label array element of the main window, e.g. Lbl(frm, "malblPressTM", 0).</summary>
+    Public Shared Function Lbl(ByVal frm As frmNonoView, ByVal strArray As String, ByVal i As Integer) As Label
+        Return CType(Field(frm, strArray), Label())(i)
+    End Function
+
+End Class
+
+''' <summary>
+''' A serial port with no gauge behind it: a pseudo-terminal linked at strLink that nobody answers.
+''' </summary>
+Friend NotInheritable Class SilentPort
+    Implements IDisposable
+
+    Private ReadOnly mintMaster As Integer
+    Private ReadOnly mstrLink As String
+
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function posix_openpt(ByVal flags As Integer) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function grantpt(ByVal fd As Integer) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function unlockpt(ByVal fd As Integer) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function ptsname(ByVal fd As Integer) As IntPtr
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function unlink(ByVal path As String) As Integer
+    End Function
+    <Runtime.InteropServices.DllImport("libc")>
+    Private Shared Function close(ByVal fd As Integer) As Integer
+    End Function
+
+    Public Sub New(ByVal strLink As String)
+        mstrLink = strLink
+        mintMaster = posix_openpt(&H102)   ' O_RDWR Or O_NOCTTY
+        Assert.True(mintMaster >= 0 AndAlso grantpt(mintMaster) = 0 AndAlso unlockpt(mintMaster) = 0, "no pty")
+        unlink(strLink)
+        Assert.Equal(0, symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(mintMaster)), strLink))
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        unlink(mstrLink)
+        close(mintMaster)
+    End Sub
+
+End Class
