@@ -24,7 +24,7 @@ Public Class AdjustTests
             Try
                 Dim dicRead As New Dictionary(Of String, Settings)
                 Dim lstLabel As New List(Of String)
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdAdjust_Click"),
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdAdjust_Click"),
                     Sub(f)
                         Dim dlg As frmAdjustTG102CS = CType(f, frmAdjustTG102CS)
                         For k As Integer = 0 To dlg.cboNo.Items.Count - 1
@@ -102,7 +102,7 @@ Public Class AdjustTests
         Using New StandInGauge("/dev/ttyUSB44=TG100", "/dev/ttyUSB45=CCTG200", "/dev/ttyUSB46=TG200C:STANDBY")
             Dim frm As frmNonoView = StandInGauge.MainWindow({}, "/dev/ttyUSB44", "/dev/ttyUSB45")
             Try
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdAdjust_Click"))
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdAdjust_Click"))
                 Assert.Contains("調整可能な接続機器はありません。", Assert.Single(lstSeen))
             Finally
                 StandInGauge.CloseMainWindow()
@@ -110,7 +110,7 @@ Public Class AdjustTests
             ' A gauge in standby is offered, but full scale and zero offset are refused.
             frm = StandInGauge.MainWindow({}, "/dev/ttyUSB46")
             Try
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdAdjust_Click"),
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdAdjust_Click"),
                     Sub(f)
                         Dim dlg As frmAdjustTG102CS = CType(f, frmAdjustTG102CS)
                         dlg.cmdFullScale.PerformClick()

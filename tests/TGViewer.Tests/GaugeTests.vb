@@ -39,7 +39,7 @@ Public Class GaugeTests
             Dim frm As frmNonoView = StandInGauge.MainWindow({0, 1}, cPort1, cPort2)
             Dim strFile As String = Nothing
             Try
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdStartMesure_Click"))
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdStartMesure_Click"))
                 strFile = gstrAutoSaveFileName
                 Dim astrLast() As String = CType(Field(frm, "mastrLastPress"), String())
                 ' MOD MEAS started the pump-down from atmosphere on both gauges.
@@ -68,7 +68,7 @@ Public Class GaugeTests
                 StandInGauge.PumpUntil(Function() Enumerable.Range(0, 2).All(
                     Function(i) IsNumeric(astrLast(i)) AndAlso Format(CDbl(astrLast(i)), "0.00E+00") = Format(ameters(i).Value, "0.00") & "E" & StandInGauge.Lbl(frm, "malblMeterExp", i).Text), "meters")
 
-                lstSeen.AddRange(StandInGauge.Answering(Sub() Click(frm, "cmdStopMesure_Click")))
+                lstSeen.AddRange(Answering(Sub() Click(frm, "cmdStopMesure_Click")))
                 Assert.False(CType(Field(frm, "mtmrTimer"), Timers.Timer).Enabled)
                 Assert.Equal("0.00E+00", StandInGauge.Lbl(frm, "malblPressValue", 0).Text)
                 Assert.Equal("---", StandInGauge.Lbl(frm, "malblMeterExp", 1).Text)
@@ -137,7 +137,7 @@ Public Class GaugeTests
         Using New StandInGauge(cPort1 & "=TG200C", cPort2 & "=CCTG100S")
             Dim frm As frmNonoView = StandInGauge.MainWindow({}, cPort1, cPort2)
             Try
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "mnuMenuHelpAbout_Click"))
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "mnuMenuHelpAbout_Click"))
                 Assert.Single(lstSeen)
                 Assert.Contains("機器No.1 : GaugeStub TG 200C Ver1.00", lstSeen(0))
                 Assert.Contains("機器No.2 : ColdCathode TG 100S Ver1.00", lstSeen(0))
@@ -156,18 +156,18 @@ Public Class GaugeTests
             Dim strFile As String = Nothing
             Dim tmr As Timers.Timer = CType(Field(frm, "mtmrTimer"), Timers.Timer)
             Try
-                Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdSetting_Click"))
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdSetting_Click"))
                 Assert.Contains("No.3:接続機器がありません。", Assert.Single(lstSeen))
-                lstSeen = StandInGauge.Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.No))
+                lstSeen = Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.No))
                 Assert.Contains("正常に通信ができませんでした。機器No:3", Assert.Single(lstSeen))
                 Assert.False(tmr.Enabled)
 
                 ' No.3 unused again: Pa and Torr gauges are asked about; Yes polls anyway.
                 gaintGraphEnabled(2) = 0
-                lstSeen = StandInGauge.Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.No))
+                lstSeen = Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.No))
                 Assert.Contains("異なる単位", Assert.Single(lstSeen))
                 Assert.False(tmr.Enabled)
-                lstSeen = StandInGauge.Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.Yes))
+                lstSeen = Answering(Sub() Click(frm, "cmdStartGraph_Click"), Reply(DialogResult.Yes))
                 strFile = gstrAutoSaveFileName
                 Assert.Contains("異なる単位", Assert.Single(lstSeen))
                 Assert.True(tmr.Enabled)

@@ -19,7 +19,7 @@ Public Class SettingsRoundTripTests
                 Try
                     ' Edits: set point 1 release 2.00E-03 -> 3.00E-03, the name, tough mode at 300.
                     Dim lstFound As New List(Of String)
-                    Dim lstSeen As List(Of String) = StandInGauge.Answering(Sub() Click(frm, "cmdSetting_Click"),
+                    Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdSetting_Click"),
                         Sub(dlg)
                             Dim txtName As TextBox = Ctl(Of TextBox)(dlg, "txtName")
                             Dim cboTough As ComboBox = Ctl(Of ComboBox)(dlg, "cboToughModeTemp")
@@ -33,7 +33,7 @@ Public Class SettingsRoundTripTests
 
                     ' Read again from a fresh start: the dialog shows what the gauge now holds.
                     gaudtSetting(0) = New Settings
-                    lstSeen = StandInGauge.Answering(Sub() Click(frm, "cmdSetting_Click"),
+                    lstSeen = Answering(Sub() Click(frm, "cmdSetting_Click"),
                         Sub(dlg)
                             Dim txtName As TextBox = Ctl(Of TextBox)(dlg, "txtName")
                             Dim cboTough As ComboBox = Ctl(Of ComboBox)(dlg, "cboToughModeTemp")

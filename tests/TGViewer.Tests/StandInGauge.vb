@@ -85,54 +85,6 @@ Friend NotInheritable Class StandInGauge
         Loop
     End Sub
 
-    ''' <summary>
-    ''' Runs a job and answers the modal dialogs it opens in order (later ones are closed); returns
-    ''' each dialog's title and text, and any exception an answer threw (Mono's message box keeps its text in msgbox_text). The timer
-    ''' stops with the job. A dialog is tagged while it is answered, as UI.Answer tags it, so that a
-    ''' timer UI.Answer left running does not take it; the tag is taken off when it closes, so a
-    ''' default-instance dialog can be answered again later.
-    ''' </summary>
-    Public Shared Function Answering(ByVal job As Action, ParamArray aAnswers() As Action(Of Form)) As List(Of String)
-        Dim lstSeen As New List(Of String)
-        Dim lstBusy As New List(Of Form)
-        Dim tmr As New Timer With {.Interval = 20}
-        AddHandler tmr.Tick,
-            Sub()
-                Dim frm As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso Not lstBusy.Contains(f))
-                If frm Is Nothing Then Return
-                lstBusy.Add(frm)
-                Dim objTag As Object = frm.Tag
-                frm.Tag = "answered"
-                Dim onHide As EventHandler = Nothing
-                onHide = Sub()
-                             If frm.Visible Then Return
-                             RemoveHandler frm.VisibleChanged, onHide
-                             frm.Tag = objTag
-                             lstBusy.Remove(frm)
-                         End Sub
-                AddHandler frm.VisibleChanged, onHide
-                Dim fi As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                lstSeen.Add(frm.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(frm)) & "|") & String.Join("|", AllText(frm)))
-                Dim answer As Action(Of Form) = If(lstSeen.Count <= aAnswers.Length, aAnswers(lstSeen.Count - 1), Sub(f) f.Close())
-                ' An answer that throws is recorded and its dialog closed, so the test sees it.
-                frm.BeginInvoke(Sub()
-                                    Try
-                                        answer(frm)
-                                    Catch ex As Exception
-                                        lstSeen.Add("exception|" & ex.ToString())
-                                        frm.Close()
-                                    End Try
-                                End Sub)
-            End Sub
-        tmr.Start()
-        Try
-            job()
-        Finally
-            tmr.Dispose()
-        End Try
-        Return lstSeen
-    End Function
-
     ''' <summary>A label array element of the main window, e.g. Lbl(frm, "malblPressTM", 0).</summary>
     Public Shared Function Lbl(ByVal frm As frmNonoView, ByVal strArray As String, ByVal i As Integer) As Label
         Return CType(Field(frm, strArray), Label())(i)
