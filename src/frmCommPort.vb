@@ -67,8 +67,8 @@ Public Class frmCommPort
             Me.cboNo4Port.SelectedIndex = 0
         End If
 
-        ' Milliseconds to seconds, e.g. 5000 gives 5; results outside 1 to 999 throw.
-        Me.nudTimer.Value = CInt(gintPressTimer / 1000)
+        ' Milliseconds to seconds, e.g. 5000 gives 5; results outside 1 to 999 are held to that range.
+        Me.nudTimer.Value = Math.Min(Math.Max(CInt(gintPressTimer / 1000), Me.nudTimer.Minimum), Me.nudTimer.Maximum)
 
     End Sub
 
