@@ -36,6 +36,8 @@ Friend Module JobHelpers
         Next
         gstrAutoSaveFileName = Path.Combine(strDir, "NONOLOG.TXT")
         Dim frm As New frmNonoView()
+        ' Mono's file dialogs start in the last folder used (~/.mono/mwf_config), which may be gone.
+        frm.dlgOpen.InitialDirectory = strDir : frm.dlgSave.InitialDirectory = strDir : frm.dlgWrite.InitialDirectory = strDir
         frm.Show()
         Pump(100)
         Return frm
