@@ -398,6 +398,18 @@ Public Class frmSettingTG102CS
 
     End Sub
 
+    ''' <summary>
+    ''' Shows a user sensitivity in hundredths (1.25 is 125) on the track bar and its label; a value
+    ''' beyond the track bar's range shows the nearer end.
+    ''' </summary>
+    Protected Sub ShowUserSensitivity(ByVal dblHundredths As Double)
+
+        tbUserSensitivity.Value = Math.Max(tbUserSensitivity.Minimum, Math.Min(tbUserSensitivity.Maximum, CInt(dblHundredths)))
+        ' The label follows the track bar only when its value changes, so it is updated here too.
+        tbUserSensitivity_ValueChanged(tbUserSensitivity, EventArgs.Empty)
+
+    End Sub
+
     Protected Sub tbUserSensitivity_ValueChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles tbUserSensitivity.ValueChanged
 
         ' The track bar holds the sensitivity times 100: 125 shows as 1.25.

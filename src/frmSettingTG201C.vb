@@ -33,13 +33,8 @@ Public Class frmSettingTG201C
 
         '--- ユーザ感度設定 ---
         ' OFC SET sends dblUserSensitivity as it is; the track bar holds it times 100 (1.00 gives
-        ' 100), and a value beyond its range shows the nearer end.
-        If mblnIonGauge Then
-            tbUserSensitivity.Value = Math.Max(tbUserSensitivity.Minimum, _
-                Math.Min(tbUserSensitivity.Maximum, CInt(gaudtSetting(mintNo).dblUserSensitivity * 100)))
-            ' The label follows the track bar only when its value changes, so it is updated here too.
-            tbUserSensitivity_ValueChanged(tbUserSensitivity, EventArgs.Empty)
-        End If
+        ' 100).
+        If mblnIonGauge Then ShowUserSensitivity(gaudtSetting(mintNo).dblUserSensitivity * 100)
 
     End Sub
 

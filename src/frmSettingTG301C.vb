@@ -30,11 +30,8 @@ Public Class frmSettingTG301C
 
         '--- ユーザ感度設定 ---
         ' The read stores SNS times 100, the track bar's unit, as in frmSettingCCTG200 (1.50 is
-        ' 150). A value beyond its range shows the nearer end.
-        tbUserSensitivity.Value = Math.Max(tbUserSensitivity.Minimum, _
-            Math.Min(tbUserSensitivity.Maximum, CInt(gaudtSetting(mintNo).dblUserSensitivity)))
-        ' The label follows the track bar only when its value changes, so it is updated here too.
-        tbUserSensitivity_ValueChanged(tbUserSensitivity, EventArgs.Empty)
+        ' 150).
+        ShowUserSensitivity(gaudtSetting(mintNo).dblUserSensitivity)
 
     End Sub
 
