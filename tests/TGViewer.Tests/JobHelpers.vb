@@ -71,10 +71,6 @@ Friend Module JobHelpers
                End Sub
     End Function
 
-    Public Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
-        Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
-    End Function
-
     ''' <summary>True if the graph image has the colour within a pixel of (x, y).</summary>
     Public Function Drawn(ByVal frm As frmNonoView, ByVal x As Integer, ByVal y As Integer, ByVal clr As Color) As Boolean
         Dim bmp As Bitmap = CType(frm.picGraph.Image, Bitmap)

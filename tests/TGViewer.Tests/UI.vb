@@ -45,7 +45,7 @@ Public Module UI
                 AddHandler frm.VisibleChanged, onHide
                 ' Mono's message box draws its text itself; it is kept in msgbox_text.
                 Dim fi As FieldInfo = frm.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance)
-                lstSeen.Add(frm.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(frm)) & "|") & String.Join("|", AllText(frm)))
+                lstSeen.Add(frm.Text & "|" & If(fi Is Nothing, "", CStr(fi.GetValue(frm)) & "|") & String.Join("|", AllControls(frm).Select(Function(c) c.Text)))
                 Dim answer As Action(Of Form) = If(lstSeen.Count <= aAnswers.Length, aAnswers(lstSeen.Count - 1), Sub(f) f.Close())
                 ' An answer that throws is recorded and its dialog closed, so the test sees it.
                 frm.BeginInvoke(Sub()
@@ -71,8 +71,9 @@ Public Module UI
         Return Sub(frm) frm.DialogResult = result
     End Function
 
-    Public Function AllText(ByVal ctl As Control) As IEnumerable(Of String)
-        Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c.Text}.Concat(AllText(c)))
+    ''' <summary>A control's controls, and theirs, in order.</summary>
+    Public Function AllControls(ByVal ctl As Control) As IEnumerable(Of Control)
+        Return ctl.Controls.Cast(Of Control).SelectMany(Function(c) {c}.Concat(AllControls(c)))
     End Function
 
     ''' <summary>Lets the message loop run for a while.</summary>
