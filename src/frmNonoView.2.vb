@@ -260,6 +260,8 @@ Partial Public Class frmNonoView
     Public Sub New()
 
         InitializeComponent()
+        ' Scaled as the controls are scaled to the font (7/6 under Mono), so that the value and meter views fit.
+        Me.MinimumSize = New Size(CInt(608 * CurrentAutoScaleDimensions.Width / 6), CInt(451 * CurrentAutoScaleDimensions.Height / 12))
 
         Dim intCount As Integer
         Dim udtColor As Color

@@ -19,7 +19,7 @@ Public Class DialogTests
             .shtToughModeTemp = 700, .dblIon = 1.25, .dblPirani = 0.75, .strName = "CH-A", .shtEmission = 1,
             .bytSensor = 1, .bytMeasureControl = 1, .bytAverageNumberIndex = 2, .shtAverageNumberUser = 37,
             .intBaudRate = 19200, .dblUserSensitivity = If(strModel = "TG301C", 150, 1.5), .bytMeasON = 1}
-        If strModel = "TG200C" OrElse strModel.StartsWith("TG20") AndAlso strModel <> "TG102CS" Then udt.bytAverageNumberIndex = 4
+        If strModel.StartsWith("TG20") Then udt.bytAverageNumberIndex = 4
         Return udt
     End Function
 

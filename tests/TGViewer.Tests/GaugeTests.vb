@@ -139,6 +139,7 @@ Public Class GaugeTests
             Try
                 Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "mnuMenuHelpAbout_Click"))
                 Assert.Single(lstSeen)
+                Assert.Contains(vbNewLine & "Ver 6.0.0.0" & vbNewLine, lstSeen(0))
                 Assert.Contains("機器No.1 : GaugeStub TG 200C Ver1.00", lstSeen(0))
                 Assert.Contains("機器No.2 : ColdCathode TG 100S Ver1.00", lstSeen(0))
                 Assert.Contains("機器No.3 : NO USE", lstSeen(0))

@@ -117,11 +117,16 @@ Public Class GraphTests
         frm.cboMaxY.SelectedItem = "-2"
         Assert.Equal(CInt(frm.picGraph.Height - 1 - (frm.picGraph.Height - 1) * 0.15), CInt(CallPrivate(frm, "PressToYPoint", 0.0015)))
         Assert.True(Plotted(frm, 0, 50))
+        ' In the value panel and the meters the window is held at its minimum size: all lie inside it.
+        Dim outside As Func(Of Control(), IEnumerable(Of String)) =
+            Function(actl) actl.Where(Function(c) Not frm.ClientRectangle.Contains(frm.RectangleToClient(c.Parent.RectangleToScreen(c.Bounds)))).Select(Function(c) c.Name)
         Click(frm, "mnuMenuViewChange_Click")
         Assert.Equal(2, mode())
         Assert.Equal(frm.picBG.Location, frm.fraPress.Location)
+        Assert.Empty(outside(CType(Field(frm, "malblPressValue"), Control()).Concat({frm.cmdClose}).ToArray()))
         Click(frm, "cmdViewMode_Click")
         Assert.True(frm.fraMeter.Visible)
+        Assert.Empty(outside({frm.mtrTiyoAnalogMeter1, frm.mtrTiyoAnalogMeter2, frm.mtrTiyoAnalogMeter3, frm.mtrTiyoAnalogMeter4, frm.cmdClose}))
         Click(frm, "cmdViewMode_Click")
         Assert.Equal(0, mode())
         Assert.False(frm.fraMeter.Visible)
