@@ -7,6 +7,7 @@
 '   e.g. mono stubs/GaugeStub/bin/GaugeStub.exe /dev/ttyUSB0=TG200C /dev/ttyUSB1=CCTG100S:Torr
 '
 ' UNIT is Pa (default), Torr or mbar; a gauge starts measuring (MEAS) unless STANDBY is given.
+' MODEL NONE gives a port with no gauge behind it: what is written there is read and not answered.
 ' It prints "ready LINK MODEL" once per gauge, runs until SIGTERM (or SIGINT, SIGHUP) and then
 ' removes its links. The viewer itself must run with MONO_CONFIG=stubs/GaugeStub/mono-pty.config,
 ' because Mono's SerialPort cannot open a pty otherwise (it sets DTR, which a pty does not have).
@@ -79,7 +80,7 @@ Module Program
             If eq <= 0 Then Return Usage("not LINK=MODEL: " & arg)
             Dim parts As String() = arg.Substring(eq + 1).Split(":"c)
             Dim model As String = UCase(parts(0))
-            If Array.IndexOf(Gauge.Models, model) < 0 Then Return Usage("unknown model: " & parts(0))
+            If model <> "NONE" AndAlso Array.IndexOf(Gauge.Models, model) < 0 Then Return Usage("unknown model: " & parts(0))
             Dim unit As Integer = 0
             Dim meas As Boolean = True
             For i As Integer = 1 To parts.Length - 1
@@ -92,7 +93,7 @@ Module Program
                     Return Usage("unknown option: " & parts(i))
                 End If
             Next
-            ports.Add(New Port With {.Link = arg.Substring(0, eq), .Gauge = New Gauge(model, unit, meas, ports.Count)})
+            ports.Add(New Port With {.Link = arg.Substring(0, eq), .Gauge = If(model = "NONE", Nothing, New Gauge(model, unit, meas, ports.Count))})
         Next
         If ports.Count = 0 Then Return Usage("no gauge given")
 
@@ -108,7 +109,7 @@ Module Program
                 Dim worker As New Thread(Sub() Serve(p))
                 worker.IsBackground = True
                 worker.Start()
-                Console.WriteLine("ready " & p.Link & " " & p.Gauge.Model)
+                Console.WriteLine("ready " & p.Link & " " & If(p.Gauge Is Nothing, "NONE", p.Gauge.Model))
             Next
             Mono.Unix.UnixSignal.WaitAny(signals)
         Catch ex As Exception
@@ -124,7 +125,7 @@ Module Program
 
     Private Function Usage(ByVal problem As String) As Integer
         Console.Error.WriteLine("GaugeStub: " & problem)
-        Console.Error.WriteLine("usage: mono GaugeStub.exe LINK=MODEL[:Pa|:Torr|:mbar][:MEAS|:STANDBY] ...")
+        Console.Error.WriteLine("usage: mono GaugeStub.exe LINK=MODEL[:Pa|:Torr|:mbar][:MEAS|:STANDBY] ...  (MODEL NONE: no gauge)")
         Console.Error.WriteLine("models: " & String.Join(" ", Gauge.Models))
         Return 2
     End Function
@@ -187,7 +188,7 @@ Module Program
             End If
             For i As Integer = 0 To got - 1
                 If buf(i) = 13 OrElse buf(i) = 10 Then
-                    If command.Length > 0 AndAlso PortBaud(p) = p.Gauge.Baud Then
+                    If command.Length > 0 AndAlso p.Gauge IsNot Nothing AndAlso PortBaud(p) = p.Gauge.Baud Then
                         Dim reply As String()
                         Try
                             reply = p.Gauge.Answer(command.ToString())

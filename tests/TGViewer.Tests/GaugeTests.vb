@@ -151,7 +151,7 @@ Public Class GaugeTests
 
     <Fact>
     Public Sub PortWithoutGaugeAndMixedUnitsAreAskedAbout()
-        Using stub As New StandInGauge(cPort1 & "=TG200C", cPort2 & "=CCTG100S:Torr"), silent As New SilentPort(cPort3)
+        Using New StandInGauge(cPort1 & "=TG200C", cPort2 & "=CCTG100S:Torr", cPort3 & "=NONE")
             ' No.3 is configured on a port with nothing behind it.
             Dim frm As frmNonoView = StandInGauge.MainWindow({2}, cPort1, cPort2, cPort3)
             Dim strFile As String = Nothing

@@ -6,7 +6,7 @@ Friend NotInheritable Class StandInGauge
 
     Private ReadOnly mProcess As Process
 
-    ''' <summary>Starts one stub process; each spec is LINK=MODEL[:unit][:MEAS|:STANDBY].</summary>
+    ''' <summary>Starts one stub process; each spec is LINK=MODEL[:unit][:MEAS|:STANDBY], or LINK=NONE for a port nobody answers.</summary>
     Public Sub New(ParamArray astrSpecs() As String)
         Dim strExe As String = Path.Combine(RepoRoot(), "stubs", "GaugeStub", "bin", "GaugeStub.exe")
         Dim psi As New ProcessStartInfo("mono", """" & strExe & """ " & String.Join(" ", astrSpecs)) With {
@@ -89,51 +89,5 @@ Friend NotInheritable Class StandInGauge
     Public Shared Function Lbl(ByVal frm As frmNonoView, ByVal strArray As String, ByVal i As Integer) As Label
         Return CType(Field(frm, strArray), Label())(i)
     End Function
-
-End Class
-
-''' <summary>
-''' A serial port with no gauge behind it: a pseudo-terminal linked at strLink that nobody answers.
-''' </summary>
-Friend NotInheritable Class SilentPort
-    Implements IDisposable
-
-    Private ReadOnly mintMaster As Integer
-    Private ReadOnly mstrLink As String
-
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function posix_openpt(ByVal flags As Integer) As Integer
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function grantpt(ByVal fd As Integer) As Integer
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function unlockpt(ByVal fd As Integer) As Integer
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function ptsname(ByVal fd As Integer) As IntPtr
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function symlink(ByVal target As String, ByVal linkPath As String) As Integer
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function unlink(ByVal path As String) As Integer
-    End Function
-    <Runtime.InteropServices.DllImport("libc")>
-    Private Shared Function close(ByVal fd As Integer) As Integer
-    End Function
-
-    Public Sub New(ByVal strLink As String)
-        mstrLink = strLink
-        mintMaster = posix_openpt(&H102)   ' O_RDWR Or O_NOCTTY
-        Assert.True(mintMaster >= 0 AndAlso grantpt(mintMaster) = 0 AndAlso unlockpt(mintMaster) = 0, "no pty")
-        unlink(strLink)
-        Assert.Equal(0, symlink(Runtime.InteropServices.Marshal.PtrToStringAnsi(ptsname(mintMaster)), strLink))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        unlink(mstrLink)
-        close(mintMaster)
-    End Sub
 
 End Class
