@@ -323,7 +323,7 @@ Public Class frmAdjustTG102CS
             nudZeroOffsetA.DecimalPlaces = 2
             nudZeroOffsetA.Increment = 0.01
             nudZeroOffsetA.Maximum = 9.99
-            nudZeroOffsetA.Maximum = 1
+            nudZeroOffsetA.Minimum = 1
             nudZeroOffsetE.Maximum = -4
             nudZeroOffsetE.Minimum = -7
         End If
@@ -402,7 +402,7 @@ Public Class frmAdjustTG102CS
         Dim RecStr As String
 
         ' blnIsEmission False means measurement is stopped, and the adjustment is refused.
-        If gaudtSetting(Int32.Parse(cboNo.Text) - 1).blnIsEmission = False Then
+        If IsNumeric(cboNo.Text) AndAlso gaudtSetting(Int32.Parse(cboNo.Text) - 1).blnIsEmission = False Then
             MsgBox("測定停止中は調整を行うことができません。" & vbCrLf & "測定開始ボタンを押した後、圧力取得停止ボタンを押して" & vbCrLf & "測定（圧力取得停止）状態にしてから行って下さい")
             Exit Sub
         End If
@@ -452,7 +452,7 @@ Public Class frmAdjustTG102CS
         Dim aryStr() As String
         Dim aryStr2() As String
 
-        If gaudtSetting(Int32.Parse(cboNo.Text) - 1).blnIsEmission = False Then
+        If IsNumeric(cboNo.Text) AndAlso gaudtSetting(Int32.Parse(cboNo.Text) - 1).blnIsEmission = False Then
             MsgBox("測定停止中は調整を行うことができません。" & vbCrLf & "測定開始ボタンを押した後、圧力取得停止ボタンを押して" & vbCrLf & "測定（圧力取得停止）状態にしてから行って下さい")
             Exit Sub
         End If

@@ -39,28 +39,28 @@ Public Class frmCommPort
 
         'デフォルトでコンボボックスに前回使用していたComポート名を選定する
 
-        i = Me.cboNo1Port.FindString(gastrCommPort(0))
+        i = Me.cboNo1Port.FindStringExact(gastrCommPort(0))
         If i >= 0 Then
             Me.cboNo1Port.SelectedIndex = i
         Else
             Me.cboNo1Port.SelectedIndex = 0
         End If
 
-        i = Me.cboNo2Port.FindString(gastrCommPort(1))
+        i = Me.cboNo2Port.FindStringExact(gastrCommPort(1))
         If i >= 0 Then
             Me.cboNo2Port.SelectedIndex = i
         Else
             Me.cboNo2Port.SelectedIndex = 0
         End If
 
-        i = Me.cboNo3Port.FindString(gastrCommPort(2))
+        i = Me.cboNo3Port.FindStringExact(gastrCommPort(2))
         If i >= 0 Then
             Me.cboNo3Port.SelectedIndex = i
         Else
             Me.cboNo3Port.SelectedIndex = 0
         End If
 
-        i = Me.cboNo4Port.FindString(gastrCommPort(3))
+        i = Me.cboNo4Port.FindStringExact(gastrCommPort(3))
         If i >= 0 Then
             Me.cboNo4Port.SelectedIndex = i
         Else

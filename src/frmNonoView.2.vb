@@ -444,7 +444,7 @@ Partial Public Class frmNonoView
         ' graph line.
         lblPress1Label.ForeColor = udtColor
 
-        udtColor = Color.FromArgb(255, cintLabelXOffsetX, 255)
+        udtColor = Color.FromArgb(255, 64, 255)
         maapenNono(1, 0) = New Pen(udtColor, 1)
         maapenNono(1, 1) = New Pen(udtColor, 2)
         maapenNono(1, 2) = New Pen(udtColor, 4)

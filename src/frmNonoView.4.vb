@@ -489,13 +489,13 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'GAS IUSR
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
+        If (udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 And _
+        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0) And _
         udtSetting.bytGas = 5 Then
             strTemp = SendCommandSingle(intNo, "GAS IUSR")
             intError = intError Or intErrorBit
@@ -999,10 +999,10 @@ Partial Public Class frmNonoView
         ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
             TrimmedData = SendCommandTriple(intNo, "config 27", 2)           '配列1番目に入る
             intError = intError Or intErrorBit
-            ReturnString = Split(TrimmedData(1), " ")
+            ReturnString = Split(TrimmedData(0), " ")
             If Len(TrimmedData(0)) > 0 Then
                 If UCase(ReturnString(0)) <> "NG:" Then
-                    udtSetting.dblFullScaleAdjust = TrimmedData(1)
+                    udtSetting.dblFullScaleAdjust = Split(TrimmedData(1), " ")(0)
                     intError = intError And Not intErrorBit
                 End If
             Else
@@ -1207,14 +1207,15 @@ Partial Public Class frmNonoView
             End If
         End If
 
+        intErrorBit *= 2
         '-----------------------------------------------------------------
         'OFC
         If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
         udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
             ' intErrorBit is not doubled again until after MSS. OFC, SNS FIL1, SNS FIL2, SNS, SP1
-            ' SET FIL, SP2 SET FIL, DCT, EXO, EXOL and MSS therefore all share the BPS bit. Each
-            ' of them sets it and may clear it, so the bit reflects only the last of these that
-            ' ran on this model.
+            ' SET FIL, SP2 SET FIL, DCT, EXO, EXOL and MSS therefore all share one bit, the one
+            ' after BPS. Each of them sets it and may clear it, so the bit reflects only the last
+            ' of these that ran on this model.
             strTemp = SendCommandSingle(intNo, "OFC")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")

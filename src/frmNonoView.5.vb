@@ -62,6 +62,9 @@ Partial Public Class frmNonoView
 
             lngTmp = lngTmp * 2
 
+            ' Preset so that a model whose tough mode cannot be changed sends nothing and is not
+            ' flagged by the unit's reply.
+            strTmp = "OK"
             If udtSetting.intTGVer = 16908290 Then
                 '処理不要（変更不可）
             ElseIf udtSetting.intTGVer = 16908545 Then
@@ -137,9 +140,9 @@ Partial Public Class frmNonoView
                 End If
             Else
                 lngErrorBit = lngErrorBit Or lngTmp
-                lngTmp = lngTmp * 2
-
             End If
+            lngTmp = lngTmp * 2
+
             ' Set point 2 follows the same order rules as set point 1, checked against its own
             ' stored old release point.
             If udtSetting.dblSP2AtackPoint <= udtSetting.dblSP2ReleasePoint Then
@@ -186,8 +189,8 @@ Partial Public Class frmNonoView
                 End If
             Else
                 lngErrorBit = lngErrorBit Or lngTmp
-                lngTmp = lngTmp * 2
             End If
+            lngTmp = lngTmp * 2
 
             If udtSetting.intTGVer = 16843264 Or udtSetting.intTGVer = 16843265 _
             Or udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 16908290 _
@@ -252,7 +255,9 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
             ' These models take automatic emission as an on/off switch. The models in the next
-            ' branch take a number, where 0 means AUTO.
+            ' branch take a number, where 0 means AUTO. Any other model sends nothing, and the "OK"
+            ' preset keeps an earlier reply from flagging it.
+            strTmp = "OK"
             If udtSetting.intTGVer = 16843265 Or udtSetting.intTGVer = 16908289 _
             Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
         Or udtSetting.intTGVer = 16974080 Then
@@ -331,7 +336,8 @@ Partial Public Class frmNonoView
                 End Select
             End If
 
-            If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
+            ' The combined command's model answers a refusal with "NG:".
+            If InStr(UCase(strTmp), "ERROR") > 0 Or InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
                 lngErrorBit = lngErrorBit Or lngTmp
             End If
             lngTmp = lngTmp * 2

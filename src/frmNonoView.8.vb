@@ -252,7 +252,7 @@ Partial Public Class frmNonoView
                 'SDカードの場合を考えて
                 intResult = LoadFile_AutoSave(dlgOpen.FileName, mudtLogDatas, mudtFusenDatas)
 
-                If (intResult And 0) = 0 Then
+                If intResult = 0 Then
                     blnResult = True
                 Else
                     blnResult = False

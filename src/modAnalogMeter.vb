@@ -64,6 +64,8 @@ Module modAnalogMeter
 		Call SetParameters(picImage, O, r)
 
 		g = Drawing.Graphics.FromImage(picImage.Image)
+		' Cleared as a new bitmap starts, so that an earlier needle does not stay on the dial.
+		g.Clear(Drawing.Color.Transparent)
 
 		' èâä˙âªèàóù
 		pen = New Drawing.Pen(Drawing.Color.Black)

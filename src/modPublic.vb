@@ -5,7 +5,7 @@ Imports System.Xml.Serialization
 Imports System.Runtime.Serialization.Formatters.Binary
 Imports System.Runtime.Serialization
 
-Module modPublic
+Public Module modPublic
     Public Const cintMaxLogData As Integer = 360000
     Public Const cintMaxGraphData As Integer = 100
     Public Const cintMaxGraphNo As Integer = 4
@@ -89,10 +89,10 @@ Module modPublic
         '
         Public intMaxIndex As Integer
         Public intNumber As Integer
-        Public aastrPress(,) As String
-        Public aaintStatus(,) As Integer
-        Public aastrAPoint(cintMaxGraphNo - 1, 2) As String '4(jag 2)連対応 2017/11/30
-        Public aastrRPoint(cintMaxGraphNo - 1, 2) As String '4(jag 2)連対応 2017/11/30
+        <XmlIgnore()> Public aastrPress(,) As String
+        <XmlIgnore()> Public aaintStatus(,) As Integer
+        <XmlIgnore()> Public aastrAPoint(cintMaxGraphNo - 1, 2) As String '4(jag 2)連対応 2017/11/30
+        <XmlIgnore()> Public aastrRPoint(cintMaxGraphNo - 1, 2) As String '4(jag 2)連対応 2017/11/30
 
         Public Sub New(ByVal intMaxDataNo As Integer)
             strHeader = cstrNonoViewGraphDatasHeader
@@ -108,6 +108,70 @@ Module modPublic
 
             ClearPressData()
         End Sub
+
+        ' XmlSerializer (LoadLogFileXML, SaveLogFileXML) needs a constructor without parameters and
+        ' writes no two-dimensional array, so the four tables above go through XmlPress, XmlStatus,
+        ' XmlAPoint and XmlRPoint, one row a gauge.
+        Public Sub New()
+            Me.New(0)
+        End Sub
+
+        Public Property XmlPress() As String()()
+            Get
+                Return ToRows(aastrPress)
+            End Get
+            Set(ByVal value As String()())
+                aastrPress = FromRows(value)
+            End Set
+        End Property
+
+        Public Property XmlStatus() As Integer()()
+            Get
+                Return ToRows(aaintStatus)
+            End Get
+            Set(ByVal value As Integer()())
+                aaintStatus = FromRows(value)
+            End Set
+        End Property
+
+        Public Property XmlAPoint() As String()()
+            Get
+                Return ToRows(aastrAPoint)
+            End Get
+            Set(ByVal value As String()())
+                aastrAPoint = FromRows(value)
+            End Set
+        End Property
+
+        Public Property XmlRPoint() As String()()
+            Get
+                Return ToRows(aastrRPoint)
+            End Get
+            Set(ByVal value As String()())
+                aastrRPoint = FromRows(value)
+            End Set
+        End Property
+
+        Private Shared Function ToRows(Of T)(ByVal aaValue(,) As T) As T()()
+            Dim aRows(UBound(aaValue, 1))() As T
+            For intNo As Integer = 0 To UBound(aaValue, 1)
+                ReDim aRows(intNo)(UBound(aaValue, 2))
+                For intIndex As Integer = 0 To UBound(aaValue, 2)
+                    aRows(intNo)(intIndex) = aaValue(intNo, intIndex)
+                Next intIndex
+            Next intNo
+            Return aRows
+        End Function
+
+        Private Shared Function FromRows(Of T)(ByVal aRows()() As T) As T(,)
+            Dim aaValue(UBound(aRows), UBound(aRows(0))) As T
+            For intNo As Integer = 0 To UBound(aRows)
+                For intIndex As Integer = 0 To UBound(aRows(0))
+                    aaValue(intNo, intIndex) = aRows(intNo)(intIndex)
+                Next intIndex
+            Next intNo
+            Return aaValue
+        End Function
 
         Public Function Clone() As GraphDatas
             Dim udtCloneGraphData As New GraphDatas(intMaxIndex)
@@ -805,6 +869,7 @@ Module modPublic
         Return (True)
         '
 LoadLogFileError:
+        If Not IsNothing(fs) Then fs.Close()
         Return (False)
     End Function
 
@@ -819,6 +884,7 @@ LoadLogFileError:
         Return (True)
         '
 SaveLogFileError:
+        If Not IsNothing(fs) Then fs.Close()
         Return (False)
     End Function
 
@@ -828,6 +894,7 @@ SaveLogFileError:
         Dim aastrPress(cintMaxGraphNo - 1) As String
         Dim aaintStatus(cintMaxGraphNo - 1) As Integer
         Dim intVersion As Integer
+        Dim intVersionLines As Integer
         Dim intNo As Integer
         Dim intStatus As Integer
         Dim srFileStream As StreamReader
@@ -841,10 +908,12 @@ SaveLogFileError:
 
         srFileStream = New StreamReader(strFileName, Encoding.GetEncoding(0))
         If StrComp(srFileStream.ReadLine(), cstrNonoViewAutoSaveFileHeader) <> 0 Then
+            srFileStream.Close()
             Return (LoadFile_AutoSave Or 1)
         End If
         '
         strValue = srFileStream.ReadLine()
+        intVersionLines += 1
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
@@ -860,6 +929,7 @@ SaveLogFileError:
                 GoTo ReadEnd
         End Select
         strValue = srFileStream.ReadLine()
+        intVersionLines += 1
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
@@ -875,6 +945,7 @@ SaveLogFileError:
                 GoTo ReadEnd
         End Select
         strValue = srFileStream.ReadLine()
+        intVersionLines += 1
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
@@ -890,6 +961,7 @@ SaveLogFileError:
                 GoTo ReadEnd
         End Select
         strValue = srFileStream.ReadLine()
+        intVersionLines += 1
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
@@ -904,6 +976,10 @@ SaveLogFileError:
                 GoTo ReadEnd
         End Select
 ReadEnd:
+        ' A version check that jumps here early leaves the rest of the four version lines unread.
+        For intVersionLines = intVersionLines To 3
+            srFileStream.ReadLine()
+        Next
         '
         strValue = srFileStream.ReadLine()
         If Not IsNumeric(strValue) Then
@@ -1074,6 +1150,7 @@ SavePressError:
         swFileStream = New StreamWriter(gstrAutoSaveFileName, True, Encoding.GetEncoding(0))
 
         If UBound(astrPress) <> UBound(aintStatus) Then
+            swFileStream.Close()
             Return (False)
         End If
 
@@ -1218,6 +1295,7 @@ WriteLogFileError:
         Return (True)
         '
 LoadLogFileError:
+        If Not IsNothing(mstr) Then mstr.Close()
         Return (False)
     End Function
 

@@ -98,6 +98,30 @@ Public Class AdjustTests
     End Sub
 
     <Fact>
+    Public Sub AnOlderModelAfterAPressureModelTakesItsValueAfterAUnitChange()
+        Using New StandInGauge("/dev/ttyUSB44=TG201C", "/dev/ttyUSB45=TG200C")
+            Dim frm As frmNonoView = StandInGauge.MainWindow({}, "/dev/ttyUSB44", "/dev/ttyUSB45")
+            Try
+                ' The unit box stays from the first gauge's layout; the second takes 2.50E-05 after it.
+                Dim lstSeen As List(Of String) = Answering(Sub() Click(frm, "cmdAdjust_Click"),
+                    Sub(f)
+                        Dim dlg As frmAdjustTG102CS = CType(f, frmAdjustTG102CS)
+                        dlg.cboNo.SelectedIndex = 1
+                        dlg.cboUnit.SelectedIndex = 2
+                        dlg.nudZeroOffsetA.Value = 2.5D
+                        dlg.nudZeroOffsetE.Value = -5D
+                        dlg.cmdZeroOffset.PerformClick()
+                        dlg.cmdClose.PerformClick()
+                    End Sub)
+                Assert.Contains("調整を行いました。", lstSeen(1))
+                Assert.Equal(0.000025, ReadBack(frm, 1).dblZeroOffsetAdjust)
+            Finally
+                StandInGauge.CloseMainWindow()
+            End Try
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub AdjustOffersOnlyAdjustableModelsAndNeedsAMeasuringGauge()
         Using New StandInGauge("/dev/ttyUSB44=TG100", "/dev/ttyUSB45=CCTG200", "/dev/ttyUSB46=TG200C:STANDBY")
             Dim frm As frmNonoView = StandInGauge.MainWindow({}, "/dev/ttyUSB44", "/dev/ttyUSB45")

@@ -51,7 +51,29 @@ Public Class FileTests
         Assert.Equal(P(290), LogOf(frm).GetPressString(1, 29))
         Assert.Equal("in the log", Memo(MemosOf(frm), 510))
         Assert.True(Plotted(frm, 1, 5) AndAlso Plotted(frm, 1, 29))
+
+        ' A text file that is no autosave file is refused.
+        Dim strOther As String = Path.Combine(strDir, "notes.TXT")
+        File.WriteAllText(strOther, "some notes")
+        lstSeen = Answering(Sub() Click(frm, "mnuMenuFileOpen_Click"), FileAnswer(strOther), Reply(DialogResult.Yes), Reply(DialogResult.OK))
+        Assert.Contains("エラー。開けませんでした。", lstSeen(2))
         frm.Close()
+    End Sub
+
+    <Fact>
+    Public Sub XmlLogKeepsPointsStatusAndSetPoints()
+        Dim strFile As String = Path.Combine(TempDir(), "log.xml")
+        Dim udtLog As New GraphDatas(50)
+        udtLog.bytUnit = 2
+        udtLog.intStartX = 7
+        udtLog.AddPressString({P(1), "5.00E-06", "", ""}, {2, &H22, 0, 0})
+        udtLog.SetAtackPointDouble(1, 2, 0.003)
+        Assert.True(SaveLogFileXML(strFile, udtLog))
+        Dim udtLoaded As GraphDatas = Nothing
+        Assert.True(LoadLogFileXML(strFile, udtLoaded))
+        Assert.Equal({2, 7, 1, 50}, {CInt(udtLoaded.bytUnit), udtLoaded.intStartX, udtLoaded.intNumber, udtLoaded.intMaxIndex})
+        Assert.Equal({P(1), "5.00E-06", "3.00E-03"}, {udtLoaded.GetPressString(0, 0), udtLoaded.GetPressString(1, 0), udtLoaded.GetAtackPointString(1, 2)})
+        Assert.Equal({&H22, -1}, {udtLoaded.GetStatus(1, 0), udtLoaded.GetStatus(1, 50)})
     End Sub
 
     <Fact>

@@ -89,6 +89,9 @@ Public Class RuleTests
         Assert.Equal({16, 1}, {intBits, udtData.intIncreaseX})
         udtData = load(7, "0")
         Assert.Equal({0, 1}, {intBits, udtData.intIncreaseX})
+        ' An older major version (line 1) skips the other version checks, not the version lines.
+        udtData = load(1, "5")
+        Assert.Equal({0, 1, 100, 1, 3}, {intBits, CInt(udtData.bytUnit), udtData.intStartX, udtData.intIncreaseX, udtData.intNumber})
     End Sub
 
     <Fact>
@@ -153,6 +156,10 @@ Public Class RuleTests
             End Function
         Assert.True(red(0.2, 162) AndAlso red(5.5, 90) AndAlso red(25, 18))
         Assert.False(red(5.5, 162))
+        ' Drawn again at another value, the dial keeps only the new needle.
+        DrawAnalogMeterValue(pic, 0.2)
+        Dim ptUp As Point = DEG2Point(90, ptO, 50)
+        Assert.NotEqual(Color.Red.ToArgb(), CType(pic.Image, Bitmap).GetPixel(ptUp.X, ptUp.Y).ToArgb())
         ' The arc runs from 162° to 18°; the marks 1 .. 10 cross it every 16° (mark 5 at 98°).
         Dim ink As Func(Of Double, Integer, Boolean) = Function(dblDegree, intRadius) CType(pic.Image, Bitmap).GetPixel(DEG2Point(dblDegree, ptO, intRadius).X, DEG2Point(dblDegree, ptO, intRadius).Y).A > 128
         Assert.True(ink(160, r) AndAlso ink(20, r) AndAlso ink(98, r + 3))

@@ -56,4 +56,22 @@ Public Class SettingsRoundTripTests
         End Using
     End Sub
 
+    <Fact>
+    Public Sub WriteFlagsARefusedSetPointOnItsOwnBit()
+        Using New StandInGauge("/dev/ttyUSB80=TG200C")
+            Dim frm As frmNonoView = StandInGauge.MainWindow({0}, "/dev/ttyUSB80")
+            Try
+                CallPrivate(frm, "InitialComm", 0)
+                Dim st As New Settings
+                Assert.Equal(0, CInt(CallPrivate(frm, "GetSettingSingle", 0, st, False)))
+                ' Unit is bit 1, tough mode 2, set point 1 4 and set point 2 8, whatever is sent.
+                st.dblSP2AtackPoint = st.dblSP2ReleasePoint * 2
+                Assert.Equal(8, CInt(CallPrivate(frm, "SetSettingSingle", 0, st)))
+                CallPrivate(frm, "CloseComm", 0)
+            Finally
+                StandInGauge.CloseMainWindow()
+            End Try
+        End Using
+    End Sub
+
 End Class

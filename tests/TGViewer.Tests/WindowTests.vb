@@ -51,6 +51,10 @@ Public Class WindowTests
             Dim dlgAgain As frmCommPort = TGViewer.My.MyProject.Forms.frmCommPort
             dlgAgain.LoadCommPort(IO.Ports.SerialPort.GetPortNames())
             Assert.Equal({strPort, "3"}, {dlgAgain.cboNo2Port.Text, CStr(dlgAgain.nudTimer.Value)})
+            ' A saved port is found by its whole name, not as the start of one listed before it.
+            gastrCommPort(0) = "/dev/ttyUSB1"
+            dlgAgain.LoadCommPort({"/dev/ttyUSB10", "/dev/ttyUSB1"})
+            Assert.Equal("/dev/ttyUSB1", dlgAgain.cboNo1Port.Text)
         Finally
             SaveNoGauges()
             LoadMySettings()
