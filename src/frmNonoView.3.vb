@@ -66,10 +66,10 @@ Partial Public Class frmNonoView
 					   intPrevX <> Integer.MinValue AndAlso _
 					   intPrevY <> Integer.MinValue Then
 						' A segment takes the flagged pen if either endpoint has the flag. The
-						' cintLabelXOffsetX bit takes priority over cintLabelXOffsetY1st.
-						If (intPrevStatus <> -1 AndAlso (intPrevStatus And cintLabelXOffsetX) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And cintLabelXOffsetX) <> 0) Then
+						' &H40 (degas) bit takes priority over the &H20 (tough mode) bit.
+						If (intPrevStatus <> -1 AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H40) <> 0) Then
 							objGraphics.DrawLine(maapenNono(lintY, 2), intLastX, intLastY, intPrevX, intPrevY)
-						ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And cintLabelXOffsetY1st) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And cintLabelXOffsetY1st) <> 0) Then
+						ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H20) <> 0) Then
 							objGraphics.DrawLine(maapenNono(lintY, 1), intLastX, intLastY, intPrevX, intPrevY)
 						Else
 							objGraphics.DrawLine(maapenNono(lintY, 0), intLastX, intLastY, intPrevX, intPrevY)
@@ -409,9 +409,9 @@ Partial Public Class frmNonoView
 				   aptPoint.Y <> Integer.MinValue Then
 					' The flag test is symmetric, so the swapped Prev/Last naming does not change
 					' the chosen pen.
-					If (intPrevStatus <> -1 AndAlso (intPrevStatus And cintLabelXOffsetX) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And cintLabelXOffsetX) <> 0) Then
+					If (intPrevStatus <> -1 AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H40) <> 0) Then
 						objGraphics.DrawLine(maapenNono(lintY, 2), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
-					ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And cintLabelXOffsetY1st) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And cintLabelXOffsetY1st) <> 0) Then
+					ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H20) <> 0) Then
 						objGraphics.DrawLine(maapenNono(lintY, 1), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
 					Else
 						objGraphics.DrawLine(maapenNono(lintY, 0), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)

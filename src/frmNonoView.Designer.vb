@@ -207,7 +207,7 @@ Partial Class frmNonoView
         Me.cboMaxY.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
         Me.cboMaxY.FormattingEnabled = True
         Me.cboMaxY.Items.AddRange(New Object() {"+5", "+4", "+3", "+2", "+1", "00", "-1", "-2", "-3", "-4", "-5", "-6", "-7", "-8", "-9"})
-        Me.cboMaxY.Location = New System.Drawing.Point(56, cintLabelXOffsetY1st)
+        Me.cboMaxY.Location = New System.Drawing.Point(56, 32)
         Me.cboMaxY.Name = "cboMaxY"
         Me.cboMaxY.Size = New System.Drawing.Size(48, 20)
         Me.cboMaxY.TabIndex = 3
@@ -216,7 +216,7 @@ Partial Class frmNonoView
         '
         Me.lblMaxYLabel.AutoSize = True
         Me.lblMaxYLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
-        Me.lblMaxYLabel.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 36)
+        Me.lblMaxYLabel.Location = New System.Drawing.Point(32, 36)
         Me.lblMaxYLabel.Name = "lblMaxYLabel"
         Me.lblMaxYLabel.Size = New System.Drawing.Size(26, 12)
         Me.lblMaxYLabel.TabIndex = 2
@@ -227,7 +227,7 @@ Partial Class frmNonoView
         Me.lblMinYLabel.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
         Me.lblMinYLabel.AutoSize = True
         Me.lblMinYLabel.Font = New System.Drawing.Font("MS UI Gothic", 9.0!)
-        Me.lblMinYLabel.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 276)
+        Me.lblMinYLabel.Location = New System.Drawing.Point(32, 276)
         Me.lblMinYLabel.Name = "lblMinYLabel"
         Me.lblMinYLabel.Size = New System.Drawing.Size(26, 12)
         Me.lblMinYLabel.TabIndex = 4
@@ -287,7 +287,7 @@ Partial Class frmNonoView
         'cmdStartMesure
         '
         Me.cmdStartMesure.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.cmdStartMesure.Location = New System.Drawing.Point(40, cIntReadTimeout)
+        Me.cmdStartMesure.Location = New System.Drawing.Point(40, 360)
         Me.cmdStartMesure.Name = "cmdStartMesure"
         Me.cmdStartMesure.Size = New System.Drawing.Size(104, 24)
         Me.cmdStartMesure.TabIndex = 15
@@ -333,7 +333,7 @@ Partial Class frmNonoView
         'cmdStartGraph
         '
         Me.cmdStartGraph.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.cmdStartGraph.Location = New System.Drawing.Point(344, cIntReadTimeout)
+        Me.cmdStartGraph.Location = New System.Drawing.Point(344, 360)
         Me.cmdStartGraph.Name = "cmdStartGraph"
         Me.cmdStartGraph.Size = New System.Drawing.Size(96, 24)
         Me.cmdStartGraph.TabIndex = 21
@@ -343,7 +343,7 @@ Partial Class frmNonoView
         'cmdSetting
         '
         Me.cmdSetting.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
-        Me.cmdSetting.Location = New System.Drawing.Point(456, cIntReadTimeout)
+        Me.cmdSetting.Location = New System.Drawing.Point(456, 360)
         Me.cmdSetting.Name = "cmdSetting"
         Me.cmdSetting.Size = New System.Drawing.Size(88, 24)
         Me.cmdSetting.TabIndex = 23
@@ -353,7 +353,7 @@ Partial Class frmNonoView
         'cmdStartToughMode
         '
         Me.cmdStartToughMode.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.cmdStartToughMode.Location = New System.Drawing.Point(152, cIntReadTimeout)
+        Me.cmdStartToughMode.Location = New System.Drawing.Point(152, 360)
         Me.cmdStartToughMode.Name = "cmdStartToughMode"
         Me.cmdStartToughMode.Size = New System.Drawing.Size(88, 24)
         Me.cmdStartToughMode.TabIndex = 17
@@ -363,7 +363,7 @@ Partial Class frmNonoView
         'cmdStartDeGas
         '
         Me.cmdStartDeGas.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Left), System.Windows.Forms.AnchorStyles)
-        Me.cmdStartDeGas.Location = New System.Drawing.Point(248, cIntReadTimeout)
+        Me.cmdStartDeGas.Location = New System.Drawing.Point(248, 360)
         Me.cmdStartDeGas.Name = "cmdStartDeGas"
         Me.cmdStartDeGas.Size = New System.Drawing.Size(88, 24)
         Me.cmdStartDeGas.TabIndex = 19
@@ -789,7 +789,7 @@ Partial Class frmNonoView
         '
         Me.cmdAdjust.Anchor = CType((System.Windows.Forms.AnchorStyles.Bottom Or System.Windows.Forms.AnchorStyles.Right), System.Windows.Forms.AnchorStyles)
         Me.cmdAdjust.ImeMode = System.Windows.Forms.ImeMode.NoControl
-        Me.cmdAdjust.Location = New System.Drawing.Point(544, cIntReadTimeout)
+        Me.cmdAdjust.Location = New System.Drawing.Point(544, 360)
         Me.cmdAdjust.Name = "cmdAdjust"
         Me.cmdAdjust.Size = New System.Drawing.Size(40, 24)
         Me.cmdAdjust.TabIndex = 24
@@ -853,7 +853,7 @@ Partial Class frmNonoView
         Me.lblPress3StateTough.Location = New System.Drawing.Point(52, 80)
         Me.lblPress3StateTough.Name = "lblPress3StateTough"
         Me.lblPress3StateTough.Size = New System.Drawing.Size(17, 12)
-        Me.lblPress3StateTough.TabIndex = cintLabelXOffsetX
+        Me.lblPress3StateTough.TabIndex = 64
         Me.lblPress3StateTough.Text = "●"
         Me.lblPress3StateTough.Visible = False
         '
@@ -902,7 +902,7 @@ Partial Class frmNonoView
         Me.lblPress3DGS.BackColor = System.Drawing.Color.Transparent
         Me.lblPress3DGS.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress3DGS.ForeColor = System.Drawing.Color.White
-        Me.lblPress3DGS.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 108)
+        Me.lblPress3DGS.Location = New System.Drawing.Point(32, 108)
         Me.lblPress3DGS.Name = "lblPress3DGS"
         Me.lblPress3DGS.Size = New System.Drawing.Size(31, 12)
         Me.lblPress3DGS.TabIndex = 51
@@ -967,7 +967,7 @@ Partial Class frmNonoView
         Me.lblPress1TM.Location = New System.Drawing.Point(0, 28)
         Me.lblPress1TM.Name = "lblPress1TM"
         Me.lblPress1TM.Size = New System.Drawing.Size(23, 12)
-        Me.lblPress1TM.TabIndex = cintLabelXOffsetY1st
+        Me.lblPress1TM.TabIndex = 32
         Me.lblPress1TM.Text = "TM"
         '
         'lblPress2TM
@@ -988,7 +988,7 @@ Partial Class frmNonoView
         Me.lblPress1EMI.BackColor = System.Drawing.Color.Transparent
         Me.lblPress1EMI.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress1EMI.ForeColor = System.Drawing.Color.White
-        Me.lblPress1EMI.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 14)
+        Me.lblPress1EMI.Location = New System.Drawing.Point(32, 14)
         Me.lblPress1EMI.Name = "lblPress1EMI"
         Me.lblPress1EMI.Size = New System.Drawing.Size(27, 12)
         Me.lblPress1EMI.TabIndex = 30
@@ -1111,7 +1111,7 @@ Partial Class frmNonoView
         Me.lblPress2EMI.BackColor = System.Drawing.Color.Transparent
         Me.lblPress2EMI.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress2EMI.ForeColor = System.Drawing.Color.White
-        Me.lblPress2EMI.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 54)
+        Me.lblPress2EMI.Location = New System.Drawing.Point(32, 54)
         Me.lblPress2EMI.Name = "lblPress2EMI"
         Me.lblPress2EMI.Size = New System.Drawing.Size(27, 12)
         Me.lblPress2EMI.TabIndex = 39
@@ -1135,7 +1135,7 @@ Partial Class frmNonoView
         Me.lblPress3EMI.BackColor = System.Drawing.Color.Transparent
         Me.lblPress3EMI.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress3EMI.ForeColor = System.Drawing.Color.White
-        Me.lblPress3EMI.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 94)
+        Me.lblPress3EMI.Location = New System.Drawing.Point(32, 94)
         Me.lblPress3EMI.Name = "lblPress3EMI"
         Me.lblPress3EMI.Size = New System.Drawing.Size(27, 12)
         Me.lblPress3EMI.TabIndex = 48
@@ -1190,7 +1190,7 @@ Partial Class frmNonoView
         Me.lblPress4DGS.AutoSize = True
         Me.lblPress4DGS.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress4DGS.ForeColor = System.Drawing.Color.White
-        Me.lblPress4DGS.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 148)
+        Me.lblPress4DGS.Location = New System.Drawing.Point(32, 148)
         Me.lblPress4DGS.Name = "lblPress4DGS"
         Me.lblPress4DGS.Size = New System.Drawing.Size(31, 12)
         Me.lblPress4DGS.TabIndex = 60
@@ -1213,7 +1213,7 @@ Partial Class frmNonoView
         Me.lblPress1DGS.BackColor = System.Drawing.Color.Transparent
         Me.lblPress1DGS.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress1DGS.ForeColor = System.Drawing.Color.White
-        Me.lblPress1DGS.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 28)
+        Me.lblPress1DGS.Location = New System.Drawing.Point(32, 28)
         Me.lblPress1DGS.Name = "lblPress1DGS"
         Me.lblPress1DGS.Size = New System.Drawing.Size(31, 12)
         Me.lblPress1DGS.TabIndex = 33
@@ -1237,7 +1237,7 @@ Partial Class frmNonoView
         Me.lblPress2DGS.BackColor = System.Drawing.Color.Transparent
         Me.lblPress2DGS.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress2DGS.ForeColor = System.Drawing.Color.White
-        Me.lblPress2DGS.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 68)
+        Me.lblPress2DGS.Location = New System.Drawing.Point(32, 68)
         Me.lblPress2DGS.Name = "lblPress2DGS"
         Me.lblPress2DGS.Size = New System.Drawing.Size(31, 12)
         Me.lblPress2DGS.TabIndex = 42
@@ -1260,7 +1260,7 @@ Partial Class frmNonoView
         Me.lblPress4EMI.AutoSize = True
         Me.lblPress4EMI.Font = New System.Drawing.Font("MS UI Gothic", 9.0!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(128, Byte))
         Me.lblPress4EMI.ForeColor = System.Drawing.Color.White
-        Me.lblPress4EMI.Location = New System.Drawing.Point(cintLabelXOffsetY1st, 134)
+        Me.lblPress4EMI.Location = New System.Drawing.Point(32, 134)
         Me.lblPress4EMI.Name = "lblPress4EMI"
         Me.lblPress4EMI.Size = New System.Drawing.Size(27, 12)
         Me.lblPress4EMI.TabIndex = 57
