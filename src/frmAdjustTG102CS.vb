@@ -59,8 +59,8 @@ Public Class frmAdjustTG102CS
         Dim strPress As String
         Dim strStr() As String
         _intNo = intNo
-        ' Version &H1030100 offers only automatic full-scale and zero-offset adjustment.
-        If gaudtSetting(intNo).intTGVer = &H1030100 Then
+        ' cintVersionTG301C offers only automatic full-scale and zero-offset adjustment.
+        If gaudtSetting(intNo).intTGVer = cintVersionTG301C Then
             optFullScaleManual.Enabled = False
             optZeroOffsetManual.Enabled = False
             optFullScaleAuto.Checked = True
@@ -80,10 +80,10 @@ Public Class frmAdjustTG102CS
 
         ' Only these versions have the emission button. Any shtEmission value other than 1 is
         ' captioned as ON.
-        If gaudtSetting(intNo).intTGVer = &H1020001 Or _
-            gaudtSetting(intNo).intTGVer = &H1020100 Or _
-            gaudtSetting(intNo).intTGVer = &H1010201 Or _
-            gaudtSetting(intNo).intTGVer = &H1030100 Then
+        If gaudtSetting(intNo).intTGVer = cintVersionTG200C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG201C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG102C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG301C Then
             btnAEMSetting.Visible = True
 
             Select Case gaudtSetting(intNo).shtEmission
@@ -100,11 +100,11 @@ Public Class frmAdjustTG102CS
 
         ' These versions take the zero offset as a pressure, so the gauge's current pressure is
         ' read to fill the spinners.
-        If gaudtSetting(intNo).intTGVer = &H1020100 Or _
-            gaudtSetting(intNo).intTGVer = &H1020101 Or _
-            gaudtSetting(intNo).intTGVer = &H1030000 Or _
-            gaudtSetting(intNo).intTGVer = &H1030100 Or _
-            gaudtSetting(intNo).intTGVer = &H1030001 Then
+        If gaudtSetting(intNo).intTGVer = cintVersionTG201C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG201P Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG300C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG301C Or _
+            gaudtSetting(intNo).intTGVer = cintVersionTG300P Then
             _dblPaPressure = 0.0
             _unit = UnitNo.Pa
             ' The expected reply has four fields, mantissa, exponent and unit after "PRS". For
@@ -141,7 +141,7 @@ Public Class frmAdjustTG102CS
             ' Changing the index fires cboUnit_SelectedIndexChanged, which reads the pressure back
             ' from the spinners. They must already show it at this point.
             cboUnit.SelectedIndex = _unit
-            If gaudtSetting(intNo).intTGVer <> &H1030100 Then
+            If gaudtSetting(intNo).intTGVer <> cintVersionTG301C Then
                 lblZeroOffsetValue.Text = "(調整値:" & Format(gaudtSetting(intNo).dblZeroOffsetAdjust, "0.00E00") & ")" & vbCrLf & "※設定した圧力とは異なります。"
                 lblZeroOffsetValue.Visible = True
             End If
@@ -165,8 +165,8 @@ Public Class frmAdjustTG102CS
         Else
             nudTempSensor.Value = gaudtSetting(intNo).dblTempSensorAdjust
         End If
-        If gaudtSetting(intNo).intTGVer <> &H1030100 Then
-            ' The full-scale spinner accepts 0.7 to 2.0. Version &H1030100 is skipped because it
+        If gaudtSetting(intNo).intTGVer <> cintVersionTG301C Then
+            ' The full-scale spinner accepts 0.7 to 2.0. cintVersionTG301C is skipped because it
             ' has no manual full scale.
             If CDec(gaudtSetting(intNo).dblFullScaleAdjust) < nudFullScale.Minimum Or CDec(gaudtSetting(intNo).dblFullScaleAdjust) > nudFullScale.Maximum Then
                 MsgBox("FullScale調整値が範囲外の設定のため、1を表示します。")
@@ -276,11 +276,11 @@ Public Class frmAdjustTG102CS
     ''' _unit.
     ''' </summary>
     Private Sub SetZeroOffsetLimit()
-        If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-            gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-            gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-            gaudtSetting(_intNo).intTGVer = &H1030100 Or _
-            gaudtSetting(_intNo).intTGVer = &H1030001 Then
+        If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG301C Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then
             optZeroOffsetManual.Text = "手動(圧力指定)"
             nudFullScale.DecimalPlaces = 4
             nudFullScale.Increment = 0.0001
@@ -375,12 +375,12 @@ Public Class frmAdjustTG102CS
         Dim RecStr As String
 
         If IsNumeric(cboNo.Text) Then
-            If gaudtSetting(_intNo).intTGVer = &H1030100 Then
+            If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
                 RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "tempset " & Format(nudTempSensor.Value, "0.0"))
             Else
                 RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN TEMP SET " & Format(nudTempSensor.Value, "0.0"))
             End If
-            If gaudtSetting(_intNo).intTGVer = &H1030100 Then
+            If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
                 If InStr(UCase(RecStr), "NG:") > 0 Or Len(RecStr) = 0 Then
                     MsgBox("調整ができませんでした。")
                 Else
@@ -411,25 +411,25 @@ Public Class frmAdjustTG102CS
             If optFullScaleManual.Checked = False Then   '自動
                 ' _intNo matches cboNo, because the selection handler passes the same index to
                 ' LoadSetting.
-                If gaudtSetting(_intNo).intTGVer = &H1030100 Then
+                If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "fullset")
                 Else
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN FULL SET AUTO")
                 End If
             Else '手動
-                If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-            gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-            gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-                    gaudtSetting(_intNo).intTGVer = &H1030100 Or _
-                    gaudtSetting(_intNo).intTGVer = &H1030001 Then
+                If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+            gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+                    gaudtSetting(_intNo).intTGVer = cintVersionTG301C Or _
+                    gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN FULL SET " & Format(nudFullScale.Value, "0.0000"))
                 Else
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN FULL SET " & Format(nudFullScale.Value, "0.000"))
                 End If
             End If
-            ' Version &H1030100 reports failure with "NG:" and the others with "ERROR". An empty
+            ' cintVersionTG301C reports failure with "NG:" and the others with "ERROR". An empty
             ' reply counts as failure in both cases.
-            If gaudtSetting(_intNo).intTGVer = &H1030100 Then
+            If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
                 If InStr(UCase(RecStr), "NG:") > 0 Or Len(RecStr) = 0 Then
                     MsgBox("調整ができませんでした。")
                 Else
@@ -460,11 +460,11 @@ Public Class frmAdjustTG102CS
         ' Runs first so the range checks and the PSET command use the value the spinners show.
         SetPaPressure()
 
-        If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-    gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-    gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-    gaudtSetting(_intNo).intTGVer = &H1030100 Or _
-    gaudtSetting(_intNo).intTGVer = &H1030001 Then
+        If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG301C Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then
             ' The spinner limits can still produce values beyond PaMin/PaMax, so those values are
             ' rejected here.
             If _dblPaPressure < PaMin Then
@@ -476,8 +476,8 @@ Public Class frmAdjustTG102CS
                 Exit Sub
             End If
         End If
-        If gaudtSetting(_intNo).intTGVer = &H1030100 Then
-            ' Version &H1030100 always sends zeroset, since its manual option is disabled.
+        If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
+            ' cintVersionTG301C always sends zeroset, since its manual option is disabled.
             RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "zeroset")
             aryStr = Split(RecStr, " ")
 
@@ -493,11 +493,11 @@ Public Class frmAdjustTG102CS
             If optZeroOffsetManual.Checked = False Then   '自動
                 RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN ZERO SET AUTO")
             Else '手動
-                If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-        gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-        gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-        gaudtSetting(_intNo).intTGVer = &H1030100 Or _
-        gaudtSetting(_intNo).intTGVer = &H1030001 Then   ' 圧力
+                If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+        gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+        gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+        gaudtSetting(_intNo).intTGVer = cintVersionTG301C Or _
+        gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then   ' 圧力
                     ' Sends the pressure in Pa. The gauge derives its own adjustment value, which
                     ' is why it is read back afterwards.
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN ZERO PSET " & Format(_dblPaPressure, "0.00 E0"))
@@ -509,10 +509,10 @@ Public Class frmAdjustTG102CS
                 MsgBox("調整ができませんでした。")
             Else
                 MsgBox("調整を行いました。")
-                If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-                    gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-                    gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-                    gaudtSetting(_intNo).intTGVer = &H1030001 Then
+                If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+                    gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+                    gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+                    gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then
                     ' The reply is expected as "PRN" followed by three fields, with the mantissa
                     ' and exponent in the last two. Any other reply shows "-".
                     RecStr = frmNonoView.PublicSendCommand(CInt(cboNo.Text) - 1, "PRN ZERO")
@@ -558,10 +558,10 @@ Public Class frmAdjustTG102CS
     ''' the layout.
     ''' </summary>
     Private Sub frmAdjustTG102CS_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
-        If gaudtSetting(_intNo).intTGVer = &H1020100 Or _
-    gaudtSetting(_intNo).intTGVer = &H1020101 Or _
-    gaudtSetting(_intNo).intTGVer = &H1030000 Or _
-    gaudtSetting(_intNo).intTGVer = &H1030001 Then
+        If gaudtSetting(_intNo).intTGVer = cintVersionTG201C Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG201P Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG300C Or _
+    gaudtSetting(_intNo).intTGVer = cintVersionTG300P Then
             Label1.Visible = True
             cboUnit.Visible = True
             optZeroOffsetManual.Text = "手動(圧力指定)"
@@ -570,7 +570,7 @@ Public Class frmAdjustTG102CS
             fraZeroOffset.Size = New Size(CInt(534 * CurrentAutoScaleDimensions.Width / 6), CInt(159 * CurrentAutoScaleDimensions.Height / 12))
             lblTempSensorLabel.Text = "温度調整を行う場合は下記手順で行ってください。" & vbCrLf & "　１．大気圧で測定を開始する" & vbCrLf & "　２．大気圧で３０分以上放置する" & vbCrLf & "　３．現在のゲージ温度（または室温）を設定する"
         Else
-            If gaudtSetting(_intNo).intTGVer = &H1030100 Then
+            If gaudtSetting(_intNo).intTGVer = cintVersionTG301C Then
                 cboUnit.Visible = False
                 Label1.Visible = False
                 optZeroOffsetManual.Enabled = False

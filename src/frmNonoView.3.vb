@@ -473,7 +473,7 @@ Partial Public Class frmNonoView
 	''' <param name="bytYUnit">Unit</param>
 	''' <param name="bytXUnit">Unit</param>
 	''' <param name="intVersion">Version</param>
-	Private Sub SetPressUnits(Optional ByRef bytYUnit As Byte = 0, Optional ByRef bytXUnit As Byte = 0, Optional ByVal intVersion As Integer = &H1010000)
+	Private Sub SetPressUnits(Optional ByRef bytYUnit As Byte = 0, Optional ByRef bytXUnit As Byte = 0, Optional ByVal intVersion As Integer = cintVersionTG100)
 
 		' The flag stays raised while the lists are rebuilt and selections set. It is cleared just
 		' before the single full redraw.
@@ -791,7 +791,7 @@ PART_ERR:
 
 		' The result never falls below this starting value. Devices whose settings could not be
 		' read are skipped.
-		GetTGVersions = &H1030000
+		GetTGVersions = cintVersionTG300C
 
 		For intLoop = 0 To 3
 			If GetSettingSingle(intLoop, typSetting, True) = 0 Then

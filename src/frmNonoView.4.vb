@@ -97,51 +97,51 @@ Partial Public Class frmNonoView
                     End If
                     Select Case UCase(strCheck)
                         Case "100"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 '1.01.00.00
+                            udtSetting.intTGVer = cintVersionTG100 '1.01.00.00
                             intError = 0
                         Case "101", "101S"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 1 * 2 ^ 8 + 0 '1.01.01.00
+                            udtSetting.intTGVer = cintVersionTG101 '1.01.01.00
                             intError = 0
                         Case "102", "102S"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0  '1.01.02.00
+                            udtSetting.intTGVer = cintVersionTG102S  '1.01.02.00
                             intError = 0
                         Case "102C"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1  '1.01.02.01
+                            udtSetting.intTGVer = cintVersionTG102C  '1.01.02.01
                             intError = 0
                         Case "200C"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 '1.02.00.01
+                            udtSetting.intTGVer = cintVersionTG200C '1.02.00.01
                             intError = 0
                         Case "100S"
-                            udtSetting.intTGVer = 2 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 '2.01.00.00
+                            udtSetting.intTGVer = cintVersionCCTG100S '2.01.00.00
                             intError = 0
                         Case "110S"
-                            udtSetting.intTGVer = 2 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 '2.01.00.00
+                            udtSetting.intTGVer = cintVersionCCTG100S '2.01.00.00
                             intError = 0
                         Case "200P"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 '1.02.00.02
+                            udtSetting.intTGVer = cintVersionTG200P '1.02.00.02
                             intError = 0
                         Case "200"
                             If ReturnString(1) = "ColdCathode" Then
-                                udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 '2.02.00.00
+                                udtSetting.intTGVer = cintVersionCCTG200 '2.02.00.00
                             Else
-                                udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 '1.02.00.03
+                                udtSetting.intTGVer = cintVersionTG200 '1.02.00.03
                             End If
 
                             intError = 0
                         Case "201C"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 '1.02.01.00
+                            udtSetting.intTGVer = cintVersionTG201C '1.02.01.00
                             intError = 0
                         Case "201P"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 '1.02.01.01
+                            udtSetting.intTGVer = cintVersionTG201P '1.02.01.01
                             intError = 0
                         Case "300C"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 '1.03.00.00
+                            udtSetting.intTGVer = cintVersionTG300C '1.03.00.00
                             intError = 0
                         Case "301C"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 '1.03.01.00
+                            udtSetting.intTGVer = cintVersionTG301C '1.03.01.00
                             intError = 0
                         Case "300P"
-                            udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 '1.03.00.01
+                            udtSetting.intTGVer = cintVersionTG300P '1.03.00.01
                             intError = 0
                     End Select
                 Else
@@ -229,9 +229,9 @@ Partial Public Class frmNonoView
 
 
         '-----------------------------------------------------------------
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             'TGM　をコマンド可能機種から削除
         Else
             'Tough gauge
@@ -239,7 +239,7 @@ Partial Public Class frmNonoView
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
             If Len(strTemp) > 0 Then
-                If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+                If udtSetting.intTGVer = cintVersionTG100 Then
                     '[TGM]というコマンド構造の時．
                     If UBound(ReturnString) = 3 Then
                         If UCase(ReturnString(0)) = "TGM" Then
@@ -267,12 +267,12 @@ Partial Public Class frmNonoView
                     End If
 
 
-                ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Then
+                ElseIf udtSetting.intTGVer = cintVersionTG200P Then
                     'TGMが存在しない時
                     intError = intError And Not intErrorBit
-                ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Then
+                ElseIf udtSetting.intTGVer = cintVersionTG201P Then
                     intError = intError And Not intErrorBit
-                ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+                ElseIf udtSetting.intTGVer = cintVersionTG300P Then
                     'TGMが存在しない時
                     intError = intError And Not intErrorBit
                 Else
@@ -319,7 +319,7 @@ Partial Public Class frmNonoView
         ' 32).
         intErrorBit *= 2
         'SP1
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then 'UIの表示に差があるため．他プログラムも必要なし(Config 64でPa,Torr同値になっているので)
+        If udtSetting.intTGVer = cintVersionCCTG200 Or udtSetting.intTGVer = cintVersionTG301C Then 'UIの表示に差があるため．他プログラムも必要なし(Config 64でPa,Torr同値になっているので)
             '手動で確認
             TrimmedData = SendCommandTriple(intNo, "SP1", 3)
             intError = intError Or intErrorBit
@@ -442,16 +442,16 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'GAS
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG102S Or _
+        udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG200 Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG301C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "GAS")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -489,13 +489,13 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'GAS IUSR
-        If (udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0) And _
+        If (udtSetting.intTGVer = cintVersionTG102S Or _
+        udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200 Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG301C) And _
         udtSetting.bytGas = 5 Then
             strTemp = SendCommandSingle(intNo, "GAS IUSR")
             intError = intError Or intErrorBit
@@ -522,14 +522,14 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'GAS PUSR
-        If (udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1) And _
+        If (udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG301C Or _
+        udtSetting.intTGVer = cintVersionTG300P) And _
             udtSetting.bytGas = 5 Then
             strTemp = SendCommandSingle(intNo, "GAS PUSR")
             intError = intError Or intErrorBit
@@ -557,7 +557,7 @@ Partial Public Class frmNonoView
         intErrorBit *= 2
         'DVN
         '音源への対応で使用される予定．
-        If udtSetting.intTGVer <> 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 And udtSetting.intTGVer <> 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer <> cintVersionCCTG200 And udtSetting.intTGVer <> cintVersionTG301C Then
             'DVN
             strTemp = SendCommandSingle(intNo, "DVN")
             intError = intError Or intErrorBit
@@ -595,11 +595,11 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'AEM
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG301C Then
             ' Models with AEM start from 1 (on). The token is compared without UCase, so anything
             ' other than upper-case OFF or ON keeps 1 with the bit set. Models in neither this
             ' list nor the EMI list keep shtEmission at 50 and never set this bit.
@@ -633,11 +633,11 @@ Partial Public Class frmNonoView
 
             End If
 
-        ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Then   '100,101,102
-            If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Then
+        ElseIf udtSetting.intTGVer = cintVersionTG100 Or _
+            udtSetting.intTGVer = cintVersionTG101 Or _
+            udtSetting.intTGVer = cintVersionTG102S Or _
+            udtSetting.intTGVer = cintVersionTG200 Then   '100,101,102
+            If udtSetting.intTGVer = cintVersionTG102S Then
                 udtSetting.shtEmission = 0  '102はEmissionが付加されたコマンド　
             End If
             strTemp = SendCommandSingle(intNo, "EMI")
@@ -683,7 +683,7 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'OUT 1
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then   '100
+        If udtSetting.intTGVer = cintVersionTG100 Then   '100
             udtSetting.bytAnalog = 0
         End If
         ' OUT is sent to every model, including an unrecognized one. Both names and digits are
@@ -714,7 +714,7 @@ Partial Public Class frmNonoView
                     End Select
 
                     '[Out3]のコマンドの存在
-                    If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+                    If udtSetting.intTGVer = cintVersionCCTG200 Then
                         strCheck = UCase(ReturnString(2))
                         Select Case strCheck
                             Case "MAN", "0"
@@ -747,8 +747,8 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'AGL　手動で確認
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then   '100,101
+        If udtSetting.intTGVer = cintVersionTG100 Or _
+        udtSetting.intTGVer = cintVersionTG101 Then   '100,101
             strTemp = SendCommandSingle(intNo, "AGL")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -787,11 +787,11 @@ Partial Public Class frmNonoView
         intErrorBit *= 2
         intErrorBit *= 2
         'STY
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG301C Then
             strTemp = SendCommandSingle(intNo, "STY")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -820,7 +820,7 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'COMB
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG200 Then
             strTemp = SendCommandSingle(intNo, "COMB")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -866,7 +866,7 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'configコマンドの入手
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG200 Then
             'CONFIG 81
             TrimmedData = SendCommandTriple(intNo, "config 81", 2)
             intError = intError Or intErrorBit
@@ -913,13 +913,13 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'PRN　TEMP
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "PRN TEMP")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -951,7 +951,7 @@ Partial Public Class frmNonoView
                 GoTo ENDFUNC
             End If
 
-        ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        ElseIf udtSetting.intTGVer = cintVersionTG301C Then
             TrimmedData = SendCommandTriple(intNo, "config 21", 2)
             intError = intError Or intErrorBit
             ReturnString = Split(TrimmedData(0), " ")
@@ -969,13 +969,13 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'PRN　FULL
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "PRN FULL")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -996,7 +996,7 @@ Partial Public Class frmNonoView
                 GoTo ENDFUNC
             End If
 
-        ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        ElseIf udtSetting.intTGVer = cintVersionTG301C Then
             TrimmedData = SendCommandTriple(intNo, "config 27", 2)           '配列1番目に入る
             intError = intError Or intErrorBit
             ReturnString = Split(TrimmedData(0), " ")
@@ -1012,13 +1012,13 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'PRN ZERO
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-            udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG102C Or _
+            udtSetting.intTGVer = cintVersionTG200C Or _
+            udtSetting.intTGVer = cintVersionTG200P Or _
+            udtSetting.intTGVer = cintVersionTG201P Or _
+            udtSetting.intTGVer = cintVersionTG201C Or _
+            udtSetting.intTGVer = cintVersionTG300C Or _
+            udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "PRN ZERO")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1039,7 +1039,7 @@ Partial Public Class frmNonoView
                 GoTo ENDFUNC
             End If
 
-        ElseIf udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        ElseIf udtSetting.intTGVer = cintVersionTG301C Then
             TrimmedData = SendCommandTriple(intNo, "config 26", 2)           'config#の使用
             intError = intError Or intErrorBit
             ReturnString = Split(TrimmedData(0), " ")
@@ -1056,9 +1056,9 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'ECT
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 2 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Then   '100では使用できない
+        If udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionCCTG100S Or _
+        udtSetting.intTGVer = cintVersionTG200P Then   '100では使用できない
             strTemp = SendCommandSingle(intNo, "ECT")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1087,16 +1087,16 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'AVE
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 2 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 1 * 2 ^ 16 + 2 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionCCTG100S Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG200 Or _
+        udtSetting.intTGVer = cintVersionTG102C Or _
+        udtSetting.intTGVer = cintVersionTG102S Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "AVE")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1138,13 +1138,13 @@ Partial Public Class frmNonoView
         'さすため，そこでエラーがユーザーに通知されてしまう．よって分けておく．
         intErrorBit *= 2
         'AVE USR
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 2 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG200C Or _
+        udtSetting.intTGVer = cintVersionTG200P Or _
+        udtSetting.intTGVer = cintVersionTG200 Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             strTemp = SendCommandSingle(intNo, "AVE USR GET")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1172,10 +1172,10 @@ Partial Public Class frmNonoView
 
         intErrorBit *= 2
         'BPS
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 1 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 1 Then
+        If udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG201P Or _
+        udtSetting.intTGVer = cintVersionTG300C Or _
+        udtSetting.intTGVer = cintVersionTG300P Then
             ' Only 38400, 19200 and 9600 are recognized. Any other rate leaves intBaudRate
             ' untouched and the bit set.
             strTemp = SendCommandSingle(intNo, "BPS")
@@ -1210,8 +1210,8 @@ Partial Public Class frmNonoView
         intErrorBit *= 2
         '-----------------------------------------------------------------
         'OFC
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionTG201C Or _
+        udtSetting.intTGVer = cintVersionTG300C Then
             ' intErrorBit is not doubled again until after MSS. OFC, SNS FIL1, SNS FIL2, SNS, SP1
             ' SET FIL, SP2 SET FIL, DCT, EXO, EXOL and MSS therefore all share one bit, the one
             ' after BPS. Each of them sets it and may clear it, so the bit reflects only the last
@@ -1278,7 +1278,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'SNS FIL1
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Then
+        If udtSetting.intTGVer = cintVersionTG200 Then
             strTemp = SendCommandSingle(intNo, "SNS FIL1")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1312,7 +1312,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'SNS FIL2
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Then
+        If udtSetting.intTGVer = cintVersionTG200 Then
             strTemp = SendCommandSingle(intNo, "SNS FIL2")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1340,8 +1340,8 @@ Partial Public Class frmNonoView
 
 
         'SNS
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG200 Or _
+        udtSetting.intTGVer = cintVersionTG301C Then
             strTemp = SendCommandSingle(intNo, "SNS")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1370,7 +1370,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'SP1 SET FIL
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Then
+        If udtSetting.intTGVer = cintVersionTG200 Then
             strTemp = SendCommandSingle(intNo, "SP1 SET FIL")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1403,7 +1403,7 @@ Partial Public Class frmNonoView
         udtSetting.bytFilamentSP2 = 9
         '-----------------------------------------------------------------
         'SP2 SET FIL
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 3 Then
+        If udtSetting.intTGVer = cintVersionTG200 Then
             'SP2 SET FIL
             strTemp = SendCommandSingle(intNo, "SP2 SET FIL")
             intError = intError Or intErrorBit
@@ -1435,8 +1435,8 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'DCT
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 1 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Or _
-        udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG100S Or _
+        udtSetting.intTGVer = cintVersionCCTG200 Then
             strTemp = SendCommandSingle(intNo, "DCT")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1465,7 +1465,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'EXO
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG200 Then
             strTemp = SendCommandSingle(intNo, "EXO")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1493,7 +1493,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'EXOL
-        If udtSetting.intTGVer = 2 * 2 ^ 24 + 2 * 2 ^ 16 + 0 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionCCTG200 Then
             strTemp = SendCommandSingle(intNo, "EXOL")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")
@@ -1521,7 +1521,7 @@ Partial Public Class frmNonoView
 
         '-----------------------------------------------------------------
         'MSS
-        If udtSetting.intTGVer = 1 * 2 ^ 24 + 3 * 2 ^ 16 + 1 * 2 ^ 8 + 0 Then
+        If udtSetting.intTGVer = cintVersionTG301C Then
             strTemp = SendCommandSingle(intNo, "MSS")
             intError = intError Or intErrorBit
             ReturnString = Split(strTemp, " ")

@@ -65,11 +65,11 @@ Partial Public Class frmNonoView
             ' Preset so that a model whose tough mode cannot be changed sends nothing and is not
             ' flagged by the unit's reply.
             strTmp = "OK"
-            If udtSetting.intTGVer = 16908290 Then
+            If udtSetting.intTGVer = cintVersionTG200P Then
                 '処理不要（変更不可）
-            ElseIf udtSetting.intTGVer = 16908545 Then
+            ElseIf udtSetting.intTGVer = cintVersionTG201P Then
                 '処理不要（変更不可）
-            ElseIf udtSetting.intTGVer = 16973825 Then
+            ElseIf udtSetting.intTGVer = cintVersionTG300P Then
                 '処理不要（変更不可）
             Else
                 If udtSetting.shtToughModeTemp = 0 Then
@@ -89,7 +89,7 @@ Partial Public Class frmNonoView
                 ' These two models answer with "NG:" instead of "ERROR" and take the exponent with
                 ' no space before it, e.g. 0.001 as "1.00E-03". The other models get a space
                 ' before the exponent.
-                If udtSetting.intTGVer = 33685504 Or udtSetting.intTGVer = 16974080 Then
+                If udtSetting.intTGVer = cintVersionCCTG200 Or udtSetting.intTGVer = cintVersionTG301C Then
                     ' The order depends on the stored old release point, so that every
                     ' intermediate pair keeps attack at or below release if the old pair did.
                     ' Example: old release 1E-3 and new pair 5E-3/1E-2 means release goes first,
@@ -146,7 +146,7 @@ Partial Public Class frmNonoView
             ' Set point 2 follows the same order rules as set point 1, checked against its own
             ' stored old release point.
             If udtSetting.dblSP2AtackPoint <= udtSetting.dblSP2ReleasePoint Then
-                If udtSetting.intTGVer = 33685504 Or udtSetting.intTGVer = 16974080 Then
+                If udtSetting.intTGVer = cintVersionCCTG200 Or udtSetting.intTGVer = cintVersionTG301C Then
                     If udtSetting.dblSP2AtackPoint <= gaudtSetting(intNo).dbloldSP2ReleasePoint Then
                         strTmp = SendCommandSingle(intNo, "SP2 A " & Format(udtSetting.dblSP2AtackPoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
@@ -192,11 +192,11 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16843264 Or udtSetting.intTGVer = 16843265 _
-            Or udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 16908290 _
-            Or udtSetting.intTGVer = 16908291 Or udtSetting.intTGVer = 16908545 _
-            Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-            Or udtSetting.intTGVer = 16974080 Or udtSetting.intTGVer = 16973825 Then
+            If udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG102C _
+            Or udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionTG200P _
+            Or udtSetting.intTGVer = cintVersionTG200 Or udtSetting.intTGVer = cintVersionTG201P _
+            Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+            Or udtSetting.intTGVer = cintVersionTG301C Or udtSetting.intTGVer = cintVersionTG300P Then
                 ' Preset so that a bytGas outside 0 to 3 is flagged without sending anything.
                 strTmp = "ERROR"
 
@@ -216,10 +216,10 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16843264 Or udtSetting.intTGVer = 16843265 _
-            Or udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 16908291 _
-            Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-            Or udtSetting.intTGVer = 16974080 Then
+            If udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG102C _
+            Or udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionTG200 _
+            Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+            Or udtSetting.intTGVer = cintVersionTG301C Then
                 ' The user gas coefficients are sent only when the user gas (3) is selected.
                 If udtSetting.bytGas = 3 Then
                     ' "#.##" rounds to two decimals and drops a leading zero: 1.234 becomes
@@ -232,10 +232,10 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16843265 Or udtSetting.intTGVer = 16908289 _
-            Or udtSetting.intTGVer = 16908290 Or udtSetting.intTGVer = 16908545 _
-            Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-            Or udtSetting.intTGVer = 16974080 Or udtSetting.intTGVer = 16973825 Then
+            If udtSetting.intTGVer = cintVersionTG102C Or udtSetting.intTGVer = cintVersionTG200C _
+            Or udtSetting.intTGVer = cintVersionTG200P Or udtSetting.intTGVer = cintVersionTG201P _
+            Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+            Or udtSetting.intTGVer = cintVersionTG301C Or udtSetting.intTGVer = cintVersionTG300P Then
                 If udtSetting.bytGas = 3 Then
                     strTmp = SendCommandSingle(intNo, "GAS PUSR " & Format$(udtSetting.dblPirani, "#.##"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
@@ -246,7 +246,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
             ' The name is sent as it stands, with no quoting and no length limit in this routine.
-            If udtSetting.intTGVer <> 33685504 And udtSetting.intTGVer <> 16974080 Then
+            If udtSetting.intTGVer <> cintVersionCCTG200 And udtSetting.intTGVer <> cintVersionTG301C Then
                 strTmp = SendCommandSingle(intNo, "DVN SET " & udtSetting.strName)
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
                     lngErrorBit = lngErrorBit Or lngTmp
@@ -258,9 +258,9 @@ Partial Public Class frmNonoView
             ' branch take a number, where 0 means AUTO. Any other model sends nothing, and the "OK"
             ' preset keeps an earlier reply from flagging it.
             strTmp = "OK"
-            If udtSetting.intTGVer = 16843265 Or udtSetting.intTGVer = 16908289 _
-            Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-        Or udtSetting.intTGVer = 16974080 Then
+            If udtSetting.intTGVer = cintVersionTG102C Or udtSetting.intTGVer = cintVersionTG200C _
+            Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+        Or udtSetting.intTGVer = cintVersionTG301C Then
                 ' Preset so that a shtEmission other than 0 or 1 is flagged without sending.
                 strTmp = "ERROR"
                 Select Case udtSetting.shtEmission
@@ -269,8 +269,8 @@ Partial Public Class frmNonoView
                     Case 1
                         strTmp = SendCommandSingle(intNo, "AEM ON")
                 End Select
-            ElseIf udtSetting.intTGVer = 16842752 Or udtSetting.intTGVer = 16843008 _
-            Or udtSetting.intTGVer = 16843264 Or udtSetting.intTGVer = 16908291 Then
+            ElseIf udtSetting.intTGVer = cintVersionTG100 Or udtSetting.intTGVer = cintVersionTG101 _
+            Or udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG200 Then
                 If udtSetting.shtEmission = 0 Then
                     strTmp = SendCommandSingle(intNo, "EMI AUTO")
                 Else
@@ -287,7 +287,7 @@ Partial Public Class frmNonoView
             strTmp = "ERROR"
             ' This model sets both analog outputs with one command, e.g. bytAnalog 2 and
             ' bytAnalog2 3 give "OUT LOG LIN". Values outside 0 to 4 are sent as NON.
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 strTmp1 = "OUT"
                 Select Case udtSetting.bytAnalog
@@ -342,7 +342,7 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16842752 Or udtSetting.intTGVer = 16843008 Then
+            If udtSetting.intTGVer = cintVersionTG100 Or udtSetting.intTGVer = cintVersionTG101 Then
                 strTmp = SendCommandSingle(intNo, "AGL " & udtSetting.shtDispAngle)
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
                     lngErrorBit = lngErrorBit Or lngTmp
@@ -353,9 +353,9 @@ Partial Public Class frmNonoView
             ' The sensor type is only sent when blnIsEmission is False.
             If Not udtSetting.blnIsEmission Then
                 'コンビネーションセンサー対応機種の場合
-                If udtSetting.intTGVer = 16843265 Or udtSetting.intTGVer = 16908289 _
-        Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-        Or udtSetting.intTGVer = 16974080 Then
+                If udtSetting.intTGVer = cintVersionTG102C Or udtSetting.intTGVer = cintVersionTG200C _
+        Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+        Or udtSetting.intTGVer = cintVersionTG301C Then
 
                     ' From here on most checks look only for the error text, so an empty reply is
                     ' not flagged.
@@ -373,7 +373,7 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' Any nonzero bytCombination or bytCombinationType is sent as 1, e.g. 2 and 0 give
                 ' "COMB 1 0".
@@ -396,7 +396,7 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' The Double is joined with its default string conversion, which follows the
                 ' current culture's decimal separator, as do the other values joined with & below.
@@ -407,7 +407,7 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 strTmp = SendCommandSingle(intNo, "config 82 " & udtSetting.dblCombiLogParameter)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
@@ -417,7 +417,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 strTmp = SendCommandSingle(intNo, "config 83 " & udtSetting.dblCombiLogmultiplier)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
@@ -426,8 +426,8 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 33619968 _
-        Or udtSetting.intTGVer = 16908290 Then
+            If udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionCCTG100S _
+        Or udtSetting.intTGVer = cintVersionTG200P Then
                 strTmp = "ERROR"
                 ' A bytMeasureControl other than 0 or 1 sends nothing and is flagged through the
                 ' preset.
@@ -443,11 +443,11 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 33619968 _
-                    Or udtSetting.intTGVer = 16908290 Or udtSetting.intTGVer = 16908291 _
-                    Or udtSetting.intTGVer = 16843264 Or udtSetting.intTGVer = 16843265 _
-                    Or udtSetting.intTGVer = 16908545 Or udtSetting.intTGVer = 16908544 _
-                    Or udtSetting.intTGVer = 16973824 Or udtSetting.intTGVer = 16973825 Then
+            If udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionCCTG100S _
+                    Or udtSetting.intTGVer = cintVersionTG200P Or udtSetting.intTGVer = cintVersionTG200 _
+                    Or udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG102C _
+                    Or udtSetting.intTGVer = cintVersionTG201P Or udtSetting.intTGVer = cintVersionTG201C _
+                    Or udtSetting.intTGVer = cintVersionTG300C Or udtSetting.intTGVer = cintVersionTG300P Then
                 strTmp = "ERROR"
                 Select Case udtSetting.bytAverageNumberIndex
                     Case 0
@@ -468,11 +468,11 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
             ' The user averaging count is sent only when the user setting (index 4) is selected,
-            ' and 16843264 and 16843265 are not in this list.
-            If (udtSetting.intTGVer = 16908289 Or udtSetting.intTGVer = 16908290 _
-                    Or udtSetting.intTGVer = 16908291 Or udtSetting.intTGVer = 16908545 _
-                    Or udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 _
-                    Or udtSetting.intTGVer = 16973825) _
+            ' and cintVersionTG102S and cintVersionTG102C are not in this list.
+            If (udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionTG200P _
+                    Or udtSetting.intTGVer = cintVersionTG200 Or udtSetting.intTGVer = cintVersionTG201P _
+                    Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
+                    Or udtSetting.intTGVer = cintVersionTG300P) _
                     And udtSetting.bytAverageNumberIndex = 4 Then
                 strTmp = "ERROR"
                 strTmp = SendCommandSingle(intNo, "AVE USR " & udtSetting.shtAverageNumberUser)
@@ -483,7 +483,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
             ' These two models take the sensitivity unscaled. SNS below sends it divided by 100.
-            If udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16973824 Then
+            If udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C Then
                 strTmp = "ERROR"
                 strTmp = SendCommandSingle(intNo, "OFC SET " & udtSetting.dblUserSensitivity)
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
@@ -494,7 +494,7 @@ Partial Public Class frmNonoView
 
             ' The FIL1, FIL2 and SNS steps share one bit, since lngTmp is not doubled between
             ' them.
-            If udtSetting.intTGVer = 16908291 Then
+            If udtSetting.intTGVer = cintVersionTG200 Then
                 ' -1 means leave the filament 1 sensitivity unchanged, so nothing is sent.
                 If udtSetting.dblUserSensitivityFil1 <> -1 Then
                     strTmp = SendCommandSingle(intNo, "SNS FIL1 " & Format(udtSetting.dblUserSensitivityFil1, "0.00"))
@@ -504,7 +504,7 @@ Partial Public Class frmNonoView
                 End If
             End If
 
-            If udtSetting.intTGVer = 16908291 Then
+            If udtSetting.intTGVer = cintVersionTG200 Then
                 If udtSetting.dblUserSensitivityFil2 <> -1 Then
                     strTmp = SendCommandSingle(intNo, "SNS FIL2 " & Format(udtSetting.dblUserSensitivityFil2, "0.00"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
@@ -513,7 +513,7 @@ Partial Public Class frmNonoView
                 End If
             End If
 
-            If udtSetting.intTGVer = 33685504 Or udtSetting.intTGVer = 16974080 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Or udtSetting.intTGVer = cintVersionTG301C Then
                 strTmp = "NG:"
                 ' The value is divided by 100 before sending, e.g. 150 is sent as "SNS 1.5".
                 strTmp = SendCommandSingle(intNo, "SNS " & udtSetting.dblUserSensitivity / 100)
@@ -525,7 +525,7 @@ Partial Public Class frmNonoView
 
 
             'フィラメントの設定の調査
-            If udtSetting.intTGVer = 16908291 Then
+            If udtSetting.intTGVer = cintVersionTG200 Then
                 ' 9 means leave this setting unchanged. 0 sends ON and any other value sends OFF.
                 If udtSetting.bytFilamentSP1 = 9 Then
                     '何もしない
@@ -542,7 +542,7 @@ Partial Public Class frmNonoView
             End If
             ' Both filament steps and the discharge trigger step below share one bit, since lngTmp
             ' is not doubled until after the discharge trigger step.
-            If udtSetting.intTGVer = 16908291 Then
+            If udtSetting.intTGVer = cintVersionTG200 Then
                 If udtSetting.bytFilamentSP2 = 9 Then
                     '何もしない
                 Else
@@ -558,7 +558,7 @@ Partial Public Class frmNonoView
             End If
 
 
-            If udtSetting.intTGVer = 33619968 Or udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG100S Or udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' A bytDischargeTrigger other than 0 or 1 sends nothing and is flagged through the
                 ' "NG:" preset.
@@ -575,7 +575,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' Only the last number varies: bytSP2Signal 1 gives 5, and any other value gives
                 ' 4.
@@ -596,7 +596,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
 
-            If udtSetting.intTGVer = 33685504 Then
+            If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' Only the last number varies: bytSP2Logic 1 gives 1, and any other value gives 0.
                 strTmpTen = "EXOL 0 1 0 0 "
@@ -616,7 +616,7 @@ Partial Public Class frmNonoView
             lngTmp = lngTmp * 2
 
 
-            If udtSetting.intTGVer = 16974080 Then
+            If udtSetting.intTGVer = cintVersionTG301C Then
                 strTmp = "NG:"
                 ' A bytMeasON other than 0 or 1 sends nothing and is flagged through the "NG:"
                 ' preset.
@@ -633,8 +633,8 @@ Partial Public Class frmNonoView
             End If
             lngTmp = lngTmp * 2
 
-            If udtSetting.intTGVer = 16908544 Or udtSetting.intTGVer = 16908545 _
-                    Or udtSetting.intTGVer = 16973824 Or udtSetting.intTGVer = 16973825 Then
+            If udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG201P _
+                    Or udtSetting.intTGVer = cintVersionTG300C Or udtSetting.intTGVer = cintVersionTG300P Then
                 strTmp = "ERROR"
                 ' The baud rate is the last command of the sequence, so every earlier command goes
                 ' out at the current rate.

@@ -98,7 +98,7 @@ Partial Public Class frmNonoView
             ' The model code read from the gauge picks the matching dialog, and SetSettingSingle
             ' runs only after OK. Unknown codes are reported, and the port is still closed below.
             Select Case intTGVer
-                Case &H1010000      'TG100
+                Case cintVersionTG100      'TG100
                     frmSettingTG100.LoadSetting(i)
 
                     If frmSettingTG100.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -108,7 +108,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。" & vbNewLine & "測定を停止してから設定して下さい。")
                     End If
 
-                Case &H1010100      'TG101
+                Case cintVersionTG101      'TG101
                     frmSettingTG101.LoadSetting(i)
 
                     If frmSettingTG101.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -116,7 +116,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1010200      'TG102S
+                Case cintVersionTG102S      'TG102S
                     frmSettingTG102S.LoadSetting(i)
 
                     If frmSettingTG102S.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -124,7 +124,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1010201      'TG102CS
+                Case cintVersionTG102C      'TG102CS
                     frmSettingTG102CS.LoadSetting(i)
 
                     If frmSettingTG102CS.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -132,7 +132,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1020001      'TG200C
+                Case cintVersionTG200C      'TG200C
                     frmSettingTG200C.LoadSetting(i)
 
                     If frmSettingTG200C.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -140,7 +140,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H2010000      'CCTG100S
+                Case cintVersionCCTG100S      'CCTG100S
                     frmSettingCCTG100S.LoadSetting(i)
 
                     If frmSettingCCTG100S.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -148,7 +148,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H2020000      'CCTG200
+                Case cintVersionCCTG200      'CCTG200
                     frmSettingCCTG200.LoadSetting(i)
 
                     If frmSettingCCTG200.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -156,7 +156,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1020002      'TG200P
+                Case cintVersionTG200P      'TG200P
                     frmSettingTG200P.LoadSetting(i)
 
                     If frmSettingTG200P.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -164,7 +164,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1020003      'TG200
+                Case cintVersionTG200      'TG200
                     frmSettingTG200.LoadSetting(i)
 
                     If frmSettingTG200.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -172,7 +172,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1020100      'TG201C
+                Case cintVersionTG201C      'TG201C
                     frmSettingTG201C.LoadSetting(i)
 
                     If frmSettingTG201C.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -180,7 +180,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1020101      'TG201P
+                Case cintVersionTG201P      'TG201P
                     frmSettingTG201P.LoadSetting(i)
 
                     If frmSettingTG201P.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -188,7 +188,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1030000      'TG300C 2CH
+                Case cintVersionTG300C      'TG300C 2CH
                     frmSettingTG300C.LoadSetting(i)
 
                     If frmSettingTG300C.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -196,7 +196,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1030100      'TG301C 2CH
+                Case cintVersionTG301C      'TG301C 2CH
                     frmSettingTG301C.LoadSetting(i)
 
                     If frmSettingTG301C.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -204,7 +204,7 @@ Partial Public Class frmNonoView
                         If intRet <> 0 Then MsgBox("正しく設定できませんでした。")
                     End If
 
-                Case &H1030001      'TG300P 2CH
+                Case cintVersionTG300P      'TG300P 2CH
                     frmSettingTG300P.LoadSetting(i)
 
                     If frmSettingTG300P.ShowDialog = Windows.Forms.DialogResult.OK Then
@@ -259,9 +259,9 @@ Partial Public Class frmNonoView
             intTGVer = gaudtSetting(i).intTGVer
             Select Case intTGVer
                 ' These models are never offered for adjustment.
-                Case &H1010000, &H1010100, &H1010200
+                Case cintVersionTG100, cintVersionTG101, cintVersionTG102S
                     'TG100, TG101, TG102S
-                Case &H1010201, &H1020001, &H1020002, &H1020101, &H1020100, &H1030000, &H1030100, &H1030001
+                Case cintVersionTG102C, cintVersionTG200C, cintVersionTG200P, cintVersionTG201P, cintVersionTG201C, cintVersionTG300C, cintVersionTG301C, cintVersionTG300P
                     'TG102CS, TG200C, TG200P, TG201P, TG201C, TG300C 2CH, TG301C 2CH, TG300P 2CH
                     If GetSettingSingle(i, gaudtSetting(i), False) = 0 Then
                         ' Builds a bit mask of adjustable gauges, one bit per index. For example,

@@ -130,7 +130,7 @@ Partial Public Class frmNonoView
         gfrmLog.BringToFront()
         gfrmLog.SetObjectScroll(False) '現在位置を反映させないというフラグ
         gfrmLog.hsbGraph_ValueChanged(Nothing, Nothing)
-        gfrmLog.SetPressUnits(mbytLastUnit, 0, 16843265)
+        gfrmLog.SetPressUnits(mbytLastUnit, 0, cintVersionTG102C)
         gfrmLog.DrawAllImages()
 
     End Sub
