@@ -271,7 +271,7 @@ Partial Public Class frmNonoView
             Rate(intCount) = 38400
         Next
 
-        mintMaxGraphData = 100
+        mintMaxGraphData = cintMaxGraphData
         ' 100 / 5 * 3 gives 60, three fifths of the window.
         mintSlideGraphData = mintMaxGraphData / 5 * 3
 
@@ -400,7 +400,7 @@ Partial Public Class frmNonoView
             masngPressSP2FontSize(intCount) = malblPressSP2(intCount).Font.Size
         Next
 
-        mudtLogDatas = New GraphDatas(360000)
+        mudtLogDatas = New GraphDatas(cintMaxLogData)
         mudtGraphDatas = New GraphDatas(mintMaxGraphData)
 
         '圧力計制御用タイマー
@@ -496,9 +496,9 @@ Partial Public Class frmNonoView
             mablnMeasureFlag(intCount) = False
         Next
 
-        mudtFusenDatas = New FusenDatas(100)
+        mudtFusenDatas = New FusenDatas(cintMaxFusenData)
         mudtAutoSaveFileName = New AutoSaveFileName()
-        mudtTempLogDatas = New GraphDatas(360000)
+        mudtTempLogDatas = New GraphDatas(cintMaxLogData)
 
     End Sub
 
@@ -700,11 +700,11 @@ Partial Public Class frmNonoView
         grpGraphics.RotateTransform(270)
         ' 0 is Pa, 1 is Torr and 2 is mbar; any other value shows empty brackets.
         Select Case bytYUnit
-            Case 0
+            Case ePressureUnit.Pa
                 grpGraphics.DrawString("圧力 (Pa)", objFont, Brushes.Black, imgBitmap.Height / -2, imgBitmap.Width / 2, objFormat)
-            Case 1
+            Case ePressureUnit.Torr
                 grpGraphics.DrawString("圧力 (Torr)", objFont, Brushes.Black, imgBitmap.Height / -2, imgBitmap.Width / 2, objFormat)
-            Case 2
+            Case ePressureUnit.mbar
                 grpGraphics.DrawString("圧力 (mbar)", objFont, Brushes.Black, imgBitmap.Height / -2, imgBitmap.Width / 2, objFormat)
             Case Else
                 grpGraphics.DrawString("圧力 ()", objFont, Brushes.Black, imgBitmap.Height / -2, imgBitmap.Width / 2, objFormat)
@@ -778,24 +778,24 @@ Partial Public Class frmNonoView
         objFormat.Alignment = StringAlignment.Center 'X座標 中央揃え
 
         'X軸
-        For intCount = 0 To 10
-            intXpoint = (intGraphWidth - 1) / 10 * intCount
+        For intCount = 0 To cintDevideXLines
+            intXpoint = (intGraphWidth - 1) / cintDevideXLines * intCount
             Select Case bytXUnit
                 Case 1
                     ' Each label is the data index at that tick. Example: 100 points, start 0,
                     ' step 1 gives 0, 10, ... 100. With bytXUnit 1 the index is multiplied by
                     ' gintPressTimer.
-                    strPressName = CStr((intCount * (mintMaxGraphData / 10) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX) * gintPressTimer)
+                    strPressName = CStr((intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX) * gintPressTimer)
                 Case Else
-                    strPressName = CStr(intCount * (mintMaxGraphData / 10) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX)
+                    strPressName = CStr(intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX)
             End Select
             ' Labels longer than four characters alternate between two heights on even and odd
             ' ticks, so neighbours do not overlap.
-            If strPressName.Length > 4 Then
+            If strPressName.Length > cintLabelXMaxLength Then
                 If intCount Mod 2 = 0 Then
                     intPoint = cintLabelXOffsetY1st
                 Else
-                    intPoint = 16
+                    intPoint = cintLabelXOffsetY2nd
                 End If
             Else
                 intPoint = cintLabelXOffsetY1st
@@ -817,7 +817,7 @@ Partial Public Class frmNonoView
                     ' Labels are taken from cboAllY starting at cboMaxY.SelectedIndex, so cboAllY
                     ' must list the exponents in the same order as cboMaxY and hold at least
                     ' SelectedIndex + intDiff + 1 items.
-                    objGraphic.DrawString("1.0E" & cboAllY.Items.Item(cboMaxY.SelectedIndex + intCount).ToString, objFont, Brushes.White, 10, 10 + intXpoint)
+                    objGraphic.DrawString("1.0E" & cboAllY.Items.Item(cboMaxY.SelectedIndex + intCount).ToString, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
                 Next
             End If
@@ -826,37 +826,37 @@ Partial Public Class frmNonoView
             intXpoint = (intGraphHeight - 1) / 10 * 0
             ' Linear scale: the top row is 1.0E(max), the next nine rows step down by 1.0E(max-1),
             ' and the bottom is 0. Example: max 2 gives 1.0E2, 9.0E1 ... 1.0E1, 0.0.
-            objGraphic.DrawString("1.0E" & mintGraphMaxY, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("1.0E" & mintGraphMaxY, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 1
-            objGraphic.DrawString("9.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("9.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 2
-            objGraphic.DrawString("8.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("8.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 3
-            objGraphic.DrawString("7.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("7.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 4
-            objGraphic.DrawString("6.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("6.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 5
-            objGraphic.DrawString("5.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("5.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 6
-            objGraphic.DrawString("4.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("4.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 7
-            objGraphic.DrawString("3.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("3.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 8
-            objGraphic.DrawString("2.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("2.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 9
-            objGraphic.DrawString("1.0E" & mintGraphMaxY - 1, objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("1.0E" & mintGraphMaxY - 1, objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
 
             intXpoint = (intGraphHeight - 1) / 10 * 10
-            objGraphic.DrawString("0.0", objFont, Brushes.White, 10, 10 + intXpoint)
+            objGraphic.DrawString("0.0", objFont, Brushes.White, cintLabelYOffsetX, cintLabelYOffsetY + intXpoint)
         End If
         objGraphic.Dispose()
         objPen.Dispose()
@@ -899,7 +899,7 @@ Partial Public Class frmNonoView
         objGraphic.DrawLine(objPen, picGraph.Width - 1, 0, picGraph.Width - 1, picGraph.Height - 1)
 
         For intCount = 1 To 9
-            intPoint = (picGraph.Width - 1) / 10 * intCount
+            intPoint = (picGraph.Width - 1) / cintDevideXLines * intCount
             objGraphic.DrawLine(objPen, intPoint, 0, intPoint, picGraph.Height)
 
         Next

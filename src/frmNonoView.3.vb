@@ -41,7 +41,7 @@ Partial Public Class frmNonoView
 				Else
 					intPrevX = Integer.MinValue
 					intPrevY = Integer.MinValue
-					intPrevStatus = -1
+					intPrevStatus = cintInvalidStatus
 				End If
 
 				For intX = 1 To mudtGraphDatas.intNumber '2個目からループ
@@ -57,7 +57,7 @@ Partial Public Class frmNonoView
 					Else
 						intPrevX = Integer.MinValue
 						intPrevY = Integer.MinValue
-						intPrevStatus = -1
+						intPrevStatus = cintInvalidStatus
 					End If
 
 					'座標値がうまく取れてる場合は直線を引く
@@ -67,9 +67,9 @@ Partial Public Class frmNonoView
 					   intPrevY <> Integer.MinValue Then
 						' A segment takes the flagged pen if either endpoint has the flag. The
 						' &H40 (degas) bit takes priority over the &H20 (tough mode) bit.
-						If (intPrevStatus <> -1 AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H40) <> 0) Then
+						If (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H40) <> 0) Then
 							objGraphics.DrawLine(maapenNono(lintY, 2), intLastX, intLastY, intPrevX, intPrevY)
-						ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H20) <> 0) Then
+						ElseIf (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H20) <> 0) Then
 							objGraphics.DrawLine(maapenNono(lintY, 1), intLastX, intLastY, intPrevX, intPrevY)
 						Else
 							objGraphics.DrawLine(maapenNono(lintY, 0), intLastX, intLastY, intPrevX, intPrevY)
@@ -122,7 +122,7 @@ Partial Public Class frmNonoView
 		objSolidBrush = New SolidBrush(Color.Red)
 
 		intGraphPoint = mudtGraphDatas.intStartX
-		For intLoop = 1 To 100
+		For intLoop = 1 To cintMaxGraphData
 			intPrevGraphPoint = intGraphPoint
 
 			' Column intLoop covers log indexes prev to graphPoint - 1. Example: start 1000 and
@@ -389,7 +389,7 @@ Partial Public Class frmNonoView
 				Else
 					aptPrevPoint.X = Integer.MinValue
 					aptPrevPoint.Y = Integer.MinValue
-					intPrevStatus = -1
+					intPrevStatus = cintInvalidStatus
 				End If
 
 				If mudtGraphDatas.GetPressDouble(lintY, intIndex) <> 0 Then
@@ -399,7 +399,7 @@ Partial Public Class frmNonoView
 				Else
 					aptPoint.X = Integer.MinValue
 					aptPoint.Y = Integer.MinValue
-					intLastStatus = -1
+					intLastStatus = cintInvalidStatus
 				End If
 
 				'座標値がうまく取れてる場合は直線を引く
@@ -409,9 +409,9 @@ Partial Public Class frmNonoView
 				   aptPoint.Y <> Integer.MinValue Then
 					' The flag test is symmetric, so the swapped Prev/Last naming does not change
 					' the chosen pen.
-					If (intPrevStatus <> -1 AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H40) <> 0) Then
+					If (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H40) <> 0) Then
 						objGraphics.DrawLine(maapenNono(lintY, 2), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
-					ElseIf (intPrevStatus <> -1 AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> -1 AndAlso (intLastStatus And &H20) <> 0) Then
+					ElseIf (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H20) <> 0) Then
 						objGraphics.DrawLine(maapenNono(lintY, 1), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
 					Else
 						objGraphics.DrawLine(maapenNono(lintY, 0), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
@@ -449,7 +449,7 @@ Partial Public Class frmNonoView
 			adblValue = 1
 
 			If blnInitialize = False Then
-				If maintLastStatus(lintY) <> -1 Then
+				If maintLastStatus(lintY) <> cintInvalidStatus Then
 					If IsNumeric(mastrLastPress(lintY)) Then
 						strValue = Format(CDbl(mastrLastPress(lintY)), "0.00E+00")
 
@@ -618,7 +618,7 @@ NextLoop:
 	''' <param name="strCommPort">使用するポート</param>
 	Public Sub ChangeCommPort(ByVal intNo As Integer, ByVal strCommPort As String)
 
-		If intNo < 0 Or intNo >= 4 Then
+		If intNo < 0 Or intNo >= cintMaxGraphNo Then
 			Exit Sub
 		End If
 		Dim blnIsOpened As Boolean = Me.mamscPort(intNo).IsOpen
@@ -698,7 +698,7 @@ NextLoop:
 	Private Function SendCommandSingle(ByVal intNo As Integer, ByVal strCommand As String) As String
 
 		SendCommandSingle = ""
-		If intNo < 0 Or intNo >= 4 Then
+		If intNo < 0 Or intNo >= cintMaxGraphNo Then
 			Return SendCommandSingle
 		End If
 		If gaintGraphEnabled(intNo) = 0 Then
@@ -733,7 +733,7 @@ PART_ERR:
 			astrReply(3) = ""
 		End If
 
-		If intNo < 0 Or intNo >= 4 Then
+		If intNo < 0 Or intNo >= cintMaxGraphNo Then
 			Return astrReply
 		End If
 		If gaintGraphEnabled(intNo) = 0 Then
@@ -846,34 +846,34 @@ PART_ERR:
 					' ユニットを pa (0) or torr (1) or mbar (2) に設定する
 					If strTemp = "PA" Then
 						If mbytLastUnit = Byte.MaxValue Then
-							mbytLastUnit = 0
+							mbytLastUnit = ePressureUnit.Pa
 							If bytPrevUnit <> mbytLastUnit Then
 								SetPressUnits(mbytLastUnit, , mintVersion)
 							End If
 						End If
 						' A later device with a different unit marks the set as mixed (128). Once
 						' the set is 128 it stays there, because 128 matches none of 0, 1 or 2.
-						If mbytLastUnit <> 0 Then
+						If mbytLastUnit <> ePressureUnit.Pa Then
 							mbytLastUnit = 128
 						End If
 					ElseIf strTemp = "TORR" Then
 						If mbytLastUnit = Byte.MaxValue Then
-							mbytLastUnit = 1
+							mbytLastUnit = ePressureUnit.Torr
 							If bytPrevUnit <> mbytLastUnit Then
 								SetPressUnits(mbytLastUnit, , mintVersion)
 							End If
 						End If
-						If mbytLastUnit <> 1 Then
+						If mbytLastUnit <> ePressureUnit.Torr Then
 							mbytLastUnit = 128
 						End If
 					ElseIf strTemp = "MBAR" Then
 						If mbytLastUnit = Byte.MaxValue Then
-							mbytLastUnit = 2
+							mbytLastUnit = ePressureUnit.mbar
 							If bytPrevUnit <> mbytLastUnit Then
 								SetPressUnits(mbytLastUnit, , mintVersion)
 							End If
 						End If
-						If mbytLastUnit <> 2 Then
+						If mbytLastUnit <> ePressureUnit.mbar Then
 							mbytLastUnit = 128
 						End If
 					Else
@@ -929,24 +929,24 @@ PART_ERR:
 							' Unlike CheckUnit, each reply simply overwrites mbytLastUnit, so the
 							' last device parsed decides the unit.
 							If UCase$(aastrTemp(3)) = "PA" Then
-								mbytLastUnit = 0
+								mbytLastUnit = ePressureUnit.Pa
 							End If
 							If UCase$(aastrTemp(3)) = "TORR" Then
-								mbytLastUnit = 1
+								mbytLastUnit = ePressureUnit.Torr
 							End If
 							If UCase$(aastrTemp(3)) = "MBAR" Then
-								mbytLastUnit = 2
+								mbytLastUnit = ePressureUnit.mbar
 							End If
 							' Status codes are hexadecimal, so "1A" is stored as 26. Unparsable
-							' status is stored as -1, which the drawing code treats as no status.
+							' status is stored as cintInvalidStatus, which the drawing code treats as no status.
 							If Integer.TryParse(aastrTemp(4), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 								maintLastStatus(intReplyCount) = intReturnCode
 							Else
-								maintLastStatus(intReplyCount) = -1
+								maintLastStatus(intReplyCount) = cintInvalidStatus
 							End If
 						Else
 							mastrLastPress(intReplyCount) = ""
-							maintLastStatus(intReplyCount) = -1
+							maintLastStatus(intReplyCount) = cintInvalidStatus
 						End If
 					Else
 						' "NO EMISSION" replies carry status in token 3 and no pressure.
@@ -955,7 +955,7 @@ PART_ERR:
 							If Integer.TryParse(aastrTemp(3), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 								maintLastStatus(intReplyCount) = intReturnCode
 							Else
-								maintLastStatus(intReplyCount) = -1
+								maintLastStatus(intReplyCount) = cintInvalidStatus
 							End If
 						Else
 							' STANDBY replies update only the status. The last pressure string is
@@ -964,21 +964,21 @@ PART_ERR:
 								If Integer.TryParse(aastrTemp(2), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 									maintLastStatus(intReplyCount) = intReturnCode
 								Else
-									maintLastStatus(intReplyCount) = -1
+									maintLastStatus(intReplyCount) = cintInvalidStatus
 								End If
 							Else
 								mastrLastPress(intReplyCount) = ""
-								maintLastStatus(intReplyCount) = -1
+								maintLastStatus(intReplyCount) = cintInvalidStatus
 							End If
 						End If
 					End If
 				Else
 					mastrLastPress(intReplyCount) = ""
-					maintLastStatus(intReplyCount) = -1
+					maintLastStatus(intReplyCount) = cintInvalidStatus
 				End If
 			Else
 				mastrLastPress(intReplyCount) = ""
-				maintLastStatus(intReplyCount) = -1
+				maintLastStatus(intReplyCount) = cintInvalidStatus
 			End If
 		Next intReplyCount
 
@@ -1018,7 +1018,7 @@ PART_ERR:
 		' the finishing file first. The new file's header then copies unit, step and max index,
 		' and its start is the next index. Example: start 359990 plus number 10 gives 360000, so
 		' the next file starts at 360000.
-		If (mudtLogDatas.intStartX + mudtLogDatas.intNumber) Mod 360000 = 0 Then
+		If (mudtLogDatas.intStartX + mudtLogDatas.intNumber) Mod cintMaxLogData = 0 Then
 
 			SaveFile_AutoSave_AddData(mastrLastPress, maintLastStatus)
 

@@ -198,15 +198,15 @@ Partial Public Class frmNonoView
                     strCheck = UCase(ReturnString(1))
                     Select Case strCheck
                         Case "PA"        'Pa
-                            udtSetting.bytUnit = 0
+                            udtSetting.bytUnit = ePressureUnit.Pa
                             ' The unit codes are 0 for Pa, 1 for Torr and 2 for mbar. Any other
                             ' unit leaves 0 with the bit set.
                             intError = intError And Not intErrorBit
                         Case "TORR"      'Torr
-                            udtSetting.bytUnit = 1
+                            udtSetting.bytUnit = ePressureUnit.Torr
                             intError = intError And Not intErrorBit
                         Case "MBAR"
-                            udtSetting.bytUnit = 2
+                            udtSetting.bytUnit = ePressureUnit.mbar
                             intError = intError And Not intErrorBit
                     End Select
                 Else
@@ -1068,10 +1068,10 @@ Partial Public Class frmNonoView
                         strCheck = UCase(ReturnString(1))
                         Select Case strCheck
                             Case "NOR"
-                                udtSetting.bytMeasureControl = 0
+                                udtSetting.bytMeasureControl = eMeasureControl.Normal
                                 intError = intError And Not intErrorBit
                             Case "EXT"
-                                udtSetting.bytMeasureControl = 1
+                                udtSetting.bytMeasureControl = eMeasureControl.Electric
                                 intError = intError And Not intErrorBit
                         End Select
                     Else
@@ -1446,10 +1446,10 @@ Partial Public Class frmNonoView
                         strCheck = UCase(ReturnString(1))
                         Select Case strCheck
                             Case "OFF"
-                                udtSetting.bytDischargeTrigger = 0
+                                udtSetting.bytDischargeTrigger = eDischargeTrigger.OFF
                                 intError = intError And Not intErrorBit
                             Case "HV"
-                                udtSetting.bytDischargeTrigger = 1
+                                udtSetting.bytDischargeTrigger = eDischargeTrigger.HV
                                 intError = intError And Not intErrorBit
                         End Select
                     Else

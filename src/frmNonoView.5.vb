@@ -25,7 +25,7 @@ Partial Public Class frmNonoView
 
         ' This check must come before any use of gaudtSetting(intNo), which the set point steps
         ' read.
-        If intNo < 0 Or intNo >= 4 Then
+        If intNo < 0 Or intNo >= cintMaxGraphNo Then
             Return -1
         Else
             ' The form stays disabled while the commands are sent and is enabled again just before
@@ -42,15 +42,15 @@ Partial Public Class frmNonoView
             ' rejected.
             strTmp = "ERROR"
 
-            If udtSetting.bytUnit = 0 Then
+            If udtSetting.bytUnit = ePressureUnit.Pa Then
                 strTmp = SendCommandSingle(intNo, "PRS PA")
             End If
 
-            If udtSetting.bytUnit = 1 Then
+            If udtSetting.bytUnit = ePressureUnit.Torr Then
                 strTmp = SendCommandSingle(intNo, "PRS TORR")
             End If
 
-            If udtSetting.bytUnit = 2 Then
+            If udtSetting.bytUnit = ePressureUnit.mbar Then
                 strTmp = SendCommandSingle(intNo, "PRS MBAR")
             End If
 
@@ -207,7 +207,7 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "GAS AR")
                     Case 2
                         strTmp = SendCommandSingle(intNo, "GAS H2")
-                    Case 3
+                    Case GAS_USER_SETTING_INDEX
                         strTmp = SendCommandSingle(intNo, "GAS USR")
                 End Select
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
@@ -221,7 +221,7 @@ Partial Public Class frmNonoView
             Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
             Or udtSetting.intTGVer = cintVersionTG301C Then
                 ' The user gas coefficients are sent only when the user gas (3) is selected.
-                If udtSetting.bytGas = 3 Then
+                If udtSetting.bytGas = GAS_USER_SETTING_INDEX Then
                     ' "#.##" rounds to two decimals and drops a leading zero: 1.234 becomes
                     ' "1.23", 0.5 becomes ".5" and 0 leaves no number after the command.
                     strTmp = SendCommandSingle(intNo, "GAS IUSR " & Format$(udtSetting.dblIon, "#.##"))
@@ -236,7 +236,7 @@ Partial Public Class frmNonoView
             Or udtSetting.intTGVer = cintVersionTG200P Or udtSetting.intTGVer = cintVersionTG201P _
             Or udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C _
             Or udtSetting.intTGVer = cintVersionTG301C Or udtSetting.intTGVer = cintVersionTG300P Then
-                If udtSetting.bytGas = 3 Then
+                If udtSetting.bytGas = GAS_USER_SETTING_INDEX Then
                     strTmp = SendCommandSingle(intNo, "GAS PUSR " & Format$(udtSetting.dblPirani, "#.##"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
                         lngErrorBit = lngErrorBit Or lngTmp
@@ -432,9 +432,9 @@ Partial Public Class frmNonoView
                 ' A bytMeasureControl other than 0 or 1 sends nothing and is flagged through the
                 ' preset.
                 Select Case udtSetting.bytMeasureControl
-                    Case 0
+                    Case eMeasureControl.Normal
                         strTmp = SendCommandSingle(intNo, "ECT NOR")
-                    Case 1
+                    Case eMeasureControl.Electric
                         strTmp = SendCommandSingle(intNo, "ECT EXT")
                 End Select
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
@@ -563,9 +563,9 @@ Partial Public Class frmNonoView
                 ' A bytDischargeTrigger other than 0 or 1 sends nothing and is flagged through the
                 ' "NG:" preset.
                 Select Case udtSetting.bytDischargeTrigger
-                    Case 0
+                    Case eDischargeTrigger.OFF
                         strTmp = SendCommandSingle(intNo, "DCT OFF")
-                    Case 1
+                    Case eDischargeTrigger.HV
                         strTmp = SendCommandSingle(intNo, "DCT HV")
                 End Select
                 If InStr(UCase(strTmp), "NG:") > 0 Then

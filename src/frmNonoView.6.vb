@@ -339,17 +339,17 @@ L0:
             ' Sizes double relative to each label's current font. The value labels instead take
             ' the fixed csngLabelFontSizePressValue.
             For i = 0 To 3
-                ChangeFontSize(malblPressLabel(i), malblPressLabel(i).Font.Size * 2)
-                ChangeFontSize(malblPressStateAlarm(i), malblPressStateAlarm(i).Font.Size * 2)
+                ChangeFontSize(malblPressLabel(i), malblPressLabel(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressStateAlarm(i), malblPressStateAlarm(i).Font.Size * csngLabelFontSizeMagnification)
 
                 ChangeFontSize(malblPressValue(i), csngLabelFontSizePressValue)
-                ChangeFontSize(malblPressALM(i), malblPressALM(i).Font.Size * 2)
-                ChangeFontSize(malblPressWNG(i), malblPressWNG(i).Font.Size * 2)
-                ChangeFontSize(malblPressEMI(i), malblPressEMI(i).Font.Size * 2)
-                ChangeFontSize(malblPressTM(i), malblPressTM(i).Font.Size * 2)
-                ChangeFontSize(malblPressDGS(i), malblPressDGS(i).Font.Size * 2)
-                ChangeFontSize(malblPressSP1(i), malblPressSP1(i).Font.Size * 2)
-                ChangeFontSize(malblPressSP2(i), malblPressSP2(i).Font.Size * 2)
+                ChangeFontSize(malblPressALM(i), malblPressALM(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressWNG(i), malblPressWNG(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressEMI(i), malblPressEMI(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressTM(i), malblPressTM(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressDGS(i), malblPressDGS(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressSP1(i), malblPressSP1(i).Font.Size * csngLabelFontSizeMagnification)
+                ChangeFontSize(malblPressSP2(i), malblPressSP2(i).Font.Size * csngLabelFontSizeMagnification)
             Next i
         Else
             ' Restores the stored panel geometry, then each label's stored position and font size.

@@ -322,7 +322,7 @@ Partial Public Class frmNonoView
 
             ' A status of -1 means no valid status was received, and all lamps fall back to white
             ' below.
-            If maintLastStatus(i) <> -1 Then
+            If maintLastStatus(i) <> cintInvalidStatus Then
                 ' Alarm (bit &H1) wins over warning (&H80000), which wins over &H4000 or emission
                 ' (&H2). Exactly one of the ALM and WNG labels is visible at a time.
                 If (maintLastStatus(i) And &H1) <> 0 Then

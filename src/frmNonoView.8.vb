@@ -83,7 +83,7 @@ Partial Public Class frmNonoView
 
                 ' A gauge is listed only when it has a nonzero pressure and a status other than
                 ' -1. Pressure is shown like 1.23E-02.
-                If Press <> 0 And Status <> -1 Then
+                If Press <> 0 And Status <> cintInvalidStatus Then
                     'ツールチップテキスト追加
                     ToolTipString = ToolTipString & vbNewLine & _
                     i2 + 1 & " : " & Format(Press, "0.00E+00") & " / " & IntToHexString(Status, 8)
@@ -160,7 +160,7 @@ Partial Public Class frmNonoView
                 ' Above 50 the view is always 100 points wide. Zooming in first halves mintZoom,
                 ' which stays a power of two so the division is exact, and only at 1 drops to 50.
                 If mintZoom > 1 Then
-                    mintMaxGraphData = 100
+                    mintMaxGraphData = cintMaxGraphData
                     mintZoom = mintZoom / 2
                 Else
                     mintMaxGraphData = 50
@@ -192,14 +192,14 @@ Partial Public Class frmNonoView
                 mintMaxGraphData = 50
                 mintZoom = 1
             Case 50
-                mintMaxGraphData = 100
+                mintMaxGraphData = cintMaxGraphData
                 mintZoom = 1
             Case Else
 
-                mintMaxGraphData = 100
+                mintMaxGraphData = cintMaxGraphData
                 ' The check runs before doubling, so mintZoom goes 1, 2, 4 ... 2048, 4096 and then
                 ' stops, because 4096 * 100 = 409600 is not below 360000.
-                If mintZoom * mintMaxGraphData < 360000 Then
+                If mintZoom * mintMaxGraphData < cintMaxLogData Then
                     mintZoom = mintZoom * 2
 
                 End If
@@ -217,7 +217,7 @@ Partial Public Class frmNonoView
 
     Private Sub cmdZoomN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cmdZoomN.Click
 
-        mintMaxGraphData = 100
+        mintMaxGraphData = cintMaxGraphData
         mintZoom = 1
 
         mintSlideGraphData = mintMaxGraphData / 5 * 3
@@ -333,7 +333,7 @@ Partial Public Class frmNonoView
                 mudtTempLogDatas.ClearPressData()
                 mudtTempLogDatas = mudtLogDatas.Clone
 
-                udtFusen = New FusenDatas(100)
+                udtFusen = New FusenDatas(cintMaxFusenData)
 
                 ' Each part is reloaded from its own autosave file into mudtLogDatas with a fresh
                 ' memo set before saving. The in-memory data is put back from mudtTempLogDatas
@@ -390,7 +390,7 @@ Partial Public Class frmNonoView
                 'こちらの情報を優先するため
                 mudtTempLogDatas.ClearPressData()
                 mudtTempLogDatas = mudtLogDatas.Clone
-                udtFusen = New FusenDatas(100)
+                udtFusen = New FusenDatas(cintMaxFusenData)
 
                 udtMode = OpenMode.Output
 

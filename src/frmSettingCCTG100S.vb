@@ -159,9 +159,9 @@ Public Class frmSettingCCTG100S
 
         ' Only the stored code 3 shows as linear. Every other code shows as log.
         Select Case gaudtSetting(mintNo).bytAnalog
-            Case 2
+            Case eAnalogOutputMode.Log
                 Me.cboAnalog.SelectedIndex = 1
-            Case 3
+            Case eAnalogOutputMode.Linear
                 Me.cboAnalog.SelectedIndex = 0
             Case 0
                 Me.cboAnalog.SelectedIndex = 1
@@ -182,11 +182,11 @@ Public Class frmSettingCCTG100S
 
         ' Stored indexes 1 to 3 map to combo entries 0 to 2. Anything else shows as 25.
         Select Case gaudtSetting(mintNo).bytAverageNumberIndex
-            Case 1
+            Case eAverageNumber.Number1
                 Me.cboAverageNumber.SelectedIndex = 0
-            Case 2
+            Case eAverageNumber.Number25
                 Me.cboAverageNumber.SelectedIndex = 1
-            Case 3
+            Case eAverageNumber.Number100
                 Me.cboAverageNumber.SelectedIndex = 2
             Case Else
                 Me.cboAverageNumber.SelectedIndex = 1

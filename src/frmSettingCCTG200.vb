@@ -35,11 +35,11 @@ Public Class frmSettingCCTG200
             ' Assigning SelectedIndex raises cboUnit_SelectedIndexChanged when the index changes.
             ' Any conversion done there acts on placeholder set point values, and all of them are
             ' overwritten below.
-            Case 0
+            Case ePressureUnit.Pa
                 cboUnit.SelectedIndex = 0
-            Case 1
+            Case ePressureUnit.Torr
                 cboUnit.SelectedIndex = 1
-            Case 2
+            Case ePressureUnit.mbar
                 cboUnit.SelectedIndex = 2
             Case Else
                 cboUnit.SelectedIndex = 0
@@ -255,9 +255,9 @@ Public Class frmSettingCCTG200
 
         ' 放電トリガ
         Select Case gaudtSetting(mintNo).bytDischargeTrigger
-            Case 0
+            Case eDischargeTrigger.OFF
                 cboDischargeTrigger.SelectedIndex = 0
-            Case 1
+            Case eDischargeTrigger.HV
                 cboDischargeTrigger.SelectedIndex = 1
             Case Else
                 cboDischargeTrigger.SelectedIndex = 0

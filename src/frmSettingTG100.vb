@@ -20,8 +20,8 @@ Public Class frmSettingTG100
 
         '圧力単位をセット
         Select Case gaudtSetting(mintNo).bytUnit
-            Case &H0 : cboUnit.SelectedIndex = 0
-            Case &H1 : cboUnit.SelectedIndex = 1
+            Case ePressureUnit.Pa : cboUnit.SelectedIndex = 0
+            Case ePressureUnit.Torr : cboUnit.SelectedIndex = 1
             ' An unknown unit code is shown as Pa.
             Case Else : cboUnit.SelectedIndex = 0
         End Select

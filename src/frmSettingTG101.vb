@@ -27,11 +27,11 @@ Public Class frmSettingTG101
 
         '圧力単位の読み込み
         Select Case gaudtSetting(mintNo).bytUnit
-            Case 0
+            Case ePressureUnit.Pa
                 Me.cboUnit.SelectedIndex = 0
-            Case 1
+            Case ePressureUnit.Torr
                 Me.cboUnit.SelectedIndex = 1
-            Case 2
+            Case ePressureUnit.mbar
                 Me.cboUnit.SelectedIndex = 2
             Case Else
                 Me.cboUnit.SelectedIndex = 0
@@ -227,9 +227,9 @@ Public Class frmSettingTG101
         'アナログ出力モードの読込
         Select Case gaudtSetting(mintNo).bytAnalog
             ' Only 3 maps to linear. 2 and every other stored value show as logarithmic.
-            Case 2
+            Case eAnalogOutputMode.Log
                 Me.cboAnalog.SelectedIndex = 1
-            Case 3
+            Case eAnalogOutputMode.Linear
                 Me.cboAnalog.SelectedIndex = 0
             Case 0
                 Me.cboAnalog.SelectedIndex = 1
@@ -319,9 +319,9 @@ Public Class frmSettingTG101
         ' SaveSetting writes 3 or 2. 0 is written only when nothing is selected.
         Select Case Me.cboAnalog.SelectedIndex
             Case 0      'リニア
-                gaudtSetting(mintNo).bytAnalog = 3
+                gaudtSetting(mintNo).bytAnalog = eAnalogOutputMode.Linear
             Case 1      '対数
-                gaudtSetting(mintNo).bytAnalog = 2
+                gaudtSetting(mintNo).bytAnalog = eAnalogOutputMode.Log
             Case Else
                 gaudtSetting(mintNo).bytAnalog = 0
         End Select

@@ -35,7 +35,7 @@ Public Class frmSettingTG102CS
     ''' bytAnalog of each cboAnalog item in list order: リニア is LIN (3) and 対数 is LOG (2), as in
     ''' frmSettingTG102S. The dialogs with frmSettingTG200's list (仮数, 指数, 対数, 複合) set 0 to 3.
     ''' </summary>
-    Protected mabytAnalog() As Byte = {3, 2}
+    Protected mabytAnalog() As Byte = {eAnalogOutputMode.Linear, eAnalogOutputMode.Log}
 
     '--------------------------------------------------------------------------------
     ' セッティング情報の読込み
@@ -77,7 +77,7 @@ Public Class frmSettingTG102CS
             '--- 圧力単位 ---
             ' Unknown unit codes show Pa. Assigning SelectedIndex may run cboUnit_SelectedIndexChanged,
             ' whose conversion the set point loading below overwrites.
-            If .bytUnit <= 2 Then
+            If .bytUnit <= ePressureUnit.mbar Then
                 cboUnit.SelectedIndex = .bytUnit
             Else
                 cboUnit.SelectedIndex = 0
@@ -108,7 +108,7 @@ Public Class frmSettingTG102CS
             If .bytGas <= 3 Then
                 cboGAS.SelectedIndex = .bytGas
             Else
-                cboGAS.SelectedIndex = 3
+                cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX
             End If
 
             '--- ピラニ ---
@@ -122,7 +122,7 @@ Public Class frmSettingTG102CS
             '--- アナログ出力 ---
             ' Unknown codes show 対数 (LOG), as in frmSettingTG102S and frmSettingTG200.
             intIndex = Array.IndexOf(mabytAnalog, .bytAnalog)
-            If intIndex < 0 Then intIndex = Array.IndexOf(mabytAnalog, CByte(2))
+            If intIndex < 0 Then intIndex = Array.IndexOf(mabytAnalog, CByte(eAnalogOutputMode.Log))
             cboAnalog.SelectedIndex = intIndex
 
             If mblnIonGauge Then
@@ -386,8 +386,8 @@ Public Class frmSettingTG102CS
     Protected Sub cboGAS_SelectedIndexChanged(ByVal eventSender As System.Object, ByVal eventArgs As System.EventArgs) Handles cboGAS.SelectedIndexChanged
 
         ' The factors are sent only for USER (index 3), so only then are they editable.
-        nudIon.Enabled = (cboGAS.SelectedIndex = 3)
-        nudPirani.Enabled = (cboGAS.SelectedIndex = 3)
+        nudIon.Enabled = (cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX)
+        nudPirani.Enabled = (cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX)
 
     End Sub
 

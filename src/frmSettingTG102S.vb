@@ -21,11 +21,11 @@ Public Class frmSettingTG102S
 
     '単位を読み込む
     Select Case gaudtSetting(mintNo).bytUnit
-      Case 0
+      Case ePressureUnit.Pa
         cboUnit.SelectedIndex = 0
-      Case 1
+      Case ePressureUnit.Torr
         cboUnit.SelectedIndex = 1
-      Case 2
+      Case ePressureUnit.mbar
         cboUnit.SelectedIndex = 2
       Case Else
         cboUnit.SelectedIndex = 0
@@ -188,7 +188,7 @@ Public Class frmSettingTG102S
       Case 0 To 3
         cboGAS.SelectedIndex = gaudtSetting(mintNo).bytGas
       Case Else
-        cboGAS.SelectedIndex = 3
+        cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX
     End Select
 
     'イオンのバラ係数セット
@@ -224,9 +224,9 @@ Public Class frmSettingTG102S
     Select Case gaudtSetting(mintNo).bytAnalog
       ' Only code 3 shows as index 0. Codes 0, 1 and 2 all show as index 1, and saving writes 2
       ' for that index.
-      Case 2
+      Case eAnalogOutputMode.Log
         cboAnalog.SelectedIndex = 1
-      Case 3
+      Case eAnalogOutputMode.Linear
         cboAnalog.SelectedIndex = 0
       Case 0
         cboAnalog.SelectedIndex = 1
@@ -323,9 +323,9 @@ Public Class frmSettingTG102S
     'データ出力モード
     Select Case cboAnalog.SelectedIndex
       Case 0
-        gaudtSetting(mintNo).bytAnalog = 3
+        gaudtSetting(mintNo).bytAnalog = eAnalogOutputMode.Linear
       Case 1
-        gaudtSetting(mintNo).bytAnalog = 2
+        gaudtSetting(mintNo).bytAnalog = eAnalogOutputMode.Log
       Case Else
         gaudtSetting(mintNo).bytAnalog = 0
     End Select
@@ -418,7 +418,7 @@ Public Class frmSettingTG102S
   Private Sub cboGAS_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboGAS.SelectedIndexChanged
 
     ' The sensitivity factors can be edited only when USER is the selected gas.
-    If cboGAS.SelectedIndex = 3 Then
+    If cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX Then
       nudIon.Enabled = True
       nudPirani.Enabled = True
     Else

@@ -51,11 +51,11 @@ Public Class frmSettingTG200
         ' differs from mintSelectedIndex, the handler converts whatever the setpoint controls
         ' hold; the setpoint loading below overwrites those values.
         Select Case bytUnit
-            Case 0
+            Case ePressureUnit.Pa
                 cboUnit.SelectedIndex = 0
-            Case 1
+            Case ePressureUnit.Torr
                 cboUnit.SelectedIndex = 1
-            Case 2
+            Case ePressureUnit.mbar
                 cboUnit.SelectedIndex = 2
             Case Else
                 cboUnit.SelectedIndex = 0
@@ -231,7 +231,7 @@ Public Class frmSettingTG200
             Case 0, 1, 2, 3
                 cboGAS.SelectedIndex = bytGas
             Case Else
-                cboGAS.SelectedIndex = 3
+                cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX
         End Select
 
 
@@ -693,7 +693,7 @@ Public Class frmSettingTG200
 
         ' The ion and pirani factors are editable only for USER (index 3). For other gases they
         ' keep their values but are disabled.
-        If cboGAS.SelectedIndex = 3 Then
+        If cboGAS.SelectedIndex = GAS_USER_SETTING_INDEX Then
             nudIon.Enabled = True
             nudPirani.Enabled = True
         Else

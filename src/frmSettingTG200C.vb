@@ -22,7 +22,7 @@ Public Class frmSettingTG200C
 
         '--- 測定開始/停止制御 ---
         ' ECT NOR is 0 and EXT is 1; anything else shows NOR.
-        If gaudtSetting(mintNo).bytMeasureControl = 1 Then
+        If gaudtSetting(mintNo).bytMeasureControl = eMeasureControl.Electric Then
             cboMeasureControl.SelectedIndex = 1
         Else
             cboMeasureControl.SelectedIndex = 0

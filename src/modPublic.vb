@@ -221,7 +221,7 @@ Public Module modPublic
         Public Sub ClearPressData()
             Dim intNo As Integer
             '
-            bytUnit = 0
+            bytUnit = ePressureUnit.Pa
             intStartX = 0
             intIncreaseX = 1
             intReserved = 0
@@ -230,7 +230,7 @@ Public Module modPublic
             For intNo = 0 To cintMaxGraphNo - 1
                 For intIndex As Integer = 0 To intMaxIndex
                     aastrPress(intNo, intIndex) = "0.00E+00"
-                    aaintStatus(intNo, intIndex) = -1
+                    aaintStatus(intNo, intIndex) = cintInvalidStatus
                 Next intIndex
 
                 aastrAPoint(intNo, 0) = "0.00E+00"
@@ -262,7 +262,7 @@ Public Module modPublic
             For intIndex = intMaxIndex - intSlideGraphData + 1 To intMaxIndex
                 For intNo = 0 To cintMaxGraphNo - 1
                     aastrPress(intNo, intIndex) = "0.00E+00"
-                    aaintStatus(intNo, intIndex) = -1
+                    aaintStatus(intNo, intIndex) = cintInvalidStatus
                 Next intNo
             Next intIndex
 
@@ -412,10 +412,10 @@ Public Module modPublic
 
         Public Function GetStatus(ByVal intNo As Integer, ByVal intIndex As Integer) As Integer
             If Not (intNo >= 0 And intNo < cintMaxGraphNo) Then
-                Return (-1)
+                Return (cintInvalidStatus)
             End If
             If Not (intIndex >= 0 And intIndex <= intMaxIndex) Then
-                Return (-1)
+                Return (cintInvalidStatus)
             End If
             Return (aaintStatus(intNo, intIndex))
         End Function
@@ -984,15 +984,15 @@ ReadEnd:
         strValue = srFileStream.ReadLine()
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 4
-            udtGraphData.bytUnit = 0
+            udtGraphData.bytUnit = ePressureUnit.Pa
         Else
             intVersion = CInt(strValue)
             Select Case intVersion
-                Case 0, 1, 2
+                Case ePressureUnit.Pa, ePressureUnit.Torr, ePressureUnit.mbar
                     udtGraphData.bytUnit = CByte(intVersion)
                 Case Else
                     LoadFile_AutoSave = LoadFile_AutoSave Or 4
-                    udtGraphData.bytUnit = 0
+                    udtGraphData.bytUnit = ePressureUnit.Pa
             End Select
         End If
         '
