@@ -334,18 +334,12 @@ Public Class frmAdjustTG102CS
     ''' gives 2.5 × 133.33333 = 333.33333E-03, which is about 0.3333 Pa.
     ''' </summary>
     Private Sub SetPaPressure()
-        Dim dec As Decimal
-        Dim torr As Decimal
-        Dim mbar As Decimal
         If _unit = UnitNo.Pa Then
-            dec = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            _dblPaPressure = dec
+            _dblPaPressure = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
         ElseIf _unit = UnitNo.Torr Then
-            torr = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            _dblPaPressure = GetUnitChangeValue(torr, UnitChange.TorrtoPa)
+            _dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.TorrtoPa)
         ElseIf _unit = UnitNo.mbar Then
-            mbar = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            _dblPaPressure = GetUnitChangeValue(mbar, UnitChange.Mbartopa)
+            _dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.Mbartopa)
         End If
     End Sub
 #Region "ユーザーイベントプロシージャ"
@@ -597,18 +591,12 @@ Public Class frmAdjustTG102CS
 
     Private Sub nudZeroOffsetA_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudZeroOffsetA.ValueChanged
         Dim dblPaPressure As Double = 0.0
-        Dim dec As Decimal
-        Dim torr As Decimal
-        Dim mbar As Decimal
         If _unit = UnitNo.Pa Then
-            dec = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = dec
+            dblPaPressure = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
         ElseIf _unit = UnitNo.Torr Then
-            torr = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = GetUnitChangeValue(torr, UnitChange.TorrtoPa)
+            dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.TorrtoPa)
         ElseIf _unit = UnitNo.mbar Then
-            mbar = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = GetUnitChangeValue(mbar, UnitChange.Mbartopa)
+            dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.Mbartopa)
         End If
         ' For example, 1.00E-01 Torr, about 13.3 Pa, disables the button, and 5.00E-02 Torr, about
         ' 6.67 Pa, leaves it enabled.
@@ -621,18 +609,12 @@ Public Class frmAdjustTG102CS
 
     Private Sub nudZeroOffsetE_ValueChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles nudZeroOffsetE.ValueChanged
         Dim dblPaPressure As Double = 0.0
-        Dim dec As Decimal
-        Dim torr As Decimal
-        Dim mbar As Decimal
         If _unit = UnitNo.Pa Then
-            dec = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = dec
+            dblPaPressure = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
         ElseIf _unit = UnitNo.Torr Then
-            torr = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = GetUnitChangeValue(torr, UnitChange.TorrtoPa)
+            dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.TorrtoPa)
         ElseIf _unit = UnitNo.mbar Then
-            mbar = CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0")))
-            dblPaPressure = GetUnitChangeValue(mbar, UnitChange.Mbartopa)
+            dblPaPressure = GetUnitChangeValue(CDec(Format(nudZeroOffsetA.Value, "0.000E" & Format(nudZeroOffsetE.Value, "0"))), UnitChange.Mbartopa)
         End If
         If dblPaPressure > PaSelectMax Then
             cmdZeroOffset.Enabled = False

@@ -46,12 +46,11 @@ Public Class frmSettingCCTG100S
         End Select
 
 
-        Dim strRelease As String, strARPoint As String()
+        Dim strARPoint As String()
 
         ' "0.00E+00" gives a mantissa with two decimals and a signed exponent. For example, 2.5E-6
         ' becomes "2.50E-06", which splits into "2.50" and "-06".
-        strRelease = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
-        strARPoint = Split(strRelease, "E")
+        strARPoint = Split(Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00"), "E")
         ' These are the fallback values when the text does not split into exactly two parts.
         Me.nudSP1RM.Value = 1
         Me.nudSP1RE.Value = -8

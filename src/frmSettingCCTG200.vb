@@ -75,10 +75,10 @@ Public Class frmSettingCCTG200
         ' "2.50E-03", which gives 2.50 and -3. Zero formats as "0.00E+00", so its mantissa is
         ' clamped up to 1.00.
         str = Format$(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
-        ary = Split(str, "E", , )
+        ary = Split(str, "E")
         ' These defaults stay when the text does not split into exactly two parts.
-        nudSP1RM.Value = CDec(1)
-        nudSP1RE.Value = CDec(-8)
+        nudSP1RM.Value = 1
+        nudSP1RE.Value = -8
         If UBound(ary) = 1 Then
             ' Mantissa and exponent are clamped separately. An out-of-range exponent is pinned to
             ' the limit for the current unit, so the value shifts by whole powers of ten.
@@ -104,9 +104,9 @@ Public Class frmSettingCCTG200
 
         ' SP1アタックポイント
         str = Format$(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
-        ary = Split(str, "E", , )
-        nudSP1AM.Value = CDec(1)
-        nudSP1AE.Value = CDec(-8)
+        ary = Split(str, "E")
+        nudSP1AM.Value = 1
+        nudSP1AE.Value = -8
         If UBound(ary) = 1 Then
             If CDec(ary(0)) > nudSP1AM.Maximum Or CDec(ary(0)) < nudSP1AM.Minimum Then
                 If CDec(ary(0)) > nudSP1AM.Maximum Then
@@ -130,9 +130,9 @@ Public Class frmSettingCCTG200
 
         ' SP2リリースポイント
         str = Format$(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
-        ary = Split(str, "E", , )
-        nudSP2RM.Value = CDec(1)
-        nudSP2RE.Value = CDec(-8)
+        ary = Split(str, "E")
+        nudSP2RM.Value = 1
+        nudSP2RE.Value = -8
         If UBound(ary) = 1 Then
             If CDec(ary(0)) > nudSP2RM.Maximum Or CDec(ary(0)) < nudSP2RM.Minimum Then
                 If CDec(ary(0)) > nudSP2RM.Maximum Then
@@ -156,9 +156,9 @@ Public Class frmSettingCCTG200
 
         ' SP2アタックポイント
         str = Format$(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
-        ary = Split(str, "E", , )
-        nudSP2AM.Value = CDec(1)
-        nudSP2AE.Value = CDec(-8)
+        ary = Split(str, "E")
+        nudSP2AM.Value = 1
+        nudSP2AE.Value = -8
         If UBound(ary) = 1 Then
             If CDec(ary(0)) > nudSP2AM.Maximum Or CDec(ary(0)) < nudSP2AM.Minimum Then
                 If CDec(ary(0)) > nudSP2AM.Maximum Then
@@ -283,32 +283,32 @@ Public Class frmSettingCCTG200
 
         Select Case cboUnit.SelectedIndex
             Case 0
-                nudSP1AE.Maximum = CDec(4)
-                nudSP1AE.Minimum = CDec(-8)
-                nudSP1RE.Maximum = CDec(4)
-                nudSP1RE.Minimum = CDec(-8)
-                nudSP2AE.Maximum = CDec(4)
-                nudSP2AE.Minimum = CDec(-8)
-                nudSP2RE.Maximum = CDec(4)
-                nudSP2RE.Minimum = CDec(-8)
+                nudSP1AE.Maximum = 4
+                nudSP1AE.Minimum = -8
+                nudSP1RE.Maximum = 4
+                nudSP1RE.Minimum = -8
+                nudSP2AE.Maximum = 4
+                nudSP2AE.Minimum = -8
+                nudSP2RE.Maximum = 4
+                nudSP2RE.Minimum = -8
             Case 1
-                nudSP1AE.Maximum = CDec(2)
-                nudSP1AE.Minimum = CDec(-11)
-                nudSP1RE.Maximum = CDec(2)
-                nudSP1RE.Minimum = CDec(-11)
-                nudSP2AE.Maximum = CDec(2)
-                nudSP2AE.Minimum = CDec(-11)
-                nudSP2RE.Maximum = CDec(2)
-                nudSP2RE.Minimum = CDec(-11)
+                nudSP1AE.Maximum = 2
+                nudSP1AE.Minimum = -11
+                nudSP1RE.Maximum = 2
+                nudSP1RE.Minimum = -11
+                nudSP2AE.Maximum = 2
+                nudSP2AE.Minimum = -11
+                nudSP2RE.Maximum = 2
+                nudSP2RE.Minimum = -11
             Case 2
-                nudSP1AE.Maximum = CDec(2)
-                nudSP1AE.Minimum = CDec(-10)
-                nudSP1RE.Maximum = CDec(2)
-                nudSP1RE.Minimum = CDec(-10)
-                nudSP2AE.Maximum = CDec(2)
-                nudSP2AE.Minimum = CDec(-10)
-                nudSP2RE.Maximum = CDec(2)
-                nudSP2RE.Minimum = CDec(-10)
+                nudSP1AE.Maximum = 2
+                nudSP1AE.Minimum = -10
+                nudSP1RE.Maximum = 2
+                nudSP1RE.Minimum = -10
+                nudSP2AE.Maximum = 2
+                nudSP2AE.Minimum = -10
+                nudSP2RE.Maximum = 2
+                nudSP2RE.Minimum = -10
         End Select
 
     End Sub
@@ -467,10 +467,10 @@ Public Class frmSettingCCTG200
     Private Sub LoadARPoints(ByRef aadblARPoints(,) As Double)
 
 
-        Call LoadARPoint(nudSP1AM, nudSP1AE, CDbl(aadblARPoints(0, 0)))
-        Call LoadARPoint(nudSP1RM, nudSP1RE, CDbl(aadblARPoints(0, 1)))
-        Call LoadARPoint(nudSP2AM, nudSP2AE, CDbl(aadblARPoints(1, 0)))
-        Call LoadARPoint(nudSP2RM, nudSP2RE, CDbl(aadblARPoints(1, 1)))
+        Call LoadARPoint(nudSP1AM, nudSP1AE, aadblARPoints(0, 0))
+        Call LoadARPoint(nudSP1RM, nudSP1RE, aadblARPoints(0, 1))
+        Call LoadARPoint(nudSP2AM, nudSP2AE, aadblARPoints(1, 0))
+        Call LoadARPoint(nudSP2RM, nudSP2RE, aadblARPoints(1, 1))
 
     End Sub
 

@@ -311,7 +311,7 @@ Public Class frmSettingTG102S
     'イオン係数
     gaudtSetting(mintNo).dblIon = CDbl(nudIon.Value)
     '名前
-    gaudtSetting(mintNo).strName = CStr(txtName.Text)
+    gaudtSetting(mintNo).strName = txtName.Text
     'エミッション電流設定
     If Not IsNumeric(cboEmission.Text) Then
       ' "AUTO" is stored as 0, which LoadSetting sends to Case Else and so back to AUTO.

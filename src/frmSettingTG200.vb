@@ -308,7 +308,7 @@ Public Class frmSettingTG200
            gaudtSetting(mintNo).shtAverageNumberUser <= 500 Then
             nudAverageNumber.Value = CDec(gaudtSetting(mintNo).shtAverageNumberUser)
         Else
-            nudAverageNumber.Value = CDec(50)
+            nudAverageNumber.Value = 50
         End If
 
         ' -1 marks a filament without user sensitivity. Its controls stay hidden and SaveSetting

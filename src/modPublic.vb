@@ -1341,8 +1341,7 @@ SaveLogFileError:
         gstrAutoSaveFileName = Path.Combine(Application.StartupPath, "NONOLOG.TXT")
 
         For intPara = LBound(astrArgv) To UBound(astrArgv)
-            blnPortEnable = IsNumeric(astrArgv(intPara))
-            If blnPortEnable Then
+            If IsNumeric(astrArgv(intPara)) Then
                 If CInt(astrArgv(intPara)) > 0 Then
                     frmNonoView.ChangeTimerInterval(CInt(astrArgv(intPara)))
                 End If
