@@ -57,7 +57,7 @@ Public Class frmAdjustTG102CS
     Public Function LoadSetting(ByVal intNo As Integer) As Boolean
         Dim ret As Boolean = True
         Dim strPress As String
-        Dim strStr() As String
+        Dim astrReply() As String
         _intNo = intNo
         ' cintVersionTG301C offers only automatic full-scale and zero-offset adjustment.
         If gaudtSetting(intNo).intTGVer = cintVersionTG301C Then
@@ -110,23 +110,23 @@ Public Class frmAdjustTG102CS
             ' The expected reply has four fields, mantissa, exponent and unit after "PRS". For
             ' example, "PRS 1.00 E-03 Torr" becomes 1.00E-03 Torr, which is about 0.1333 Pa.
             strPress = frmNonoView.PublicSendCommand(intNo, "PRS")
-            strStr = Split(strPress, " ")
+            astrReply = Split(strPress, " ")
             If Len(strPress) > 0 Then
-                If UBound(strStr) = 3 Then
-                    If UCase(strStr(0)) = "PRS" Then
-                        If IsNumeric(strStr(1) & strStr(2)) Then
-                            _unit = GetUnitNo(strStr(3))
+                If UBound(astrReply) = 3 Then
+                    If UCase(astrReply(0)) = "PRS" Then
+                        If IsNumeric(astrReply(1) & astrReply(2)) Then
+                            _unit = GetUnitNo(astrReply(3))
                             If _unit = UnitNo.Pa Then
-                                _dblPaPressure = strStr(1) & strStr(2)
+                                _dblPaPressure = astrReply(1) & astrReply(2)
                             ElseIf _unit = UnitNo.Torr Then
-                                _dblPaPressure = GetUnitChangeValue(strStr(1) & strStr(2), UnitChange.TorrtoPa)
+                                _dblPaPressure = GetUnitChangeValue(astrReply(1) & astrReply(2), UnitChange.TorrtoPa)
                             ElseIf _unit = UnitNo.mbar Then
-                                _dblPaPressure = GetUnitChangeValue(strStr(1) & strStr(2), UnitChange.Mbartopa)
+                                _dblPaPressure = GetUnitChangeValue(astrReply(1) & astrReply(2), UnitChange.Mbartopa)
                             End If
                         Else
                             ' With a non-numeric pressure the unit is still taken, so the unit box
                             ' matches the gauge while the pressure stays 0.
-                            _unit = GetUnitNo(strStr(3))
+                            _unit = GetUnitNo(astrReply(3))
                         End If
                     End If
                 End If
@@ -237,11 +237,11 @@ Public Class frmAdjustTG102CS
         Dim strExp As String
         Dim strMantis() As String
         Dim mantis As Decimal
-        Dim intExp As Decimal
+        Dim decExp As Decimal
         strExp = Format(val, "0.000E+00")
         strMantis = Split(strExp, "E")
         mantis = strMantis(0)
-        intExp = strMantis(1)
+        decExp = strMantis(1)
 
         Select Case change
             Case UnitChange.PatoTorr
@@ -254,7 +254,7 @@ Public Class frmAdjustTG102CS
                 mantis = Math.Round(mantis * ConstMbar, 5)
         End Select
 
-        Return CDbl(mantis & "E" & intExp)
+        Return CDbl(mantis & "E" & decExp)
     End Function
     ''' <summary>
     ''' Returns the mantissa and exponent of val as a two-element array.

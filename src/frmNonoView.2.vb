@@ -530,21 +530,21 @@ Partial Public Class frmNonoView
     ' <remarks>
     ' </remarks>
     Private Function PosXToPoint(ByVal intX As Integer) As Integer
-        Dim lngPoint As Integer
+        Dim intPoint As Integer
 
         ' Floating-point division, rounded on assignment to Integer. Example: width 500, 100
         ' points gives 5 px per point; x = 12 gives 2.4, so point 2. The clamp allows 0 to
         ' mintMaxGraphData inclusive.
-        lngPoint = intX / (picGraph.Width / mintMaxGraphData)
-        If lngPoint < 0 Then
-            lngPoint = 0
+        intPoint = intX / (picGraph.Width / mintMaxGraphData)
+        If intPoint < 0 Then
+            intPoint = 0
         End If
-        If lngPoint > mintMaxGraphData Then
-            lngPoint = mintMaxGraphData
+        If intPoint > mintMaxGraphData Then
+            intPoint = mintMaxGraphData
         End If
         ' The window offset is converted to an index into the whole data set using the window's
         ' start and step.
-        PosXToPoint = mudtGraphDatas.intStartX + lngPoint * mudtGraphDatas.intIncreaseX
+        PosXToPoint = mudtGraphDatas.intStartX + intPoint * mudtGraphDatas.intIncreaseX
 
     End Function
 
@@ -747,7 +747,7 @@ Partial Public Class frmNonoView
         Dim objGraphic As Graphics
         Dim objFont As Font
         Dim objFormat As StringFormat
-        Dim strPressName As String
+        Dim strXLabel As String
 
         'マルチスレッドを考慮すべき処理では無いので除外（設定内容によって処理シンクロ している）
         If Me.WindowState = System.Windows.Forms.FormWindowState.Minimized Then Exit Sub
@@ -785,13 +785,13 @@ Partial Public Class frmNonoView
                     ' Each label is the data index at that tick. Example: 100 points, start 0,
                     ' step 1 gives 0, 10, ... 100. With bytXUnit 1 the index is multiplied by
                     ' gintPressTimer.
-                    strPressName = CStr((intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX) * gintPressTimer)
+                    strXLabel = CStr((intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX) * gintPressTimer)
                 Case Else
-                    strPressName = CStr(intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX)
+                    strXLabel = CStr(intCount * (mintMaxGraphData / cintDevideXLines) * mudtGraphDatas.intIncreaseX + mudtGraphDatas.intStartX)
             End Select
             ' Labels longer than four characters alternate between two heights on even and odd
             ' ticks, so neighbours do not overlap.
-            If strPressName.Length > cintLabelXMaxLength Then
+            If strXLabel.Length > cintLabelXMaxLength Then
                 If intCount Mod 2 = 0 Then
                     intPoint = cintLabelXOffsetY1st
                 Else
@@ -800,7 +800,7 @@ Partial Public Class frmNonoView
             Else
                 intPoint = cintLabelXOffsetY1st
             End If
-            objGraphic.DrawString(strPressName, objFont, Brushes.White, cintLabelXOffsetX + intXpoint, picBG.Height - intPoint, objFormat)
+            objGraphic.DrawString(strXLabel, objFont, Brushes.White, cintLabelXOffsetX + intXpoint, picBG.Height - intPoint, objFormat)
         Next
         'Y軸
         If mintViewMode = 0 Then

@@ -10,7 +10,7 @@ Partial Public Class frmNonoView
 		' Redraws every series from scratch. A pressure of 0 means no sample and breaks the line.
 		' Integer.MinValue marks a missing point.
 		Dim intX As Integer 'LOOP回数
-		Dim lintY As Integer 'LOOP回数
+		Dim intNo As Integer 'LOOP回数
 		Dim intPrevX As Integer 'IndexのX座標戻り値
 		Dim intPrevY As Integer 'IndexのY座標戻り値
 		Dim intLastX As Integer '一つ前のX座標
@@ -32,12 +32,12 @@ Partial Public Class frmNonoView
 		objGraphics = Graphics.FromImage(imgBitMap)
 
 		' 現在の画像にグラフを描画する
-		For lintY = 0 To 3 'グラフの本数分ループ
+		For intNo = 0 To 3 'グラフの本数分ループ
 			If mudtGraphDatas.intNumber > 0 Then
-				If mudtGraphDatas.GetPressDouble(lintY, 0) <> 0 Then '最初のステータスコードにより座標とステータスコードを設定
+				If mudtGraphDatas.GetPressDouble(intNo, 0) <> 0 Then '最初のステータスコードにより座標とステータスコードを設定
 					intPrevX = 0
-					intPrevY = PressToYPoint(mudtGraphDatas.GetPressDouble(lintY, 0))
-					intPrevStatus = mudtGraphDatas.GetStatus(lintY, 0)
+					intPrevY = PressToYPoint(mudtGraphDatas.GetPressDouble(intNo, 0))
+					intPrevStatus = mudtGraphDatas.GetStatus(intNo, 0)
 				Else
 					intPrevX = Integer.MinValue
 					intPrevY = Integer.MinValue
@@ -48,12 +48,12 @@ Partial Public Class frmNonoView
 					intLastX = intPrevX
 					intLastY = intPrevY
 					intLastStatus = intPrevStatus
-					If mudtGraphDatas.GetPressDouble(lintY, intX) <> 0 Then '2個目のステータスコードにより座標とステータスコードを設定
+					If mudtGraphDatas.GetPressDouble(intNo, intX) <> 0 Then '2個目のステータスコードにより座標とステータスコードを設定
 						' Example: a width of 600 with mintMaxGraphData 300 gives 2 px per sample,
 						' so index 10 lands at x 20.
 						intPrevX = CInt((picGraph.Width / mintMaxGraphData) * intX)
-						intPrevY = PressToYPoint(mudtGraphDatas.GetPressDouble(lintY, intX))
-						intPrevStatus = mudtGraphDatas.GetStatus(lintY, intX)
+						intPrevY = PressToYPoint(mudtGraphDatas.GetPressDouble(intNo, intX))
+						intPrevStatus = mudtGraphDatas.GetStatus(intNo, intX)
 					Else
 						intPrevX = Integer.MinValue
 						intPrevY = Integer.MinValue
@@ -68,17 +68,17 @@ Partial Public Class frmNonoView
 						' A segment takes the flagged pen if either endpoint has the flag. The
 						' &H40 (degas) bit takes priority over the &H20 (tough mode) bit.
 						If (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H40) <> 0) Then
-							objGraphics.DrawLine(maapenNono(lintY, 2), intLastX, intLastY, intPrevX, intPrevY)
+							objGraphics.DrawLine(maapenNono(intNo, 2), intLastX, intLastY, intPrevX, intPrevY)
 						ElseIf (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H20) <> 0) Then
-							objGraphics.DrawLine(maapenNono(lintY, 1), intLastX, intLastY, intPrevX, intPrevY)
+							objGraphics.DrawLine(maapenNono(intNo, 1), intLastX, intLastY, intPrevX, intPrevY)
 						Else
-							objGraphics.DrawLine(maapenNono(lintY, 0), intLastX, intLastY, intPrevX, intPrevY)
+							objGraphics.DrawLine(maapenNono(intNo, 0), intLastX, intLastY, intPrevX, intPrevY)
 						End If
 					End If
 
 				Next 'x
 			End If
-		Next lintY 'y
+		Next intNo
 		objGraphics.Dispose()
 
 	End Sub
@@ -88,7 +88,7 @@ Partial Public Class frmNonoView
 	Private Sub DrawFusen(ByRef imgBitMap As Image)
 
 		Dim objFont As Font
-		Dim blnRType As Boolean
+		Dim blnFound As Boolean
 		Dim objGraphics As Graphics
 		Dim intGraphPoint As Integer
 		Dim intPrevGraphPoint As Integer
@@ -96,8 +96,8 @@ Partial Public Class frmNonoView
 		Dim intFindLoop As Integer
 		Dim aintSaveMemoPoints() As Integer
 		Dim objSolidBrush As SolidBrush
-		Dim sngSaveMemoPress As Double
-		Dim intSaveMemoStatus As Integer
+		Dim dblSaveMemoPress As Double
+		Dim intSaveMemoFontColor As Integer
 		Dim strSaveMemoMessage As String
 		Dim intSaveMemoNumber As Integer
 		Dim intSaveMemoPoint As Integer
@@ -148,20 +148,20 @@ Partial Public Class frmNonoView
 					' The output values are reset before each GetMemo call, so each memo starts
 					' from empty values.
 					strSaveMemoMessage = Nothing
-					intSaveMemoStatus = 0
-					sngSaveMemoPress = 0
-					blnRType = mudtFusenDatas.GetMemo(aintSaveMemoPoints(intFindLoop), strSaveMemoMessage, intSaveMemoStatus, sngSaveMemoPress)
+					intSaveMemoFontColor = 0
+					dblSaveMemoPress = 0
+					blnFound = mudtFusenDatas.GetMemo(aintSaveMemoPoints(intFindLoop), strSaveMemoMessage, intSaveMemoFontColor, dblSaveMemoPress)
 
-					If blnRType Then
-						intSaveMemoPoint = PressToYPoint(sngSaveMemoPress)
+					If blnFound Then
+						intSaveMemoPoint = PressToYPoint(dblSaveMemoPress)
 
 						' A pressure that PressToYPoint cannot place gives Integer.MinValue, and
 						' that memo is skipped. A result of -1 is also not drawn.
 						If intSaveMemoPoint = Integer.MinValue Then
 							Continue For
 						End If
-						' The memo's status value holds its ARGB color.
-						objSolidBrush.Color = System.Drawing.Color.FromArgb(intSaveMemoStatus)
+						' The memo's font color is an ARGB value.
+						objSolidBrush.Color = System.Drawing.Color.FromArgb(intSaveMemoFontColor)
 						If intSaveMemoPoint <> -1 Then
 
 
@@ -187,9 +187,9 @@ Partial Public Class frmNonoView
 	Private Sub DrawARPoint(ByRef imgBitMap As Image)
 
 		Dim objGraphics As Graphics
-		Dim lintY As Integer 'GraphNoのLOOP用
+		Dim intNo As Integer 'GraphNoのLOOP用
 		Dim objPen As Pen
-		Dim intPrevPoint As Point, intPoint As Point
+		Dim udtPrevPoint As Point, udtPoint As Point
 
 		' 最小化されている場合は描画しない
 		If Me.WindowState = FormWindowState.Minimized Then
@@ -203,81 +203,81 @@ Partial Public Class frmNonoView
 		objGraphics = Graphics.FromImage(imgBitMap)
 
 
-		For lintY = 0 To 3
+		For intNo = 0 To 3
 
 			' The shared series pen is cloned so the dash style can change and the copy be
 			' disposed without touching maapenNono. Sets 0, 1 and 2 use Dash, Dot and DashDot, and
 			' 0 means the threshold is unset.
-			objPen = DirectCast(maapenNono(lintY, 0).Clone, Pen)
+			objPen = DirectCast(maapenNono(intNo, 0).Clone, Pen)
 			objPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dash
 
 			'ATACK ***************************************************************
 
-			If mudtGraphDatas.GetAtackPointDouble(lintY, 0) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 0))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 0))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetAtackPointDouble(intNo, 0) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 0))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 0))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			'RELEASE  ************************************************************
-			If mudtGraphDatas.GetReleasePointDouble(lintY, 0) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 0))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 0))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetReleasePointDouble(intNo, 0) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 0))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 0))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			objPen.Dispose()
-			objPen = DirectCast(maapenNono(lintY, 0).Clone, Pen)
+			objPen = DirectCast(maapenNono(intNo, 0).Clone, Pen)
 			objPen.DashStyle = System.Drawing.Drawing2D.DashStyle.Dot
 
 			'ATACK ***************************************************************
 
-			If mudtGraphDatas.GetAtackPointDouble(lintY, 1) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 1))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 1))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetAtackPointDouble(intNo, 1) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 1))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 1))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			'RELEASE  ************************************************************
-			If mudtGraphDatas.GetReleasePointDouble(lintY, 1) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 1))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 1))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetReleasePointDouble(intNo, 1) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 1))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 1))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			objPen.Dispose()
-			objPen = DirectCast(maapenNono(lintY, 0).Clone, Pen)
+			objPen = DirectCast(maapenNono(intNo, 0).Clone, Pen)
 			objPen.DashStyle = System.Drawing.Drawing2D.DashStyle.DashDot
 
 			'ATACK ***************************************************************
-			If mudtGraphDatas.GetAtackPointDouble(lintY, 2) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 2))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(lintY, 2))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetAtackPointDouble(intNo, 2) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 2))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetAtackPointDouble(intNo, 2))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			'RELEASE  ************************************************************
-			If mudtGraphDatas.GetReleasePointDouble(lintY, 2) <> 0 Then
-				intPrevPoint.X = 0
-				intPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 2))
-				intPoint.X = picGraph.Width
-				intPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(lintY, 2))
-				objGraphics.DrawLine(objPen, intPrevPoint, intPoint)
+			If mudtGraphDatas.GetReleasePointDouble(intNo, 2) <> 0 Then
+				udtPrevPoint.X = 0
+				udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 2))
+				udtPoint.X = picGraph.Width
+				udtPoint.Y = PressToYPoint(mudtGraphDatas.GetReleasePointDouble(intNo, 2))
+				objGraphics.DrawLine(objPen, udtPrevPoint, udtPoint)
 			End If
 
 			objPen.Dispose()
 
-		Next lintY
+		Next intNo
 
 		objGraphics.Dispose()
 
@@ -354,12 +354,12 @@ Partial Public Class frmNonoView
 	''' <param name="intIndex">追加するインデックスNo</param>
 	Private Sub DrawAddData(Optional ByVal intIndex As Integer = -1)
 
-		Dim lintY As Integer 'LOOP回数
+		Dim intNo As Integer 'LOOP回数
 		Dim intLastStatus As Integer '該当ページの一つ前に取得したステータスコードの保存用
 		Dim intPrevStatus As Integer '該当ページの一つ前に取得したステータスコードの保存用
 		Dim objGraphics As Graphics 'グラフィックス
-		Dim aptPrevPoint As Point
-		Dim aptPoint As Point
+		Dim udtPrevPoint As Point
+		Dim udtPoint As Point
 
 		' 最小化されている場合は描画しない
 		If Me.WindowState = FormWindowState.Minimized Then
@@ -380,45 +380,45 @@ Partial Public Class frmNonoView
 		objGraphics = Graphics.FromImage(picGraph.Image)
 
 		' 現在の画像にグラフを描画する
-		For lintY = 0 To 3
+		For intNo = 0 To 3
 			If mudtGraphDatas.intNumber > intIndex Then
-				If mudtGraphDatas.GetPressDouble(lintY, intIndex - 1) <> 0 Then
-					aptPrevPoint.X = CInt((picGraph.Width / mintMaxGraphData) * (intIndex - 1))
-					aptPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetPressDouble(lintY, intIndex - 1))
-					intPrevStatus = mudtGraphDatas.GetStatus(lintY, intIndex - 1)
+				If mudtGraphDatas.GetPressDouble(intNo, intIndex - 1) <> 0 Then
+					udtPrevPoint.X = CInt((picGraph.Width / mintMaxGraphData) * (intIndex - 1))
+					udtPrevPoint.Y = PressToYPoint(mudtGraphDatas.GetPressDouble(intNo, intIndex - 1))
+					intPrevStatus = mudtGraphDatas.GetStatus(intNo, intIndex - 1)
 				Else
-					aptPrevPoint.X = Integer.MinValue
-					aptPrevPoint.Y = Integer.MinValue
+					udtPrevPoint.X = Integer.MinValue
+					udtPrevPoint.Y = Integer.MinValue
 					intPrevStatus = cintInvalidStatus
 				End If
 
-				If mudtGraphDatas.GetPressDouble(lintY, intIndex) <> 0 Then
-					aptPoint.X = CInt((picGraph.Width / mintMaxGraphData) * intIndex)
-					aptPoint.Y = PressToYPoint(mudtGraphDatas.GetPressDouble(lintY, intIndex))
-					intLastStatus = mudtGraphDatas.GetStatus(lintY, intIndex)
+				If mudtGraphDatas.GetPressDouble(intNo, intIndex) <> 0 Then
+					udtPoint.X = CInt((picGraph.Width / mintMaxGraphData) * intIndex)
+					udtPoint.Y = PressToYPoint(mudtGraphDatas.GetPressDouble(intNo, intIndex))
+					intLastStatus = mudtGraphDatas.GetStatus(intNo, intIndex)
 				Else
-					aptPoint.X = Integer.MinValue
-					aptPoint.Y = Integer.MinValue
+					udtPoint.X = Integer.MinValue
+					udtPoint.Y = Integer.MinValue
 					intLastStatus = cintInvalidStatus
 				End If
 
 				'座標値がうまく取れてる場合は直線を引く
-				If aptPrevPoint.X <> Integer.MinValue AndAlso _
-				   aptPrevPoint.Y <> Integer.MinValue AndAlso _
-				   aptPoint.X <> Integer.MinValue AndAlso _
-				   aptPoint.Y <> Integer.MinValue Then
+				If udtPrevPoint.X <> Integer.MinValue AndAlso _
+				   udtPrevPoint.Y <> Integer.MinValue AndAlso _
+				   udtPoint.X <> Integer.MinValue AndAlso _
+				   udtPoint.Y <> Integer.MinValue Then
 					' The flag test is symmetric, so the swapped Prev/Last naming does not change
 					' the chosen pen.
 					If (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H40) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H40) <> 0) Then
-						objGraphics.DrawLine(maapenNono(lintY, 2), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
+						objGraphics.DrawLine(maapenNono(intNo, 2), udtPrevPoint.X, udtPrevPoint.Y, udtPoint.X, udtPoint.Y)
 					ElseIf (intPrevStatus <> cintInvalidStatus AndAlso (intPrevStatus And &H20) <> 0) OrElse (intLastStatus <> cintInvalidStatus AndAlso (intLastStatus And &H20) <> 0) Then
-						objGraphics.DrawLine(maapenNono(lintY, 1), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
+						objGraphics.DrawLine(maapenNono(intNo, 1), udtPrevPoint.X, udtPrevPoint.Y, udtPoint.X, udtPoint.Y)
 					Else
-						objGraphics.DrawLine(maapenNono(lintY, 0), aptPrevPoint.X, aptPrevPoint.Y, aptPoint.X, aptPoint.Y)
+						objGraphics.DrawLine(maapenNono(intNo, 0), udtPrevPoint.X, udtPrevPoint.Y, udtPoint.X, udtPoint.Y)
 					End If
 				End If
 			End If
-		Next lintY
+		Next intNo
 
 		objGraphics.Dispose()
 
@@ -434,38 +434,38 @@ Partial Public Class frmNonoView
 	Private Sub DrawAnalogMeter(Optional ByVal blnInitialize As Boolean = False)
 
 		Dim strValue As String
-		Dim adblValue As Double
+		Dim dblValue As Double
 		Dim astrExp() As String
 		Dim strExp As String
-		Dim lintY As Integer
+		Dim intNo As Integer
 
-		For lintY = 0 To 3
+		For intNo = 0 To 3
 
 			' The needle shows the mantissa and the label shows the exponent. Example: 0.000123
 			' formats as "1.23E-04", giving a needle at 1.23 and a label of "-04". When
 			' initializing, with no status, or with no numeric pressure, the needle is 1 and the
 			' label is "---".
 			strExp = "---"
-			adblValue = 1
+			dblValue = 1
 
 			If blnInitialize = False Then
-				If maintLastStatus(lintY) <> cintInvalidStatus Then
-					If IsNumeric(mastrLastPress(lintY)) Then
-						strValue = Format(CDbl(mastrLastPress(lintY)), "0.00E+00")
+				If maintLastStatus(intNo) <> cintInvalidStatus Then
+					If IsNumeric(mastrLastPress(intNo)) Then
+						strValue = Format(CDbl(mastrLastPress(intNo)), "0.00E+00")
 
 						astrExp = Split(strValue, "E")
 						If UBound(astrExp) = 1 Then
 							If IsNumeric(astrExp(0)) Then
-								adblValue = CDbl(astrExp(0))
+								dblValue = CDbl(astrExp(0))
 								strExp = astrExp(1)
 							End If
 						End If
 					End If
 				End If
 			End If
-			malblMeterExp(lintY).Text = strExp
-			mamtrTiyoAnalogMeter(lintY).Value = adblValue
-		Next lintY
+			malblMeterExp(intNo).Text = strExp
+			mamtrTiyoAnalogMeter(intNo).Value = dblValue
+		Next intNo
 
 	End Sub
 
@@ -811,8 +811,8 @@ PART_ERR:
 		' Returns 0 when every enabled device reports the same unit, 128 when they disagree, and
 		' 255 when no enabled device answered. Returns 1 to 4 for the first device whose reply has
 		' an unexpected shape or unit. An early return leaves mbytLastUnit where the scan stopped.
-		Dim aastrReply(3) As String
-		Dim aastrTemp() As String
+		Dim astrReply(3) As String
+		Dim astrTemp() As String
 		Dim bytPrevUnit As Byte
 		Dim intLoop As Integer
 		Dim intPrevVer As Integer
@@ -834,14 +834,14 @@ PART_ERR:
 			If gaintGraphEnabled(intLoop) <> 0 Then
 				InitialComm(intLoop)
 
-				aastrReply(intLoop) = SendCommandSingle(intLoop, "PRS UNIT")
+				astrReply(intLoop) = SendCommandSingle(intLoop, "PRS UNIT")
 				If (mtmrTimer.Enabled = False) Then
 					Call CloseComm(intLoop)
 				End If
 
-				aastrTemp = Split(aastrReply(intLoop))
-				If UBound(aastrTemp) = 1 Then
-					strTemp = UCase$(aastrTemp(1))
+				astrTemp = Split(astrReply(intLoop))
+				If UBound(astrTemp) = 1 Then
+					strTemp = UCase$(astrTemp(1))
 
 					' ユニットを pa (0) or torr (1) or mbar (2) に設定する
 					If strTemp = "PA" Then
@@ -910,36 +910,36 @@ PART_ERR:
 
 		Dim intReturnCode As Integer
 
-		Dim aastrValue() As String = SendCommandAll("GET")
-		Dim aastrTemp() As String
+		Dim astrValue() As String = SendCommandAll("GET")
+		Dim astrTemp() As String
 		Dim intReplyCount As Integer
 
 		intCount += 1
 		For intReplyCount = 0 To 3
 			' Disabled ports return Nothing from SendCommandAll. Len counts that as 0, so such
 			' ports fall into the cleared branch.
-			aastrTemp = Split(aastrValue(intReplyCount))
-			If Len(aastrValue(intReplyCount)) > 0 Then
-				If UCase$(aastrTemp(0)) = "GET" Then
-					If UBound(aastrTemp) > 3 Then
-						If UBound(aastrTemp) = 4 Then
+			astrTemp = Split(astrValue(intReplyCount))
+			If Len(astrValue(intReplyCount)) > 0 Then
+				If UCase$(astrTemp(0)) = "GET" Then
+					If UBound(astrTemp) > 3 Then
+						If UBound(astrTemp) = 4 Then
 							' Tokens 1 and 2 are joined without a space to rebuild the pressure
 							' text.
-							mastrLastPress(intReplyCount) = aastrTemp(1) & aastrTemp(2)
+							mastrLastPress(intReplyCount) = astrTemp(1) & astrTemp(2)
 							' Unlike CheckUnit, each reply simply overwrites mbytLastUnit, so the
 							' last device parsed decides the unit.
-							If UCase$(aastrTemp(3)) = "PA" Then
+							If UCase$(astrTemp(3)) = "PA" Then
 								mbytLastUnit = ePressureUnit.Pa
 							End If
-							If UCase$(aastrTemp(3)) = "TORR" Then
+							If UCase$(astrTemp(3)) = "TORR" Then
 								mbytLastUnit = ePressureUnit.Torr
 							End If
-							If UCase$(aastrTemp(3)) = "MBAR" Then
+							If UCase$(astrTemp(3)) = "MBAR" Then
 								mbytLastUnit = ePressureUnit.mbar
 							End If
 							' Status codes are hexadecimal, so "1A" is stored as 26. Unparsable
 							' status is stored as cintInvalidStatus, which the drawing code treats as no status.
-							If Integer.TryParse(aastrTemp(4), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
+							If Integer.TryParse(astrTemp(4), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 								maintLastStatus(intReplyCount) = intReturnCode
 							Else
 								maintLastStatus(intReplyCount) = cintInvalidStatus
@@ -950,9 +950,9 @@ PART_ERR:
 						End If
 					Else
 						' "NO EMISSION" replies carry status in token 3 and no pressure.
-						If UCase$(aastrTemp(1)) = "NO" And UCase$(aastrTemp(2)) = "EMISSION" Then
+						If UCase$(astrTemp(1)) = "NO" And UCase$(astrTemp(2)) = "EMISSION" Then
 							mastrLastPress(intReplyCount) = ""
-							If Integer.TryParse(aastrTemp(3), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
+							If Integer.TryParse(astrTemp(3), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 								maintLastStatus(intReplyCount) = intReturnCode
 							Else
 								maintLastStatus(intReplyCount) = cintInvalidStatus
@@ -960,8 +960,8 @@ PART_ERR:
 						Else
 							' STANDBY replies update only the status. The last pressure string is
 							' left as it was.
-							If UCase$(aastrTemp(1)) = "STANDBY" Then
-								If Integer.TryParse(aastrTemp(2), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
+							If UCase$(astrTemp(1)) = "STANDBY" Then
+								If Integer.TryParse(astrTemp(2), Globalization.NumberStyles.HexNumber, Nothing, intReturnCode) Then
 									maintLastStatus(intReplyCount) = intReturnCode
 								Else
 									maintLastStatus(intReplyCount) = cintInvalidStatus

@@ -35,7 +35,7 @@ Partial Public Class frmNonoView
         Dim dblbuff As Double
         'UserSensitivity専用
         Dim StartIndex1, StartIndex2 As Integer
-        Dim sngBuff, sngBuff2, sngBuff3 As Double
+        Dim dblFil1Sensitivity, dblFil2Sensitivity, dblSnsSensitivity As Double
         Dim strBuff As String
 
         ' Every field below is reset before any query. An item that is skipped for this model, or
@@ -1288,12 +1288,12 @@ Partial Public Class frmNonoView
                     ' checks ignore case. Token 2 is the value, and an "E-03" in token 3 divides
                     ' it by 10.
                     If UCase(ReturnString(0)) = "SNS" And UCase(ReturnString(1)) = "FIL.1" Then
-                        sngBuff = 0
-                        sngBuff = ReturnString(2)
+                        dblFil1Sensitivity = 0
+                        dblFil1Sensitivity = ReturnString(2)
                         If ReturnString(3) = "E-03" Then
-                            sngBuff /= 10
+                            dblFil1Sensitivity /= 10
                         End If
-                        udtSetting.dblUserSensitivityFil1 = sngBuff
+                        udtSetting.dblUserSensitivityFil1 = dblFil1Sensitivity
                         intError = intError And Not intErrorBit
                     Else
                         'SNSに対する応答ではない．
@@ -1320,12 +1320,12 @@ Partial Public Class frmNonoView
                 If UBound(ReturnString) = 3 Then
                     ' Same form as FIL1, with "FIL.2" in token 1.
                     If UCase(ReturnString(0)) = "SNS" And UCase(ReturnString(1)) = "FIL.2" Then
-                        sngBuff2 = 0
-                        sngBuff2 = ReturnString(2)
+                        dblFil2Sensitivity = 0
+                        dblFil2Sensitivity = ReturnString(2)
                         If ReturnString(3) = "E-03" Then
-                            sngBuff2 /= 10
+                            dblFil2Sensitivity /= 10
                         End If
-                        udtSetting.dblUserSensitivityFil2 = sngBuff2
+                        udtSetting.dblUserSensitivityFil2 = dblFil2Sensitivity
                         intError = intError And Not intErrorBit
                     Else
                         'SNSに対する応答ではない．
@@ -1348,12 +1348,12 @@ Partial Public Class frmNonoView
             If Len(strTemp) > 0 Then
                 If UBound(ReturnString) = 1 Then
                     If UCase(ReturnString(0)) = "SNS" Then
-                        sngBuff3 = 0
-                        sngBuff3 = ReturnString(1)
+                        dblSnsSensitivity = 0
+                        dblSnsSensitivity = ReturnString(1)
                         ' The reply is scaled by 100, so "0.05" is stored as 5. This would
                         ' overwrite a value read from OFC, though no model in these lists runs
                         ' both queries.
-                        udtSetting.dblUserSensitivity = sngBuff3 * 10 ^ 2
+                        udtSetting.dblUserSensitivity = dblSnsSensitivity * 10 ^ 2
                         intError = intError And Not intErrorBit
                     Else
                         'SNSに対する応答ではない

@@ -13,11 +13,11 @@ Partial Public Class frmNonoView
     ''' does not support sends nothing.
     ''' </summary>
     Private Function SetSettingSingle(ByVal intNo As Integer, ByRef udtSetting As Settings) As Integer
-        Dim lngErrorBit As Integer
-        Dim lngTmp As Integer
+        Dim intError As Integer
+        Dim intErrorBit As Integer
         Dim strTmp As String
-        Dim strTmp1 As String
-        Dim strTmp9, strTmpTen As String
+        Dim strOutCommand As String
+        Dim strExoCommand, strExolCommand As String
 
         ' The receive timeout is raised for the whole sequence and set back to cIntReadTimeout
         ' just before the mask is returned.
@@ -31,12 +31,12 @@ Partial Public Class frmNonoView
             ' The form stays disabled while the commands are sent and is enabled again just before
             ' the mask is returned.
             Enabled = False
-            lngErrorBit = 0
+            intError = 0
 
-            ' lngTmp is the bit for the current setting and is doubled after each step, even when
+            ' intErrorBit is the bit for the current setting and is doubled after each step, even when
             ' the model skips it, so later bits do not move with the model: unit is 1, tough mode
             ' is 2 and set point 1 is 4.
-            lngTmp = 1
+            intErrorBit = 1
 
             ' Preset so that a bytUnit outside 0 to 2 sends nothing and is still flagged as
             ' rejected.
@@ -57,10 +57,10 @@ Partial Public Class frmNonoView
             ' A reply is a rejection when it contains the error text in any letter case, or when
             ' it is empty.
             If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
 
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' Preset so that a model whose tough mode cannot be changed sends nothing and is not
             ' flagged by the unit's reply.
@@ -79,9 +79,9 @@ Partial Public Class frmNonoView
                 End If
             End If
             If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' A set point pair with attack above release is flagged as rejected without being
             ' sent.
@@ -97,51 +97,51 @@ Partial Public Class frmNonoView
                     If udtSetting.dblSP1AtackPoint <= gaudtSetting(intNo).dbloldSP1ReleasePoint Then
                         strTmp = SendCommandSingle(intNo, "SP1 A " & Format(udtSetting.dblSP1AtackPoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
 
                         strTmp = SendCommandSingle(intNo, "SP1 R " & Format(udtSetting.dblSP1ReleasePoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     Else
                         strTmp = SendCommandSingle(intNo, "SP1 R " & Format(udtSetting.dblSP1ReleasePoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
 
                         strTmp = SendCommandSingle(intNo, "SP1 A " & Format(udtSetting.dblSP1AtackPoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     End If
                 Else
                     If udtSetting.dblSP1AtackPoint <= gaudtSetting(intNo).dbloldSP1ReleasePoint Then
                         strTmp = SendCommandSingle(intNo, "SP1 A " & Format(udtSetting.dblSP1AtackPoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
 
                         strTmp = SendCommandSingle(intNo, "SP1 R " & Format(udtSetting.dblSP1ReleasePoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     Else
                         strTmp = SendCommandSingle(intNo, "SP1 R " & Format(udtSetting.dblSP1ReleasePoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
 
                         strTmp = SendCommandSingle(intNo, "SP1 A " & Format(udtSetting.dblSP1AtackPoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     End If
                 End If
             Else
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' Set point 2 follows the same order rules as set point 1, checked against its own
             ' stored old release point.
@@ -150,47 +150,47 @@ Partial Public Class frmNonoView
                     If udtSetting.dblSP2AtackPoint <= gaudtSetting(intNo).dbloldSP2ReleasePoint Then
                         strTmp = SendCommandSingle(intNo, "SP2 A " & Format(udtSetting.dblSP2AtackPoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                         strTmp = SendCommandSingle(intNo, "SP2 R " & Format(udtSetting.dblSP2ReleasePoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     Else
                         strTmp = SendCommandSingle(intNo, "SP2 R " & Format(udtSetting.dblSP2ReleasePoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                         strTmp = SendCommandSingle(intNo, "SP2 A " & Format(udtSetting.dblSP2AtackPoint, "0.00E+00"))
                         If InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     End If
                 Else
                     If udtSetting.dblSP2AtackPoint <= gaudtSetting(intNo).dbloldSP2ReleasePoint Then
                         strTmp = SendCommandSingle(intNo, "SP2 A " & Format(udtSetting.dblSP2AtackPoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                         strTmp = SendCommandSingle(intNo, "SP2 R " & Format(udtSetting.dblSP2ReleasePoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     Else
                         strTmp = SendCommandSingle(intNo, "SP2 R " & Format(udtSetting.dblSP2ReleasePoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                         strTmp = SendCommandSingle(intNo, "SP2 A " & Format(udtSetting.dblSP2AtackPoint, "0.00 E+00"))
                         If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                            lngErrorBit = lngErrorBit Or lngTmp
+                            intError = intError Or intErrorBit
                         End If
                     End If
                 End If
             Else
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG102C _
             Or udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionTG200P _
@@ -211,10 +211,10 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "GAS USR")
                 End Select
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG102S Or udtSetting.intTGVer = cintVersionTG102C _
             Or udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionTG200 _
@@ -226,11 +226,11 @@ Partial Public Class frmNonoView
                     ' "1.23", 0.5 becomes ".5" and 0 leaves no number after the command.
                     strTmp = SendCommandSingle(intNo, "GAS IUSR " & Format$(udtSetting.dblIon, "#.##"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG102C Or udtSetting.intTGVer = cintVersionTG200C _
             Or udtSetting.intTGVer = cintVersionTG200P Or udtSetting.intTGVer = cintVersionTG201P _
@@ -239,20 +239,20 @@ Partial Public Class frmNonoView
                 If udtSetting.bytGas = GAS_USER_SETTING_INDEX Then
                     strTmp = SendCommandSingle(intNo, "GAS PUSR " & Format$(udtSetting.dblPirani, "#.##"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' The name is sent as it stands, with no quoting and no length limit in this routine.
             If udtSetting.intTGVer <> cintVersionCCTG200 And udtSetting.intTGVer <> cintVersionTG301C Then
                 strTmp = SendCommandSingle(intNo, "DVN SET " & udtSetting.strName)
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' These models take automatic emission as an on/off switch. The models in the next
             ' branch take a number, where 0 means AUTO. Any other model sends nothing, and the "OK"
@@ -280,45 +280,45 @@ Partial Public Class frmNonoView
             End If
 
             If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             strTmp = "ERROR"
             ' This model sets both analog outputs with one command, e.g. bytAnalog 2 and
             ' bytAnalog2 3 give "OUT LOG LIN". Values outside 0 to 4 are sent as NON.
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
-                strTmp1 = "OUT"
+                strOutCommand = "OUT"
                 Select Case udtSetting.bytAnalog
                     Case 0
-                        strTmp1 = strTmp1 & " MAN"
+                        strOutCommand = strOutCommand & " MAN"
                     Case 1
-                        strTmp1 = strTmp1 & " EXP"
+                        strOutCommand = strOutCommand & " EXP"
                     Case 2
-                        strTmp1 = strTmp1 & " LOG"
+                        strOutCommand = strOutCommand & " LOG"
                     Case 3
-                        strTmp1 = strTmp1 & " LIN"
+                        strOutCommand = strOutCommand & " LIN"
                     Case 4
-                        strTmp1 = strTmp1 & " NON"
+                        strOutCommand = strOutCommand & " NON"
                     Case Else
-                        strTmp1 = strTmp1 & " NON"
+                        strOutCommand = strOutCommand & " NON"
                 End Select
                 Select Case udtSetting.bytAnalog2
                     Case 0
-                        strTmp1 = strTmp1 & " MAN"
+                        strOutCommand = strOutCommand & " MAN"
                     Case 1
-                        strTmp1 = strTmp1 & " EXP"
+                        strOutCommand = strOutCommand & " EXP"
                     Case 2
-                        strTmp1 = strTmp1 & " LOG"
+                        strOutCommand = strOutCommand & " LOG"
                     Case 3
-                        strTmp1 = strTmp1 & " LIN"
+                        strOutCommand = strOutCommand & " LIN"
                     Case 4
-                        strTmp1 = strTmp1 & " NON"
+                        strOutCommand = strOutCommand & " NON"
                     Case Else
-                        strTmp1 = strTmp1 & " NON"
+                        strOutCommand = strOutCommand & " NON"
                 End Select
-                strTmp = SendCommandSingle(intNo, strTmp1)
+                strTmp = SendCommandSingle(intNo, strOutCommand)
             Else
                 ' Here only the first output is set. A value outside 0 to 4 sends nothing and
                 ' stays flagged through the "ERROR" preset above.
@@ -338,17 +338,17 @@ Partial Public Class frmNonoView
 
             ' The combined command's model answers a refusal with "NG:".
             If InStr(UCase(strTmp), "ERROR") > 0 Or InStr(UCase(strTmp), "NG:") > 0 Or Len(strTmp) = 0 Then
-                lngErrorBit = lngErrorBit Or lngTmp
+                intError = intError Or intErrorBit
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG100 Or udtSetting.intTGVer = cintVersionTG101 Then
                 strTmp = SendCommandSingle(intNo, "AGL " & udtSetting.shtDispAngle)
                 If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' The sensor type is only sent when blnIsEmission is False.
             If Not udtSetting.blnIsEmission Then
@@ -367,11 +367,11 @@ Partial Public Class frmNonoView
                             strTmp = SendCommandSingle(intNo, "STY SINGLE")
                     End Select
                     If InStr(UCase(strTmp), "ERROR") > 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
@@ -391,10 +391,10 @@ Partial Public Class frmNonoView
                     End If
                 End If
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
@@ -402,29 +402,29 @@ Partial Public Class frmNonoView
                 ' current culture's decimal separator, as do the other values joined with & below.
                 strTmp = SendCommandSingle(intNo, "config 81 " & udtSetting.dblCombiLinFullscale)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 strTmp = SendCommandSingle(intNo, "config 82 " & udtSetting.dblCombiLogParameter)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 strTmp = SendCommandSingle(intNo, "config 83 " & udtSetting.dblCombiLogmultiplier)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionCCTG100S _
         Or udtSetting.intTGVer = cintVersionTG200P Then
@@ -438,10 +438,10 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "ECT EXT")
                 End Select
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG200C Or udtSetting.intTGVer = cintVersionCCTG100S _
                     Or udtSetting.intTGVer = cintVersionTG200P Or udtSetting.intTGVer = cintVersionTG200 _
@@ -462,10 +462,10 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "AVE USR")
                 End Select
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' The user averaging count is sent only when the user setting (index 4) is selected,
             ' and cintVersionTG102S and cintVersionTG102C are not in this list.
@@ -477,29 +477,29 @@ Partial Public Class frmNonoView
                 strTmp = "ERROR"
                 strTmp = SendCommandSingle(intNo, "AVE USR " & udtSetting.shtAverageNumberUser)
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             ' These two models take the sensitivity unscaled. SNS below sends it divided by 100.
             If udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG300C Then
                 strTmp = "ERROR"
                 strTmp = SendCommandSingle(intNo, "OFC SET " & udtSetting.dblUserSensitivity)
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
-            ' The FIL1, FIL2 and SNS steps share one bit, since lngTmp is not doubled between
+            ' The FIL1, FIL2 and SNS steps share one bit, since intErrorBit is not doubled between
             ' them.
             If udtSetting.intTGVer = cintVersionTG200 Then
                 ' -1 means leave the filament 1 sensitivity unchanged, so nothing is sent.
                 If udtSetting.dblUserSensitivityFil1 <> -1 Then
                     strTmp = SendCommandSingle(intNo, "SNS FIL1 " & Format(udtSetting.dblUserSensitivityFil1, "0.00"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
@@ -508,7 +508,7 @@ Partial Public Class frmNonoView
                 If udtSetting.dblUserSensitivityFil2 <> -1 Then
                     strTmp = SendCommandSingle(intNo, "SNS FIL2 " & Format(udtSetting.dblUserSensitivityFil2, "0.00"))
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
@@ -518,10 +518,10 @@ Partial Public Class frmNonoView
                 ' The value is divided by 100 before sending, e.g. 150 is sent as "SNS 1.5".
                 strTmp = SendCommandSingle(intNo, "SNS " & udtSetting.dblUserSensitivity / 100)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
 
             'フィラメントの設定の調査
@@ -536,11 +536,11 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "SP1 SET FIL OFF")
                     End If
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
-            ' Both filament steps and the discharge trigger step below share one bit, since lngTmp
+            ' Both filament steps and the discharge trigger step below share one bit, since intErrorBit
             ' is not doubled until after the discharge trigger step.
             If udtSetting.intTGVer = cintVersionTG200 Then
                 If udtSetting.bytFilamentSP2 = 9 Then
@@ -552,7 +552,7 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "SP2 SET FIL OFF")
                     End If
                     If InStr(UCase(strTmp), "ERROR") > 0 Or Len(strTmp) = 0 Then
-                        lngErrorBit = lngErrorBit Or lngTmp
+                        intError = intError Or intErrorBit
                     End If
                 End If
             End If
@@ -569,51 +569,51 @@ Partial Public Class frmNonoView
                         strTmp = SendCommandSingle(intNo, "DCT HV")
                 End Select
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' Only the last number varies: bytSP2Signal 1 gives 5, and any other value gives
                 ' 4.
-                strTmp9 = "EXO 1 2 3 "
+                strExoCommand = "EXO 1 2 3 "
                 Select Case udtSetting.bytSP2Signal
                     Case 0
-                        strTmp9 = strTmp9 & "4"
+                        strExoCommand = strExoCommand & "4"
                     Case 1
-                        strTmp9 = strTmp9 & "5"
+                        strExoCommand = strExoCommand & "5"
                     Case Else
-                        strTmp9 = strTmp9 & "4"
+                        strExoCommand = strExoCommand & "4"
                 End Select
-                strTmp = SendCommandSingle(intNo, strTmp9)
+                strTmp = SendCommandSingle(intNo, strExoCommand)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
 
             If udtSetting.intTGVer = cintVersionCCTG200 Then
                 strTmp = "NG:"
                 ' Only the last number varies: bytSP2Logic 1 gives 1, and any other value gives 0.
-                strTmpTen = "EXOL 0 1 0 0 "
+                strExolCommand = "EXOL 0 1 0 0 "
                 Select Case udtSetting.bytSP2Logic
                     Case 0
-                        strTmpTen = strTmpTen & "0"
+                        strExolCommand = strExolCommand & "0"
                     Case 1
-                        strTmpTen = strTmpTen & "1"
+                        strExolCommand = strExolCommand & "1"
                     Case Else
-                        strTmpTen = strTmpTen & "0"
+                        strExolCommand = strExolCommand & "0"
                 End Select
-                strTmp = SendCommandSingle(intNo, strTmpTen)
+                strTmp = SendCommandSingle(intNo, strExolCommand)
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
 
             If udtSetting.intTGVer = cintVersionTG301C Then
@@ -628,10 +628,10 @@ Partial Public Class frmNonoView
                 End Select
 
                 If InStr(UCase(strTmp), "NG:") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
-            lngTmp = lngTmp * 2
+            intErrorBit = intErrorBit * 2
 
             If udtSetting.intTGVer = cintVersionTG201C Or udtSetting.intTGVer = cintVersionTG201P _
                     Or udtSetting.intTGVer = cintVersionTG300C Or udtSetting.intTGVer = cintVersionTG300P Then
@@ -640,13 +640,13 @@ Partial Public Class frmNonoView
                 ' out at the current rate.
                 strTmp = SendCommandSingle(intNo, "BPS " & udtSetting.intBaudRate)
                 If InStr(UCase(strTmp), "ERROR") > 0 Then
-                    lngErrorBit = lngErrorBit Or lngTmp
+                    intError = intError Or intErrorBit
                 End If
             End If
 
             Enabled = True
             SetReceiveTimeouts(cIntReadTimeout)
-            Return lngErrorBit
+            Return intError
         End If
     End Function
 #End Region

@@ -623,7 +623,7 @@ L0:
         Dim intCount As Integer
         Dim intCheck As Integer
 
-        Dim ThathtackException As Exception
+        Dim ex As Exception
 
         ' A run already in progress is never restarted.
         If mtmrTimer.Enabled = True Then Exit Sub
@@ -645,7 +645,7 @@ L0:
             Try
                 ' A failed delete is ignored and the start continues.
                 My.Computer.FileSystem.DeleteFile(gstrAutoSaveFileName)
-            Catch ThathtackException
+            Catch ex
             End Try
             
         End If

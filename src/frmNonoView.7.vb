@@ -295,12 +295,12 @@ Partial Public Class frmNonoView
     '-----------------------------------------------
     Private Sub mtmrTimer_OnElapsed(ByVal source As Object, ByVal e As System.Timers.ElapsedEventArgs)
         '受信
-        Dim atatus As Integer
+        Dim intStatus As Integer
 
         '通信チェック
         DebugComm()
         '本体データを受信
-        atatus = GetPressData()
+        intStatus = GetPressData()
 
     End Sub
 
@@ -580,15 +580,15 @@ Partial Public Class frmNonoView
         mudtGraphDatas.intNumber = mintMaxGraphData
         mudtGraphDatas.intIncreaseX = mintZoom
 
-        For y As Integer = 0 To 3
+        For i As Integer = 0 To 3
             ' The loop includes mintMaxGraphData, so it copies mintMaxGraphData + 1 points. Each
             ' source index is x * mintZoom + scroll value: with zoom 2 and scroll 10, point 3
             ' reads log index 16.
             For x As Integer = 0 To mintMaxGraphData
-                mudtGraphDatas.SetStatus(y, x, mudtLogDatas.GetStatus(y, x * mintZoom + hsbGraph.Value))
-                mudtGraphDatas.SetPressString(y, x, mudtLogDatas.GetPressString(y, x * mintZoom + hsbGraph.Value))
+                mudtGraphDatas.SetStatus(i, x, mudtLogDatas.GetStatus(i, x * mintZoom + hsbGraph.Value))
+                mudtGraphDatas.SetPressString(i, x, mudtLogDatas.GetPressString(i, x * mintZoom + hsbGraph.Value))
             Next x
-        Next y
+        Next i
 
         ' Only a real scroll event redraws here; a call with a Nothing sender leaves drawing to
         ' the caller.

@@ -46,111 +46,111 @@ Public Class frmSettingCCTG100S
         End Select
 
 
-        Dim strARPoint As String()
+        Dim astrARPoint As String()
 
         ' "0.00E+00" gives a mantissa with two decimals and a signed exponent. For example, 2.5E-6
         ' becomes "2.50E-06", which splits into "2.50" and "-06".
-        strARPoint = Split(Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00"), "E")
+        astrARPoint = Split(Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00"), "E")
         ' These are the fallback values when the text does not split into exactly two parts.
         Me.nudSP1RM.Value = 1
         Me.nudSP1RE.Value = -8
-        If UBound(strARPoint) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             ' Out-of-range values are clamped to the limit, because setting NumericUpDown.Value
             ' outside Minimum..Maximum throws. A stored 0 becomes 1.00 × E(maximum exponent).
-            If CDec(strARPoint(0)) > Me.nudSP1RM.Maximum Or CDec(strARPoint(0)) < Me.nudSP1RM.Minimum Then
-                If CDec(strARPoint(0)) > Me.nudSP1RM.Maximum Then
+            If CDec(astrARPoint(0)) > Me.nudSP1RM.Maximum Or CDec(astrARPoint(0)) < Me.nudSP1RM.Minimum Then
+                If CDec(astrARPoint(0)) > Me.nudSP1RM.Maximum Then
                     Me.nudSP1RM.Value = Me.nudSP1RM.Maximum
                 Else
                     Me.nudSP1RM.Value = Me.nudSP1RM.Minimum
                 End If
             Else
-                Me.nudSP1RM.Value = CDec(strARPoint(0))
+                Me.nudSP1RM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strARPoint(1)) > Me.nudSP1RE.Maximum Or CDec(strARPoint(1)) < Me.nudSP1RE.Minimum Then
-                If CDec(strARPoint(1)) > Me.nudSP1RE.Maximum Then
+            If CDec(astrARPoint(1)) > Me.nudSP1RE.Maximum Or CDec(astrARPoint(1)) < Me.nudSP1RE.Minimum Then
+                If CDec(astrARPoint(1)) > Me.nudSP1RE.Maximum Then
                     Me.nudSP1RE.Value = Me.nudSP1RE.Maximum
                 Else
                     Me.nudSP1RE.Value = Me.nudSP1RE.Minimum
                 End If
             Else
-                Me.nudSP1RE.Value = CDec(strARPoint(1))
+                Me.nudSP1RE.Value = CDec(astrARPoint(1))
             End If
         End If
 
 
-        strARPoint = Split(Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00"), "E")
+        astrARPoint = Split(Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00"), "E")
         Me.nudSP1AM.Value = 1
         Me.nudSP1AE.Value = -8
-        If UBound(strARPoint) = 1 Then
-            If CDec(strARPoint(0)) > Me.nudSP1AM.Maximum Or CDec(strARPoint(0)) < Me.nudSP1AM.Minimum Then
-                If CDec(strARPoint(0)) > Me.nudSP1AM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > Me.nudSP1AM.Maximum Or CDec(astrARPoint(0)) < Me.nudSP1AM.Minimum Then
+                If CDec(astrARPoint(0)) > Me.nudSP1AM.Maximum Then
                     Me.nudSP1AM.Value = Me.nudSP1AM.Maximum
                 Else
                     Me.nudSP1AM.Value = Me.nudSP1AM.Minimum
                 End If
             Else
-                Me.nudSP1AM.Value = CDec(strARPoint(0))
+                Me.nudSP1AM.Value = CDec(astrARPoint(0))
             End If
             
-            If CDec(strARPoint(1)) > Me.nudSP1AE.Maximum Or CDec(strARPoint(1)) < Me.nudSP1AE.Minimum Then
-                If CDec(strARPoint(1)) > Me.nudSP1AE.Maximum Then
+            If CDec(astrARPoint(1)) > Me.nudSP1AE.Maximum Or CDec(astrARPoint(1)) < Me.nudSP1AE.Minimum Then
+                If CDec(astrARPoint(1)) > Me.nudSP1AE.Maximum Then
                     Me.nudSP1AE.Value = Me.nudSP1AE.Maximum
                 Else
                     Me.nudSP1AE.Value = Me.nudSP1AE.Minimum
                 End If
             Else
-                Me.nudSP1AE.Value = CDec(strARPoint(1))
+                Me.nudSP1AE.Value = CDec(astrARPoint(1))
             End If
         End If
 
-        strARPoint = Split(Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00"), "E")
+        astrARPoint = Split(Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00"), "E")
         Me.nudSP2RM.Value = 1
         Me.nudSP2RE.Value = -8
-        If UBound(strARPoint) = 1 Then
-            If CDec(strARPoint(0)) > Me.nudSP2RM.Maximum Or CDec(strARPoint(0)) < Me.nudSP2RM.Minimum Then
-                If CDec(strARPoint(0)) > Me.nudSP2RM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > Me.nudSP2RM.Maximum Or CDec(astrARPoint(0)) < Me.nudSP2RM.Minimum Then
+                If CDec(astrARPoint(0)) > Me.nudSP2RM.Maximum Then
                     Me.nudSP2RM.Value = Me.nudSP2RM.Maximum
                 Else
                     Me.nudSP2RM.Value = Me.nudSP2RM.Minimum
                 End If
             Else
-                Me.nudSP2RM.Value = CDec(strARPoint(0))
+                Me.nudSP2RM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strARPoint(1)) > Me.nudSP2RE.Maximum Or CDec(strARPoint(1)) < Me.nudSP2RE.Minimum Then
-                If CDec(strARPoint(1)) > Me.nudSP2RE.Maximum Then
+            If CDec(astrARPoint(1)) > Me.nudSP2RE.Maximum Or CDec(astrARPoint(1)) < Me.nudSP2RE.Minimum Then
+                If CDec(astrARPoint(1)) > Me.nudSP2RE.Maximum Then
                     Me.nudSP2RE.Value = Me.nudSP2RE.Maximum
                 Else
                     Me.nudSP2RE.Value = Me.nudSP2RE.Minimum
                 End If
             Else
-                Me.nudSP2RE.Value = CDec(strARPoint(1))
+                Me.nudSP2RE.Value = CDec(astrARPoint(1))
             End If
         End If
 
-        strARPoint = Split(Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00"), "E")
+        astrARPoint = Split(Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00"), "E")
         Me.nudSP2AM.Value = 1
         Me.nudSP2AE.Value = -8
-        If UBound(strARPoint) = 1 Then
-            If CDec(strARPoint(0)) > Me.nudSP2AM.Maximum Or CDec(strARPoint(0)) < Me.nudSP2AM.Minimum Then
-                If CDec(strARPoint(0)) > Me.nudSP2AM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > Me.nudSP2AM.Maximum Or CDec(astrARPoint(0)) < Me.nudSP2AM.Minimum Then
+                If CDec(astrARPoint(0)) > Me.nudSP2AM.Maximum Then
                     Me.nudSP2AM.Value = Me.nudSP2AM.Maximum
                 Else
                     Me.nudSP2AM.Value = Me.nudSP2AM.Minimum
                 End If
             Else
-                Me.nudSP2AM.Value = CDec(strARPoint(0))
+                Me.nudSP2AM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strARPoint(1)) > Me.nudSP2AE.Maximum Or CDec(strARPoint(1)) < Me.nudSP2AE.Minimum Then
-                If CDec(strARPoint(1)) > Me.nudSP2AE.Maximum Then
+            If CDec(astrARPoint(1)) > Me.nudSP2AE.Maximum Or CDec(astrARPoint(1)) < Me.nudSP2AE.Minimum Then
+                If CDec(astrARPoint(1)) > Me.nudSP2AE.Maximum Then
                     Me.nudSP2AE.Value = Me.nudSP2AE.Maximum
                 Else
                     Me.nudSP2AE.Value = Me.nudSP2AE.Minimum
                 End If
             Else
-                Me.nudSP2AE.Value = CDec(strARPoint(1))
+                Me.nudSP2AE.Value = CDec(astrARPoint(1))
             End If
         End If
 

@@ -69,114 +69,114 @@ Public Class frmSettingCCTG200
         End Select
 
         ' SP1リリースポイント
-        Dim ary As String()
-        Dim str As String
+        Dim astrARPoint As String()
+        Dim strARPoint As String
         ' Splits the value into mantissa and exponent text. For example, 2.5E-3 formats as
         ' "2.50E-03", which gives 2.50 and -3. Zero formats as "0.00E+00", so its mantissa is
         ' clamped up to 1.00.
-        str = Format$(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
-        ary = Split(str, "E")
+        strARPoint = Format$(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         ' These defaults stay when the text does not split into exactly two parts.
         nudSP1RM.Value = 1
         nudSP1RE.Value = -8
-        If UBound(ary) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             ' Mantissa and exponent are clamped separately. An out-of-range exponent is pinned to
             ' the limit for the current unit, so the value shifts by whole powers of ten.
-            If CDec(ary(0)) > nudSP1RM.Maximum Or CDec(ary(0)) < nudSP1RM.Minimum Then
-                If CDec(ary(0)) > nudSP1RM.Maximum Then
+            If CDec(astrARPoint(0)) > nudSP1RM.Maximum Or CDec(astrARPoint(0)) < nudSP1RM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP1RM.Maximum Then
                     nudSP1RM.Value = nudSP1RM.Maximum
                 Else
                     nudSP1RM.Value = nudSP1RM.Minimum
                 End If
             Else
-                nudSP1RM.Value = CDec(ary(0))
+                nudSP1RM.Value = CDec(astrARPoint(0))
             End If
-            If CDec(ary(1)) > nudSP1RE.Maximum Or CDec(ary(1)) < nudSP1RE.Minimum Then
-                If CDec(ary(1)) > nudSP1RE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP1RE.Maximum Or CDec(astrARPoint(1)) < nudSP1RE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP1RE.Maximum Then
                     nudSP1RE.Value = nudSP1RE.Maximum
                 Else
                     nudSP1RE.Value = nudSP1RE.Minimum
                 End If
             Else
-                nudSP1RE.Value = CDec(ary(1))
+                nudSP1RE.Value = CDec(astrARPoint(1))
             End If
         End If
 
         ' SP1アタックポイント
-        str = Format$(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
-        ary = Split(str, "E")
+        strARPoint = Format$(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP1AM.Value = 1
         nudSP1AE.Value = -8
-        If UBound(ary) = 1 Then
-            If CDec(ary(0)) > nudSP1AM.Maximum Or CDec(ary(0)) < nudSP1AM.Minimum Then
-                If CDec(ary(0)) > nudSP1AM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > nudSP1AM.Maximum Or CDec(astrARPoint(0)) < nudSP1AM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP1AM.Maximum Then
                     nudSP1AM.Value = nudSP1AM.Maximum
                 Else
                     nudSP1AM.Value = nudSP1AM.Minimum
                 End If
             Else
-                nudSP1AM.Value = CDec(ary(0))
+                nudSP1AM.Value = CDec(astrARPoint(0))
             End If
-            If CDec(ary(1)) > nudSP1AE.Maximum Or CDec(ary(1)) < nudSP1AE.Minimum Then
-                If CDec(ary(1)) > nudSP1AE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP1AE.Maximum Or CDec(astrARPoint(1)) < nudSP1AE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP1AE.Maximum Then
                     nudSP1AE.Value = nudSP1AE.Maximum
                 Else
                     nudSP1AE.Value = nudSP1AE.Minimum
                 End If
             Else
-                nudSP1AE.Value = CDec(ary(1))
+                nudSP1AE.Value = CDec(astrARPoint(1))
             End If
         End If
 
         ' SP2リリースポイント
-        str = Format$(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
-        ary = Split(str, "E")
+        strARPoint = Format$(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP2RM.Value = 1
         nudSP2RE.Value = -8
-        If UBound(ary) = 1 Then
-            If CDec(ary(0)) > nudSP2RM.Maximum Or CDec(ary(0)) < nudSP2RM.Minimum Then
-                If CDec(ary(0)) > nudSP2RM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > nudSP2RM.Maximum Or CDec(astrARPoint(0)) < nudSP2RM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP2RM.Maximum Then
                     nudSP2RM.Value = nudSP2RM.Maximum
                 Else
                     nudSP2RM.Value = nudSP2RM.Minimum
                 End If
             Else
-                nudSP2RM.Value = CDec(ary(0))
+                nudSP2RM.Value = CDec(astrARPoint(0))
             End If
-            If CDec(ary(1)) > nudSP2RE.Maximum Or CDec(ary(1)) < nudSP2RE.Minimum Then
-                If CDec(ary(1)) > nudSP2RE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP2RE.Maximum Or CDec(astrARPoint(1)) < nudSP2RE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP2RE.Maximum Then
                     nudSP2RE.Value = nudSP2RE.Maximum
                 Else
                     nudSP2RE.Value = nudSP2RE.Minimum
                 End If
             Else
-                nudSP2RE.Value = CDec(ary(1))
+                nudSP2RE.Value = CDec(astrARPoint(1))
             End If
         End If
 
         ' SP2アタックポイント
-        str = Format$(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
-        ary = Split(str, "E")
+        strARPoint = Format$(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP2AM.Value = 1
         nudSP2AE.Value = -8
-        If UBound(ary) = 1 Then
-            If CDec(ary(0)) > nudSP2AM.Maximum Or CDec(ary(0)) < nudSP2AM.Minimum Then
-                If CDec(ary(0)) > nudSP2AM.Maximum Then
+        If UBound(astrARPoint) = 1 Then
+            If CDec(astrARPoint(0)) > nudSP2AM.Maximum Or CDec(astrARPoint(0)) < nudSP2AM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP2AM.Maximum Then
                     nudSP2AM.Value = nudSP2AM.Maximum
                 Else
                     nudSP2AM.Value = nudSP2AM.Minimum
                 End If
             Else
-                nudSP2AM.Value = CDec(ary(0))
+                nudSP2AM.Value = CDec(astrARPoint(0))
             End If
-            If CDec(ary(1)) > nudSP2AE.Maximum Or CDec(ary(1)) < nudSP2AE.Minimum Then
-                If CDec(ary(1)) > nudSP2AE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP2AE.Maximum Or CDec(astrARPoint(1)) < nudSP2AE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP2AE.Maximum Then
                     nudSP2AE.Value = nudSP2AE.Maximum
                 Else
                     nudSP2AE.Value = nudSP2AE.Minimum
                 End If
             Else
-                nudSP2AE.Value = CDec(ary(1))
+                nudSP2AE.Value = CDec(astrARPoint(1))
             End If
         End If
 

@@ -5,11 +5,11 @@ Public Class frmSettingTG100
 
     Public Sub LoadSetting(ByVal intNo As Integer)
 
-        Dim strARPoint() As String
+        Dim astrARPoint() As String
         Dim strBuf As String
-        Dim intBuf1 As Short
+        Dim shtBuf1 As Short
         Dim bytBuf1 As Byte
-        Dim intBuf2 As Short
+        Dim shtBuf2 As Short
 
         mintNo = intNo
 
@@ -31,14 +31,14 @@ Public Class frmSettingTG100
         mintSelectedIndex = cboUnit.SelectedIndex
 
         'タフモード温度をセット
-        intBuf1 = gaudtSetting(mintNo).shtToughModeTemp
-        If intBuf1 = 300 Then
+        shtBuf1 = gaudtSetting(mintNo).shtToughModeTemp
+        If shtBuf1 = 300 Then
             cboToughModeTemp.SelectedIndex = 0
-        ElseIf intBuf1 = 500 Then
+        ElseIf shtBuf1 = 500 Then
             cboToughModeTemp.SelectedIndex = 1
-        ElseIf intBuf1 = 700 Then
+        ElseIf shtBuf1 = 700 Then
             cboToughModeTemp.SelectedIndex = 2
-        ElseIf intBuf1 = 900 Then
+        ElseIf shtBuf1 = 900 Then
             ' An unknown temperature falls back to the second entry, 500.
             cboToughModeTemp.SelectedIndex = 3
         Else : cboToughModeTemp.SelectedIndex = 1
@@ -48,129 +48,129 @@ Public Class frmSettingTG100
         strBuf = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
         ' "0.00E+00" splits into mantissa and exponent. For example, 0.0015 gives "1.50E-03",
         ' which becomes "1.50" and "-03".
-        strARPoint = Split(strBuf, "E")
+        astrARPoint = Split(strBuf, "E")
         ' Falls back to 1 and -7 when the split does not give two parts. -7 lies within both the
         ' Pa and Torr exponent ranges.
         nudSP1RM.Value = 1
         nudSP1RE.Value = -7
         ' A mantissa outside 1.00 to 9.99, or an exponent outside the current unit's range, is
         ' clamped to the nearest limit. A stored 0 becomes 1.00E+00 in Pa.
-        If UBound(strARPoint) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             '仮数部をセット
-            If CDec(strARPoint(0)) > nudSP1RM.Maximum Or CDec(strARPoint(0)) < nudSP1RM.Minimum Then
+            If CDec(astrARPoint(0)) > nudSP1RM.Maximum Or CDec(astrARPoint(0)) < nudSP1RM.Minimum Then
                 '仮数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(0)) > nudSP1RM.Maximum Then
+                If CDec(astrARPoint(0)) > nudSP1RM.Maximum Then
                     nudSP1RM.Value = nudSP1RM.Maximum
                 Else
                     nudSP1RM.Value = nudSP1RM.Minimum
                 End If
             Else
                 '仮数部をセット
-                nudSP1RM.Value = strARPoint(0)
+                nudSP1RM.Value = astrARPoint(0)
             End If
             '指数部をセット
-            If CDec(strARPoint(1)) > nudSP1RE.Maximum Or CDec(strARPoint(1)) < nudSP1RE.Minimum Then
+            If CDec(astrARPoint(1)) > nudSP1RE.Maximum Or CDec(astrARPoint(1)) < nudSP1RE.Minimum Then
                 '指数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(1)) > nudSP1RE.Maximum Then
+                If CDec(astrARPoint(1)) > nudSP1RE.Maximum Then
                     nudSP1RE.Value = nudSP1RE.Maximum
                 Else
                     nudSP1RE.Value = nudSP1RE.Minimum
                 End If
             Else
-                nudSP1RE.Value = strARPoint(1)
+                nudSP1RE.Value = astrARPoint(1)
             End If
         End If
 
         'SP1アタックポイントをセット
         strBuf = Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
-        strARPoint = Split(strBuf, "E")
+        astrARPoint = Split(strBuf, "E")
         nudSP1AM.Value = 1
         nudSP1AE.Value = -7
-        If UBound(strARPoint) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             '仮数部をセット
-            If CDec(strARPoint(0)) > nudSP1AM.Maximum Or CDec(strARPoint(0)) < nudSP1AM.Minimum Then
+            If CDec(astrARPoint(0)) > nudSP1AM.Maximum Or CDec(astrARPoint(0)) < nudSP1AM.Minimum Then
                 '仮数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(0)) > nudSP1AM.Maximum Then
+                If CDec(astrARPoint(0)) > nudSP1AM.Maximum Then
                     nudSP1AM.Value = nudSP1AM.Maximum
                 Else
                     nudSP1AM.Value = nudSP1AM.Minimum
                 End If
             Else
                 '仮数部をセット
-                nudSP1AM.Value = strARPoint(0)
+                nudSP1AM.Value = astrARPoint(0)
             End If
             '指数部をセット
-            If CDec(strARPoint(1)) > nudSP1AE.Maximum Or CDec(strARPoint(1)) < nudSP1AE.Minimum Then
+            If CDec(astrARPoint(1)) > nudSP1AE.Maximum Or CDec(astrARPoint(1)) < nudSP1AE.Minimum Then
                 '指数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(1)) > nudSP1AE.Maximum Then
+                If CDec(astrARPoint(1)) > nudSP1AE.Maximum Then
                     nudSP1AE.Value = nudSP1AE.Maximum
                 Else
                     nudSP1AE.Value = nudSP1AE.Minimum
                 End If
             Else
-                nudSP1AE.Value = strARPoint(1)
+                nudSP1AE.Value = astrARPoint(1)
             End If
         End If
 
         'SP2リリースポイントをセット
         strBuf = Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
-        strARPoint = Split(strBuf, "E")
+        astrARPoint = Split(strBuf, "E")
         nudSP2RM.Value = 1
         nudSP2RE.Value = -7
-        If UBound(strARPoint) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             '仮数部をセット
-            If CDec(strARPoint(0)) > nudSP2RM.Maximum Or CDec(strARPoint(0)) < nudSP2RM.Minimum Then
+            If CDec(astrARPoint(0)) > nudSP2RM.Maximum Or CDec(astrARPoint(0)) < nudSP2RM.Minimum Then
                 '仮数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(0)) > nudSP2RM.Maximum Then
+                If CDec(astrARPoint(0)) > nudSP2RM.Maximum Then
                     nudSP2RM.Value = nudSP2RM.Maximum
                 Else
                     nudSP2RM.Value = nudSP2RM.Minimum
                 End If
             Else
                 '仮数部をセット
-                nudSP2RM.Value = strARPoint(0)
+                nudSP2RM.Value = astrARPoint(0)
             End If
             '指数部をセット
-            If CDec(strARPoint(1)) > nudSP2RE.Maximum Or CDec(strARPoint(1)) < nudSP2RE.Minimum Then
+            If CDec(astrARPoint(1)) > nudSP2RE.Maximum Or CDec(astrARPoint(1)) < nudSP2RE.Minimum Then
                 '指数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(1)) > nudSP2RE.Maximum Then
+                If CDec(astrARPoint(1)) > nudSP2RE.Maximum Then
                     nudSP2RE.Value = nudSP2RE.Maximum
                 Else
                     nudSP2RE.Value = nudSP2RE.Minimum
                 End If
             Else
-                nudSP2RE.Value = strARPoint(1)
+                nudSP2RE.Value = astrARPoint(1)
             End If
         End If
 
         'SP2アタックポイントをセット
         strBuf = Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
-        strARPoint = Split(strBuf, "E")
+        astrARPoint = Split(strBuf, "E")
         nudSP2AM.Value = 1
         nudSP2AE.Value = -7
-        If UBound(strARPoint) = 1 Then
+        If UBound(astrARPoint) = 1 Then
             '仮数部をセット
-            If CDec(strARPoint(0)) > nudSP2AM.Maximum Or CDec(strARPoint(0)) < nudSP2AM.Minimum Then
+            If CDec(astrARPoint(0)) > nudSP2AM.Maximum Or CDec(astrARPoint(0)) < nudSP2AM.Minimum Then
                 '仮数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(0)) > nudSP2AM.Maximum Then
+                If CDec(astrARPoint(0)) > nudSP2AM.Maximum Then
                     nudSP2AM.Value = nudSP2AM.Maximum
                 Else
                     nudSP2AM.Value = nudSP2AM.Minimum
                 End If
             Else
                 '仮数部をセット
-                nudSP2AM.Value = strARPoint(0)
+                nudSP2AM.Value = astrARPoint(0)
             End If
             '指数部をセット
-            If CDec(strARPoint(1)) > nudSP2AE.Maximum Or CDec(strARPoint(1)) < nudSP2AE.Minimum Then
+            If CDec(astrARPoint(1)) > nudSP2AE.Maximum Or CDec(astrARPoint(1)) < nudSP2AE.Minimum Then
                 '指数部の最大値または最小値が設定されていればその値にする
-                If CDec(strARPoint(1)) > nudSP2AE.Maximum Then
+                If CDec(astrARPoint(1)) > nudSP2AE.Maximum Then
                     nudSP2AE.Value = nudSP2AE.Maximum
                 Else
                     nudSP2AE.Value = nudSP2AE.Minimum
                 End If
             Else
-                nudSP2AE.Value = strARPoint(1)
+                nudSP2AE.Value = astrARPoint(1)
             End If
         End If
 
@@ -178,10 +178,10 @@ Public Class frmSettingTG100
         txtName.Text = gaudtSetting(mintNo).strName
 
         '電流リミットの設定
-        intBuf2 = gaudtSetting(mintNo).shtEmission
-        If intBuf2 = 50 Then
+        shtBuf2 = gaudtSetting(mintNo).shtEmission
+        If shtBuf2 = 50 Then
             cboEmission.SelectedIndex = 0
-        ElseIf intBuf2 = 1000 Then
+        ElseIf shtBuf2 = 1000 Then
             cboEmission.SelectedIndex = 1
         Else
             ' An unknown emission current falls back to 50.
@@ -198,14 +198,14 @@ Public Class frmSettingTG100
         End Select
 
         '画面表示角度の設定
-        intBuf2 = gaudtSetting(mintNo).shtDispAngle
-        If intBuf2 = 0 Then
+        shtBuf2 = gaudtSetting(mintNo).shtDispAngle
+        If shtBuf2 = 0 Then
             cboDispAngle.SelectedIndex = 0
-        ElseIf intBuf2 = 90 Then
+        ElseIf shtBuf2 = 90 Then
             cboDispAngle.SelectedIndex = 1
-        ElseIf intBuf2 = 180 Then
+        ElseIf shtBuf2 = 180 Then
             cboDispAngle.SelectedIndex = 2
-        ElseIf intBuf2 = 270 Then
+        ElseIf shtBuf2 = 270 Then
             cboDispAngle.SelectedIndex = 3
         Else
             ' An unknown angle falls back to 0.

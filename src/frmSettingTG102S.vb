@@ -10,8 +10,8 @@ Public Class frmSettingTG102S
 
   Public Sub LoadSetting(ByVal intNo As Integer)
 
-    Dim strExponent() As String
-    Dim strExp As String
+    Dim astrARPoint() As String
+    Dim strARPoint As String
 
     mintNo = intNo
 
@@ -66,118 +66,118 @@ Public Class frmSettingTG102S
 
     'AR値セット
     'SP1 Release
-    strExp = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
+    strARPoint = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
     ' "0.00E+00" splits into mantissa and signed exponent, e.g. 0.0035 gives "3.50E-03", so "3.50"
     ' and "-03".
-    strExponent = Split(strExp, "E")
+    astrARPoint = Split(strARPoint, "E")
     ' These defaults stay in place when the split does not give exactly two parts.
     nudSP1RM.Value = 1
     nudSP1RE.Value = -7
-    If UBound(strExponent) = 1 Then
+    If UBound(astrARPoint) = 1 Then
       ' Mantissa and exponent are clamped separately. A stored 0 gives mantissa 1.00 and exponent
       ' 0, so it loads as 1.00E+00 in Pa and 1.00E-01 in Torr or mbar.
-      If CDec(strExponent(0)) > nudSP1RM.Maximum Or CDec(strExponent(0)) < nudSP1RM.Minimum Then
-        If CDec(strExponent(0)) > nudSP1RM.Maximum Then
+      If CDec(astrARPoint(0)) > nudSP1RM.Maximum Or CDec(astrARPoint(0)) < nudSP1RM.Minimum Then
+        If CDec(astrARPoint(0)) > nudSP1RM.Maximum Then
           nudSP1RM.Value = nudSP1RM.Maximum
         Else
           nudSP1RM.Value = nudSP1RM.Minimum
         End If
       Else
-        nudSP1RM.Value = CDec(strExponent(0))
+        nudSP1RM.Value = CDec(astrARPoint(0))
       End If
 
-      If CDec(strExponent(1)) > nudSP1RE.Maximum Or CDec(strExponent(1)) < nudSP1RE.Minimum Then
-        If CDec(strExponent(1)) > nudSP1RE.Maximum Then
+      If CDec(astrARPoint(1)) > nudSP1RE.Maximum Or CDec(astrARPoint(1)) < nudSP1RE.Minimum Then
+        If CDec(astrARPoint(1)) > nudSP1RE.Maximum Then
           nudSP1RE.Value = nudSP1RE.Maximum
         Else
           nudSP1RE.Value = nudSP1RE.Minimum
         End If
       Else
-        nudSP1RE.Value = CDec(strExponent(1))
+        nudSP1RE.Value = CDec(astrARPoint(1))
       End If
 
     End If
 
     'SP1 Atack
-    strExp = Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
-    strExponent = Split(strExp, "E")
+    strARPoint = Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
+    astrARPoint = Split(strARPoint, "E")
     nudSP1AM.Value = 1
     nudSP1AE.Value = -7
-    If UBound(strExponent) = 1 Then
-      If CDec(strExponent(0)) > nudSP1AM.Maximum Or CDec(strExponent(0)) < nudSP1AM.Minimum Then
-        If CDec(strExponent(0)) > nudSP1AM.Maximum Then
+    If UBound(astrARPoint) = 1 Then
+      If CDec(astrARPoint(0)) > nudSP1AM.Maximum Or CDec(astrARPoint(0)) < nudSP1AM.Minimum Then
+        If CDec(astrARPoint(0)) > nudSP1AM.Maximum Then
           nudSP1AM.Value = nudSP1AM.Maximum
         Else
           nudSP1AM.Value = nudSP1AM.Minimum
         End If
       Else
-        nudSP1AM.Value = CDec(strExponent(0))
+        nudSP1AM.Value = CDec(astrARPoint(0))
       End If
 
-      If CDec(strExponent(1)) > nudSP1AE.Maximum Or CDec(strExponent(1)) < nudSP1AE.Minimum Then
-        If CDec(strExponent(1)) > nudSP1AE.Maximum Then
+      If CDec(astrARPoint(1)) > nudSP1AE.Maximum Or CDec(astrARPoint(1)) < nudSP1AE.Minimum Then
+        If CDec(astrARPoint(1)) > nudSP1AE.Maximum Then
           nudSP1AE.Value = nudSP1AE.Maximum
         Else
           nudSP1AE.Value = nudSP1AE.Minimum
         End If
       Else
-        nudSP1AE.Value = CDec(strExponent(1))
+        nudSP1AE.Value = CDec(astrARPoint(1))
       End If
 
     End If
 
     'SP2 Release
-    strExp = Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
-    strExponent = Split(strExp, "E")
+    strARPoint = Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
+    astrARPoint = Split(strARPoint, "E")
     nudSP2RM.Value = 1
     nudSP2RE.Value = -7
-    If UBound(strExponent) = 1 Then
-      If CDec(strExponent(0)) > nudSP2RM.Maximum Or CDec(strExponent(0)) < nudSP2RM.Minimum Then
-        If CDec(strExponent(0)) > nudSP2RM.Maximum Then
+    If UBound(astrARPoint) = 1 Then
+      If CDec(astrARPoint(0)) > nudSP2RM.Maximum Or CDec(astrARPoint(0)) < nudSP2RM.Minimum Then
+        If CDec(astrARPoint(0)) > nudSP2RM.Maximum Then
           nudSP2RM.Value = nudSP2RM.Maximum
         Else
           nudSP2RM.Value = nudSP2RM.Minimum
         End If
       Else
-        nudSP2RM.Value = CDec(strExponent(0))
+        nudSP2RM.Value = CDec(astrARPoint(0))
       End If
 
-      If CDec(strExponent(1)) > nudSP2RE.Maximum Or CDec(strExponent(1)) < nudSP2RE.Minimum Then
-        If CDec(strExponent(1)) > nudSP2RE.Maximum Then
+      If CDec(astrARPoint(1)) > nudSP2RE.Maximum Or CDec(astrARPoint(1)) < nudSP2RE.Minimum Then
+        If CDec(astrARPoint(1)) > nudSP2RE.Maximum Then
           nudSP2RE.Value = nudSP2RE.Maximum
         Else
           nudSP2RE.Value = nudSP2RE.Minimum
         End If
       Else
-        nudSP2RE.Value = CDec(strExponent(1))
+        nudSP2RE.Value = CDec(astrARPoint(1))
       End If
 
     End If
 
     'SP2 Atack
-    strExp = Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
-    strExponent = Split(strExp, "E")
+    strARPoint = Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
+    astrARPoint = Split(strARPoint, "E")
     nudSP2AM.Value = 1
     nudSP2AE.Value = -7
-    If UBound(strExponent) = 1 Then
-      If CDec(strExponent(0)) > nudSP2AM.Maximum Or CDec(strExponent(0)) < nudSP2AM.Minimum Then
-        If CDec(strExponent(0)) > nudSP2AM.Maximum Then
+    If UBound(astrARPoint) = 1 Then
+      If CDec(astrARPoint(0)) > nudSP2AM.Maximum Or CDec(astrARPoint(0)) < nudSP2AM.Minimum Then
+        If CDec(astrARPoint(0)) > nudSP2AM.Maximum Then
           nudSP2AM.Value = nudSP2AM.Maximum
         Else
           nudSP2AM.Value = nudSP2AM.Minimum
         End If
       Else
-        nudSP2AM.Value = CDec(strExponent(0))
+        nudSP2AM.Value = CDec(astrARPoint(0))
       End If
 
-      If CDec(strExponent(1)) > nudSP2AE.Maximum Or CDec(strExponent(1)) < nudSP2AE.Minimum Then
-        If CDec(strExponent(1)) > nudSP2AE.Maximum Then
+      If CDec(astrARPoint(1)) > nudSP2AE.Maximum Or CDec(astrARPoint(1)) < nudSP2AE.Minimum Then
+        If CDec(astrARPoint(1)) > nudSP2AE.Maximum Then
           nudSP2AE.Value = nudSP2AE.Maximum
         Else
           nudSP2AE.Value = nudSP2AE.Minimum
         End If
       Else
-        nudSP2AE.Value = CDec(strExponent(1))
+        nudSP2AE.Value = CDec(astrARPoint(1))
       End If
 
     End If
@@ -359,20 +359,20 @@ Public Class frmSettingTG102S
 
   Private Sub cboUnit_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles cboUnit.SelectedIndexChanged
     '単位変更時に発生
-    Dim adblARPoints(2, 1) As Double
+    Dim aadblARPoints(2, 1) As Double
 
     ' The values must be read before SetARPointMinMax runs, because a NumericUpDown clamps its
     ' Value when Maximum or Minimum changes. This handler also runs when LoadSetting sets the
     ' index, and LoadSetting overwrites the SP values afterwards.
     If mintSelectedIndex <> cboUnit.SelectedIndex Then
       'AR値テーブルにロード(以前の選択)
-      SaveARPoints(adblARPoints)
+      SaveARPoints(aadblARPoints)
       'AR値コントロールの最大最小値を変更
       SetARPointMinMax()
       '設定値を変換
-      ConvertARPoints(adblARPoints, mintSelectedIndex, cboUnit.SelectedIndex)
+      ConvertARPoints(aadblARPoints, mintSelectedIndex, cboUnit.SelectedIndex)
       'AR値テーブルから読み込み
-      LoadARPoints(adblARPoints)
+      LoadARPoints(aadblARPoints)
       'SPの単位を変更したときの値の調整のため、選択されている単位の記録を取っておく
       mintSelectedIndex = cboUnit.SelectedIndex
     End If

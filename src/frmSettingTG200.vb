@@ -17,7 +17,7 @@ Public Class frmSettingTG200
     '--------------------------------------------------------------------------------
     Public Sub LoadSetting(ByVal intNo As Integer)
 
-        Dim strValue() As String
+        Dim astrARPoint() As String
         Dim bytUnit As Byte
         Dim bytAnalog As Byte
         Dim shtToughModeTemp As Short
@@ -71,7 +71,7 @@ Public Class frmSettingTG200
 
         shtToughModeTemp = gaudtSetting(mintNo).shtToughModeTemp
 
-        Dim ss As String
+        Dim strARPoint As String
 
         ' 0 maps to DISABLE. An unknown temperature shows 500 (index 2).
         Select Case shtToughModeTemp
@@ -90,129 +90,129 @@ Public Class frmSettingTG200
         End Select
 
         '--- SP1リリースポイント ---
-        ss = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
+        strARPoint = Format(gaudtSetting(mintNo).dblSP1ReleasePoint, "0.00E+00")
         ' For example, 2.5E-4 formats to "2.50E-04" and splits into "2.50" and "-04". A mantissa
         ' formatted this way lies between 1.00 and 9.99, except for zero, which gives 0.00 and is
         ' raised to 1.00.
-        strValue = Split(ss, "E")
+        astrARPoint = Split(strARPoint, "E")
         ' These defaults stay when the split does not give exactly two parts. Each part is clamped
         ' before assignment because NumericUpDown rejects values outside Minimum and Maximum. The
         ' exponent limits come from SetARPointMinMax, so it must run before this.
         nudSP1RM.Value = 1
         nudSP1RE.Value = -7
-        If UBound(strValue) = 1 Then
+        If UBound(astrARPoint) = 1 Then
 
-            If CDec(strValue(0)) > nudSP1RM.Maximum Or CDec(strValue(0)) < nudSP1RM.Minimum Then
-                If CDec(strValue(0)) > nudSP1RM.Maximum Then
+            If CDec(astrARPoint(0)) > nudSP1RM.Maximum Or CDec(astrARPoint(0)) < nudSP1RM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP1RM.Maximum Then
                     nudSP1RM.Value = nudSP1RM.Maximum
                 Else
                     nudSP1RM.Value = nudSP1RM.Minimum
                 End If
             Else
-                nudSP1RM.Value = CDec(strValue(0))
+                nudSP1RM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strValue(1)) > nudSP1RE.Maximum Or CDec(strValue(1)) < nudSP1RE.Minimum Then
-                If CDec(strValue(1)) > nudSP1RE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP1RE.Maximum Or CDec(astrARPoint(1)) < nudSP1RE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP1RE.Maximum Then
                     nudSP1RE.Value = nudSP1RE.Maximum
                 Else
                     nudSP1RE.Value = nudSP1RE.Minimum
                 End If
             Else
-                nudSP1RE.Value = CDec(strValue(1))
+                nudSP1RE.Value = CDec(astrARPoint(1))
             End If
 
         End If
 
         '--- SP1アタックポイント ---
-        ss = Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
-        strValue = Split(ss, "E")
+        strARPoint = Format(gaudtSetting(mintNo).dblSP1AtackPoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP1AM.Value = 1
         nudSP1AE.Value = -7
-        If UBound(strValue) = 1 Then
+        If UBound(astrARPoint) = 1 Then
 
-            If CDec(strValue(0)) > nudSP1AM.Maximum Or _
-            CDec(strValue(0)) < nudSP1AM.Minimum Then
-                If CDec(strValue(0)) > nudSP1AM.Maximum Then
+            If CDec(astrARPoint(0)) > nudSP1AM.Maximum Or _
+            CDec(astrARPoint(0)) < nudSP1AM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP1AM.Maximum Then
                     nudSP1AM.Value = nudSP1AM.Maximum
                 Else
                     nudSP1AM.Value = nudSP1AM.Minimum
                 End If
             Else
-                nudSP1AM.Value = CDec(strValue(0))
+                nudSP1AM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strValue(1)) > nudSP1AE.Maximum Or _
-            CDec(strValue(1)) < nudSP1AE.Minimum Then
-                If CDec(strValue(1)) > nudSP1AE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP1AE.Maximum Or _
+            CDec(astrARPoint(1)) < nudSP1AE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP1AE.Maximum Then
                     nudSP1AE.Value = nudSP1AE.Maximum
                 Else
                     nudSP1AE.Value = nudSP1AE.Minimum
                 End If
             Else
-                nudSP1AE.Value = CDec(strValue(1))
+                nudSP1AE.Value = CDec(astrARPoint(1))
             End If
 
         End If
 
         '--- SP2リリースポイント ---
-        ss = Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
-        strValue = Split(ss, "E")
+        strARPoint = Format(gaudtSetting(mintNo).dblSP2ReleasePoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP2RM.Value = 1
         nudSP2RE.Value = -7
-        If UBound(strValue) = 1 Then
+        If UBound(astrARPoint) = 1 Then
 
-            If CDec(strValue(0)) > nudSP2RM.Maximum Or _
-            CDec(strValue(0)) < nudSP2RM.Minimum Then
-                If CDec(strValue(0)) > nudSP2RM.Maximum Then
+            If CDec(astrARPoint(0)) > nudSP2RM.Maximum Or _
+            CDec(astrARPoint(0)) < nudSP2RM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP2RM.Maximum Then
                     nudSP2RM.Value = nudSP2RM.Maximum
                 Else
                     nudSP2RM.Value = nudSP2RM.Minimum
                 End If
             Else
-                nudSP2RM.Value = CDec(strValue(0))
+                nudSP2RM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strValue(1)) > nudSP2RE.Maximum Or _
-            CDec(strValue(1)) < nudSP2RE.Minimum Then
-                If CDec(strValue(1)) > nudSP2RE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP2RE.Maximum Or _
+            CDec(astrARPoint(1)) < nudSP2RE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP2RE.Maximum Then
                     nudSP2RE.Value = nudSP2RE.Maximum
                 Else
                     nudSP2RE.Value = nudSP2RE.Minimum
                 End If
             Else
-                nudSP2RE.Value = CDec(strValue(1))
+                nudSP2RE.Value = CDec(astrARPoint(1))
             End If
 
         End If
 
         '--- SP2アタックポイント ---
-        ss = Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
-        strValue = Split(ss, "E")
+        strARPoint = Format(gaudtSetting(mintNo).dblSP2AtackPoint, "0.00E+00")
+        astrARPoint = Split(strARPoint, "E")
         nudSP2AM.Value = 1
         nudSP2AE.Value = -7
-        If UBound(strValue) = 1 Then
+        If UBound(astrARPoint) = 1 Then
 
-            If CDec(strValue(0)) > nudSP2AM.Maximum Or _
-            CDec(strValue(0)) < nudSP2AM.Minimum Then
-                If CDec(strValue(0)) > nudSP2AM.Maximum Then
+            If CDec(astrARPoint(0)) > nudSP2AM.Maximum Or _
+            CDec(astrARPoint(0)) < nudSP2AM.Minimum Then
+                If CDec(astrARPoint(0)) > nudSP2AM.Maximum Then
                     nudSP2AM.Value = nudSP2AM.Maximum
                 Else
                     nudSP2AM.Value = nudSP2AM.Minimum
                 End If
             Else
-                nudSP2AM.Value = CDec(strValue(0))
+                nudSP2AM.Value = CDec(astrARPoint(0))
             End If
 
-            If CDec(strValue(1)) > nudSP2AE.Maximum Or _
-            CDec(strValue(1)) < nudSP2AE.Minimum Then
-                If CDec(strValue(1)) > nudSP2AE.Maximum Then
+            If CDec(astrARPoint(1)) > nudSP2AE.Maximum Or _
+            CDec(astrARPoint(1)) < nudSP2AE.Minimum Then
+                If CDec(astrARPoint(1)) > nudSP2AE.Maximum Then
                     nudSP2AE.Value = nudSP2AE.Maximum
                 Else
                     nudSP2AE.Value = nudSP2AE.Minimum
                 End If
             Else
-                nudSP2AE.Value = CDec(strValue(1))
+                nudSP2AE.Value = CDec(astrARPoint(1))
             End If
 
         End If

@@ -44,12 +44,12 @@ Module modAnalogMeter
 
 		imgBack = New Drawing.Bitmap(picImage.Width, picImage.Height)
 		With picImage
-			Dim i As Drawing.Image
-			i = .Image
+			Dim imgOld As Drawing.Image
+			imgOld = .Image
 			' The new bitmap is assigned before the old image is disposed, so the picture box
 			' never holds a disposed image.
 			.Image = imgBack
-			If Not IsNothing(i) Then i.Dispose()
+			If Not IsNothing(imgOld) Then imgOld.Dispose()
 		End With
 
 		Call InitialAnalogMeter(picImage, O, r)

@@ -891,9 +891,9 @@ SaveLogFileError:
     Public Function LoadFile_AutoSave(ByVal strFileName As String, ByRef udtGraphData As GraphDatas, ByRef udtMemo As FusenDatas) As Integer
         On Error GoTo LoadError
 
-        Dim aastrPress(cintMaxGraphNo - 1) As String
-        Dim aaintStatus(cintMaxGraphNo - 1) As Integer
-        Dim intVersion As Integer
+        Dim astrPress(cintMaxGraphNo - 1) As String
+        Dim aintStatus(cintMaxGraphNo - 1) As Integer
+        Dim intValue As Integer
         Dim intVersionLines As Integer
         Dim intNo As Integer
         Dim intStatus As Integer
@@ -918,8 +918,8 @@ SaveLogFileError:
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
         End If
-        intVersion = CInt(strValue)
-        Select Case intVersion
+        intValue = CInt(strValue)
+        Select Case intValue
             Case 2
                 'No act
             Case Is > My.Application.Info.Version.Major
@@ -934,8 +934,8 @@ SaveLogFileError:
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
         End If
-        intVersion = CInt(strValue)
-        Select Case intVersion
+        intValue = CInt(strValue)
+        Select Case intValue
             Case 0
                 'No act
             Case Is > My.Application.Info.Version.Minor
@@ -950,8 +950,8 @@ SaveLogFileError:
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
         End If
-        intVersion = CInt(strValue)
-        Select Case intVersion
+        intValue = CInt(strValue)
+        Select Case intValue
             Case 1
                 'No act
             Case Is > My.Application.Info.Version.MajorRevision
@@ -966,8 +966,8 @@ SaveLogFileError:
             LoadFile_AutoSave = LoadFile_AutoSave Or 2
             GoTo ReadEnd
         End If
-        intVersion = CInt(strValue)
-        Select Case intVersion
+        intValue = CInt(strValue)
+        Select Case intValue
             Case 0
                 'No act
             Case Is > My.Application.Info.Version.MinorRevision
@@ -986,10 +986,10 @@ ReadEnd:
             LoadFile_AutoSave = LoadFile_AutoSave Or 4
             udtGraphData.bytUnit = ePressureUnit.Pa
         Else
-            intVersion = CInt(strValue)
-            Select Case intVersion
+            intValue = CInt(strValue)
+            Select Case intValue
                 Case ePressureUnit.Pa, ePressureUnit.Torr, ePressureUnit.mbar
-                    udtGraphData.bytUnit = CByte(intVersion)
+                    udtGraphData.bytUnit = CByte(intValue)
                 Case Else
                     LoadFile_AutoSave = LoadFile_AutoSave Or 4
                     udtGraphData.bytUnit = ePressureUnit.Pa
@@ -1001,8 +1001,8 @@ ReadEnd:
             LoadFile_AutoSave = LoadFile_AutoSave Or 8
             udtGraphData.intStartX = 0
         Else
-            intVersion = CInt(strValue)
-            udtGraphData.intStartX = intVersion
+            intValue = CInt(strValue)
+            udtGraphData.intStartX = intValue
         End If
         '
         strValue = srFileStream.ReadLine()
@@ -1010,11 +1010,11 @@ ReadEnd:
             LoadFile_AutoSave = LoadFile_AutoSave Or 16
             udtGraphData.intIncreaseX = 1
         Else
-            intVersion = CInt(strValue)
-            If intVersion <= 0 Then
+            intValue = CInt(strValue)
+            If intValue <= 0 Then
                 udtGraphData.intIncreaseX = 1
             Else
-                udtGraphData.intIncreaseX = intVersion
+                udtGraphData.intIncreaseX = intValue
             End If
         End If
         '
@@ -1022,8 +1022,8 @@ ReadEnd:
         If Not IsNumeric(strValue) Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 32
         End If
-        intVersion = CInt(strValue)
-        If udtGraphData.intMaxIndex < intVersion Then
+        intValue = CInt(strValue)
+        If udtGraphData.intMaxIndex < intValue Then
             LoadFile_AutoSave = LoadFile_AutoSave Or 32
         Else
             'No act
@@ -1049,16 +1049,16 @@ ReadEnd:
                 End If
                 '
                 For intNo = 0 To cintMaxGraphNo - 1
-                    aastrPress(intNo) = Trim(strItems(intNo * 2 + 0))
+                    astrPress(intNo) = Trim(strItems(intNo * 2 + 0))
                     If Int32.TryParse(Trim(strItems(intNo * 2 + 1)), Globalization.NumberStyles.HexNumber, Nothing, intStatus) Then
-                        aaintStatus(intNo) = intStatus
+                        aintStatus(intNo) = intStatus
                     Else
-                        aaintStatus(intNo) = cintInvalidStatus
+                        aintStatus(intNo) = cintInvalidStatus
                     End If
                 Next intNo
                 '
 
-                udtGraphData.AddPressString(aastrPress, aaintStatus)
+                udtGraphData.AddPressString(astrPress, aintStatus)
             End If
         Loop
         If Not IsNothing(srFileStream) Then
@@ -1276,26 +1276,26 @@ WriteLogFileError:
         On Error GoTo LoadLogFileError
         '
         Dim BinFormt As BinaryFormatter
-        Dim mstr As FileStream
+        Dim fs As FileStream
 
-        mstr = New FileStream(strFileName, FileMode.Open, FileAccess.Read)
+        fs = New FileStream(strFileName, FileMode.Open, FileAccess.Read)
         BinFormt = New BinaryFormatter    'Version 6.0.0.0
         BinFormt.Binder = New LogFileBinder
-        udtLogDatas = CType(BinFormt.Deserialize(mstr), GraphDatas)
+        udtLogDatas = CType(BinFormt.Deserialize(fs), GraphDatas)
 
         'Fusen Init
         udtFusenDatas.AllClear()
 
         'Load Fusendatas
         If udtLogDatas.intMajorVersion > 2 Then
-            udtFusenDatas = CType(BinFormt.Deserialize(mstr), FusenDatas)
+            udtFusenDatas = CType(BinFormt.Deserialize(fs), FusenDatas)
         End If
-        mstr.Close()
+        fs.Close()
 
         Return (True)
         '
 LoadLogFileError:
-        If Not IsNothing(mstr) Then mstr.Close()
+        If Not IsNothing(fs) Then fs.Close()
         Return (False)
     End Function
 
@@ -1303,14 +1303,14 @@ LoadLogFileError:
         On Error GoTo SaveLogFileError
         '
         Dim Bin As BinaryFormatter
-        Dim mstr As FileStream
+        Dim fs As FileStream
 
-        mstr = New FileStream(strFileName, FileMode.Create, FileAccess.Write)
+        fs = New FileStream(strFileName, FileMode.Create, FileAccess.Write)
         Bin = New BinaryFormatter  'Version 6.0.0.0
 
-        Bin.Serialize(mstr, udtLogDatas)
-        Bin.Serialize(mstr, udtFusenDatas) 'Ver 5.0.0.0
-        mstr.Close()
+        Bin.Serialize(fs, udtLogDatas)
+        Bin.Serialize(fs, udtFusenDatas) 'Ver 5.0.0.0
+        fs.Close()
 
         Return (True)
         '
