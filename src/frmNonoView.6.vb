@@ -22,11 +22,11 @@ Partial Public Class frmNonoView
 		If flgTimer = True Then
             ' If re-enabling the timer raises an error, the error is dropped and polling stays
             ' off.
-            On Error GoTo L0
+            On Error GoTo TimerStartError
 			mtmrTimer.Enabled = True
 		End If
         Exit Sub
-L0:
+TimerStartError:
     End Sub
 
 	''' <summary>
