@@ -1,8 +1,9 @@
 ' Stand-in for the real vacuum gauge, which cannot be had here. One Gauge object plays one device
 ' of a chosen model: it keeps that device's state and answers each command line of the viewer in
-' src/ in the shape the viewer's parsers accept (frmNonoView.3.vb GET/CheckUnit, frmNonoView.4.vb
-' GetSettingSingle, frmNonoView.5.vb SetSettingSingle, frmAdjustTG102CS.vb). Beyond what those
-' parsers check, the wording and values here are synthetic: no claim about the real instrument.
+' src/ in the shape the viewer's parsers accept (frmNonoView.DrawingAndSerial.vb GET/CheckUnit,
+' frmNonoView.ReadSettings.vb GetSettingSingle, frmNonoView.WriteSettings.vb SetSettingSingle,
+' frmAdjustTG102CS.vb). Beyond what those parsers check, the wording and values here are
+' synthetic: no claim about the real instrument.
 '
 ' Rules kept throughout: one reply line per command (three for "SP1", two for "config NN"), tokens
 ' separated by exactly one space, a write command answered with its own echo, and a refused
@@ -178,7 +179,7 @@ Public Class Gauge
                     If k = "A" Then mSpA(i) = v * PaPerUnit(mUnit) Else mSpR(i) = v * PaPerUnit(mUnit)
                     Return {line}
                 End If
-                ' SP2 answers FIL1BREAK too: frmNonoView.4.vb accepts only that word for both.
+                ' SP2 answers FIL1BREAK too: frmNonoView.ReadSettings.vb accepts only that word for both.
                 If n = 3 AndAlso k = "SET" AndAlso UCase(t(2)) = "FIL" Then Return {t(0) & " FIL1BREAK " & mFilBreak(i) & " SET"}
                 If n = 4 AndAlso k = "SET" AndAlso UCase(t(2)) = "FIL" AndAlso (UCase(t(3)) = "ON" OrElse UCase(t(3)) = "OFF") Then
                     mFilBreak(i) = UCase(t(3))
