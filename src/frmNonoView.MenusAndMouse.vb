@@ -252,7 +252,8 @@ Partial Public Class frmNonoView
                 'SDカードの場合を考えて
                 intResult = LoadFile_AutoSave(dlgOpen.FileName, mudtLogDatas, mudtFusenDatas)
 
-                If intResult = 0 Then
+                ' Bit 4 is the unit line 128 of a mixed-unit run: the file loads with the unit as Pa.
+                If (intResult And Not 4) = 0 Then
                     blnResult = True
                 Else
                     blnResult = False

@@ -52,6 +52,16 @@ Public Class FileTests
         Assert.Equal("in the log", Memo(MemosOf(frm), 510))
         Assert.True(Plotted(frm, 1, 5) AndAlso Plotted(frm, 1, 29))
 
+        ' An autosave of a mixed-unit run (unit line 128) loads, its unit shown as Pa.
+        Dim strMixed As String = Path.Combine(strDir, "NV_MIXED.TXT")
+        WriteAutoSave(strMixed, 0, 30, 128)
+        SaveFile_AutoSave_AddFusen(strMixed, 1, 20, "mixed", 0.001, Color.Red.ToArgb())
+        lstSeen = Answering(Sub() Click(frm, "mnuMenuFileOpen_Click"), FileAnswer(strMixed), Reply(DialogResult.Yes), Reply(DialogResult.OK))
+        Assert.Contains("ロード完了", lstSeen(2))
+        Assert.Equal({30, 0}, {LogOf(frm).intNumber, CInt(LogOf(frm).bytUnit)})
+        Assert.Equal("mixed", Memo(MemosOf(frm), 20))
+        Assert.True(Plotted(frm, 0, 10) AndAlso Plotted(frm, 1, 25))
+
         ' A text file that is no autosave file is refused.
         Dim strOther As String = Path.Combine(strDir, "notes.TXT")
         File.WriteAllText(strOther, "some notes")
